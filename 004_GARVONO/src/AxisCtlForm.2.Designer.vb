@@ -1,0 +1,67 @@
+Partial Class AxisCtlForm
+    Inherits System.Windows.Forms.Form
+#Region "Windows Form Designer generated code "
+    Public WithEvents _TextSpeed_3 As System.Windows.Forms.TextBox
+	Public WithEvents _Frame5_3 As System.Windows.Forms.GroupBox
+	Public WithEvents _OptionOpen_3 As System.Windows.Forms.RadioButton
+	Public WithEvents _OptionClose_3 As System.Windows.Forms.RadioButton
+	Public WithEvents _FrameOpenClose_3 As System.Windows.Forms.GroupBox
+	Public WithEvents _Frame7_3 As System.Windows.Forms.GroupBox
+	Public WithEvents _JOGpOption_3 As System.Windows.Forms.RadioButton
+	Public WithEvents _JOGButton_3 As System.Windows.Forms.Button
+	Public WithEvents _JOGnOption_3 As System.Windows.Forms.RadioButton
+	Public WithEvents _Frame8_3 As System.Windows.Forms.GroupBox
+	Public WithEvents _ReturnOriginButton_3 As System.Windows.Forms.Button
+	Public WithEvents _TextStep_3 As System.Windows.Forms.TextBox
+	Public WithEvents _CommandStep_3 As System.Windows.Forms.Button
+	Public WithEvents _FrameStep_3 As System.Windows.Forms.GroupBox
+	Public WithEvents _TextCurrentVolt_3 As System.Windows.Forms.TextBox
+	Public WithEvents _CommandVolt_3 As System.Windows.Forms.Button
+	Public WithEvents _FrameVolt_3 As System.Windows.Forms.GroupBox
+	Public WithEvents _FrameAxis_3 As System.Windows.Forms.GroupBox
+	Public WithEvents _TextAxisName_2 As System.Windows.Forms.TextBox
+	Public WithEvents _Frame2_2 As System.Windows.Forms.GroupBox
+	Public WithEvents _TextCurrentPos_2 As System.Windows.Forms.TextBox
+	Public WithEvents _LabelUnit_2 As System.Windows.Forms.Label
+	Public WithEvents _Frame3_2 As System.Windows.Forms.GroupBox
+	Public WithEvents _ResetButton_2 As System.Windows.Forms.Button
+	Public WithEvents _ZeroButton_2 As System.Windows.Forms.Button
+	Public WithEvents _StopButton_2 As System.Windows.Forms.Button
+	Public WithEvents _ComboSpeed_2 As System.Windows.Forms.ComboBox
+    Public WithEvents _mFFButton_2 As System.Windows.Forms.Button
+    Public WithEvents _mRRButton_2 As System.Windows.Forms.Button
+	Public WithEvents _Frame6_2 As System.Windows.Forms.GroupBox
+	Public WithEvents _pRRButton_2 As System.Windows.Forms.Button
+	Public WithEvents _pFFButton_2 As System.Windows.Forms.Button
+	Public WithEvents _TextPulse_2 As System.Windows.Forms.TextBox
+	Public WithEvents _Frame4_2 As System.Windows.Forms.GroupBox
+	Public WithEvents _TextSpeed_2 As System.Windows.Forms.TextBox
+	Public WithEvents _Frame5_2 As System.Windows.Forms.GroupBox
+	Public WithEvents _OptionOpen_2 As System.Windows.Forms.RadioButton
+	Public WithEvents _OptionClose_2 As System.Windows.Forms.RadioButton
+	Public WithEvents _FrameOpenClose_2 As System.Windows.Forms.GroupBox
+	Public WithEvents _Frame7_2 As System.Windows.Forms.GroupBox
+	Public WithEvents _JOGpOption_2 As System.Windows.Forms.RadioButton
+	Public WithEvents _JOGButton_2 As System.Windows.Forms.Button
+	Public WithEvents _JOGnOption_2 As System.Windows.Forms.RadioButton
+	Public WithEvents _Frame8_2 As System.Windows.Forms.GroupBox
+	Public WithEvents _ReturnOriginButton_2 As System.Windows.Forms.Button
+	Public WithEvents _TextStep_2 As System.Windows.Forms.TextBox
+	Public WithEvents _CommandStep_2 As System.Windows.Forms.Button
+	Public WithEvents _FrameStep_2 As System.Windows.Forms.GroupBox
+	Public WithEvents _TextCurrentVolt_2 As System.Windows.Forms.TextBox
+	Public WithEvents _CommandVolt_2 As System.Windows.Forms.Button
+	Public WithEvents _FrameVolt_2 As System.Windows.Forms.GroupBox
+	Public WithEvents _FrameAxis_2 As System.Windows.Forms.GroupBox
+	Public WithEvents _TextAxisName_1 As System.Windows.Forms.TextBox
+	Public WithEvents _Frame2_1 As System.Windows.Forms.GroupBox
+	Public WithEvents _TextCurrentPos_1 As System.Windows.Forms.TextBox
+	Public WithEvents _LabelUnit_1 As System.Windows.Forms.Label
+	Public WithEvents _Frame3_1 As System.Windows.Forms.GroupBox
+	Public WithEvents _ResetButton_1 As System.Windows.Forms.Button
+	Public WithEvents _ZeroButton_1 As System.Windows.Forms.Button
+	Public WithEvents _StopButton_1 As System.Windows.Forms.Button
+	Public WithEvents _pRRButton_1 As System.Windows.Forms.Button
+	Public WithEvents _pFFButton_1 As System.Windows.Forms.Button
+#End Region 
+End Class

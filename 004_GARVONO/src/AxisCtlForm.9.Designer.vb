@@ -1,0 +1,66 @@
+Partial Class AxisCtlForm
+    Inherits System.Windows.Forms.Form
+#Region "Windows フォーム デザイナで生成されたコード "
+    Public WithEvents _FrameAxis_4 As System.Windows.Forms.GroupBox
+    Public WithEvents _ReturnOriginButton_4 As System.Windows.Forms.Button
+    Public WithEvents _Frame8_4 As System.Windows.Forms.GroupBox
+    Public WithEvents _JOGnOption_4 As System.Windows.Forms.RadioButton
+    Public WithEvents _JOGButton_4 As System.Windows.Forms.Button
+    Public WithEvents _JOGpOption_4 As System.Windows.Forms.RadioButton
+    Public WithEvents _Frame7_4 As System.Windows.Forms.GroupBox
+    Public WithEvents _Frame5_4 As System.Windows.Forms.GroupBox
+    Public WithEvents _TextSpeed_4 As System.Windows.Forms.TextBox
+    Public WithEvents _Frame4_4 As System.Windows.Forms.GroupBox
+    Public WithEvents _TextPulse_4 As System.Windows.Forms.TextBox
+    Public WithEvents _pFFButton_4 As System.Windows.Forms.Button
+    Public WithEvents _pRRButton_4 As System.Windows.Forms.Button
+    Public WithEvents _StopButton_4 As System.Windows.Forms.Button
+    Public WithEvents _ZeroButton_4 As System.Windows.Forms.Button
+    Public WithEvents _ResetButton_4 As System.Windows.Forms.Button
+    Public WithEvents _Frame3_4 As System.Windows.Forms.GroupBox
+    Public WithEvents _TextCurrentPos_4 As System.Windows.Forms.TextBox
+    Public WithEvents _LabelUnit_4 As System.Windows.Forms.Label
+    Public WithEvents _Frame2_4 As System.Windows.Forms.GroupBox
+    Public WithEvents _TextAxisName_4 As System.Windows.Forms.TextBox
+    Public WithEvents _Frame6_4 As System.Windows.Forms.GroupBox
+    Public WithEvents _mRRButton_4 As System.Windows.Forms.Button
+    Public WithEvents _mFFButton_4 As System.Windows.Forms.Button
+    Public WithEvents _ComboSpeed_4 As System.Windows.Forms.ComboBox
+    Public WithEvents _FrameAxis_5 As System.Windows.Forms.GroupBox
+    Public WithEvents _ReturnOriginButton_5 As System.Windows.Forms.Button
+    Public WithEvents _Frame8_5 As System.Windows.Forms.GroupBox
+    Public WithEvents _JOGnOption_5 As System.Windows.Forms.RadioButton
+    Public WithEvents _JOGButton_5 As System.Windows.Forms.Button
+    Public WithEvents _JOGpOption_5 As System.Windows.Forms.RadioButton
+    Public WithEvents _Frame7_5 As System.Windows.Forms.GroupBox
+    Public WithEvents _Frame5_5 As System.Windows.Forms.GroupBox
+    Public WithEvents _TextSpeed_5 As System.Windows.Forms.TextBox
+    Public WithEvents _Frame4_5 As System.Windows.Forms.GroupBox
+    Public WithEvents _TextPulse_5 As System.Windows.Forms.TextBox
+    Public WithEvents _pFFButton_5 As System.Windows.Forms.Button
+    Public WithEvents _pRRButton_5 As System.Windows.Forms.Button
+    Public WithEvents _StopButton_5 As System.Windows.Forms.Button
+    Public WithEvents _ZeroButton_5 As System.Windows.Forms.Button
+    Public WithEvents _ResetButton_5 As System.Windows.Forms.Button
+    Public WithEvents _Frame3_5 As System.Windows.Forms.GroupBox
+    Public WithEvents _TextCurrentPos_5 As System.Windows.Forms.TextBox
+    Public WithEvents _LabelUnit_5 As System.Windows.Forms.Label
+    Public WithEvents _Frame2_5 As System.Windows.Forms.GroupBox
+    Public WithEvents _TextAxisName_5 As System.Windows.Forms.TextBox
+    Public WithEvents _Frame6_5 As System.Windows.Forms.GroupBox
+    Public WithEvents _mRRButton_5 As System.Windows.Forms.Button
+    Public WithEvents _mFFButton_5 As System.Windows.Forms.Button
+    Public WithEvents _ComboSpeed_5 As System.Windows.Forms.ComboBox
+    Public WithEvents _FrameAxis_6 As System.Windows.Forms.GroupBox
+    Public WithEvents _ReturnOriginButton_6 As System.Windows.Forms.Button
+    Public WithEvents _Frame8_6 As System.Windows.Forms.GroupBox
+    Public WithEvents _JOGnOption_6 As System.Windows.Forms.RadioButton
+    Public WithEvents _JOGButton_6 As System.Windows.Forms.Button
+    Public WithEvents _JOGpOption_6 As System.Windows.Forms.RadioButton
+    Public WithEvents _Frame7_6 As System.Windows.Forms.GroupBox
+    Public WithEvents _Frame5_6 As System.Windows.Forms.GroupBox
+    Public WithEvents _TextSpeed_6 As System.Windows.Forms.TextBox
+    Public WithEvents _Frame4_6 As System.Windows.Forms.GroupBox
+    Public WithEvents _TextPulse_6 As System.Windows.Forms.TextBox
+#End Region 
+End Class
