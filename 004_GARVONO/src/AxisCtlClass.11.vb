@@ -3,8 +3,6 @@ Option Explicit On
 Imports VB = Microsoft.VisualBasic
 Partial Friend Class AxisCtlClass
 
-    Public Property AxisNo As Short
-    Public Property IOobj As Object
 
     '----------------------------------------------------------------------------------------------------
     '   キー入力禁止停止命令発出

@@ -6,10 +6,6 @@ Imports System.Threading
 Partial Friend Class MainForm
 	Inherits System.Windows.Forms.Form
 	
-    ''' <summary>
-    ''' This is the ANSI entry point, so the help file path is passed as an ANSI string.
-    ''' </summary>
-    Private Declare Function WinHelp Lib "user32" Alias "WinHelpA" (ByVal hWnd As Integer, ByVal lpHelpFile As String, ByVal wCommand As Integer, ByVal dwData As Integer) As Integer
 
 	Private Sub CommandCtl_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CommandCtl.Click
 		Dim CtlForm As New AxisCtlForm
