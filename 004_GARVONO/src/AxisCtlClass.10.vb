@@ -248,7 +248,7 @@ ErrExt:
         If TimeOutSec <= 0 Then Exit Function
         ' Timer counts seconds since midnight, so the start date is kept with it for the timeout
         ' check across a day change.
-        Start = Timer
+        Start = DateAndTime.Timer
         StartDate = Today
 
         Do

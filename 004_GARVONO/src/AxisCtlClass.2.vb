@@ -114,7 +114,7 @@ Partial Friend Class AxisCtlClass
         End Select
         ' The start is kept as both the date and the seconds since midnight, and both are passed
         ' to Check_Timer.
-        Timer2 = Timer
+        Timer2 = DateAndTime.Timer
         ATime = Today
 
         If Check_OPT_Dev(MarkType) Then
@@ -278,7 +278,7 @@ FuncEnd:
             Case Is <= 0
                 GoTo Wait_Stop_Exit
         End Select
-        Timer2 = Timer
+        Timer2 = DateAndTime.Timer
         ATime = Today
 
         Do

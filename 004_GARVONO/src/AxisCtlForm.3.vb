@@ -306,21 +306,21 @@ LL_Exit_Sel:
                     ' CDbl throws InvalidCastException on an empty or non-numeric pulse box. That
                     ' aborts the rest of this handler, so neither the SGForm entry nor the
                     ' Mark_Type 78 stop flags are reached.
-                    EnvController.set_DefaultPulse(CtlNum, Cnt + 1, CDbl(_TextPulse_0.Text))
+                    EnvController.DefaultPulse(CtlNum, Cnt + 1) = CDbl(_TextPulse_0.Text)
                 ElseIf (Cnt = 1) Then
-                    EnvController.set_DefaultPulse(CtlNum, Cnt + 1, CDbl(_TextPulse_1.Text))
+                    EnvController.DefaultPulse(CtlNum, Cnt + 1) = CDbl(_TextPulse_1.Text)
                 ElseIf (Cnt = 2) Then
-                    EnvController.set_DefaultPulse(CtlNum, Cnt + 1, CDbl(_TextPulse_2.Text))
+                    EnvController.DefaultPulse(CtlNum, Cnt + 1) = CDbl(_TextPulse_2.Text)
                 ElseIf (Cnt = 3) Then
-                    EnvController.set_DefaultPulse(CtlNum, Cnt + 1, CDbl(_TextPulse_3.Text))
+                    EnvController.DefaultPulse(CtlNum, Cnt + 1) = CDbl(_TextPulse_3.Text)
                 ElseIf (Cnt = 4) Then
-                    EnvController.set_DefaultPulse(CtlNum, Cnt + 1, CDbl(_TextPulse_4.Text))
+                    EnvController.DefaultPulse(CtlNum, Cnt + 1) = CDbl(_TextPulse_4.Text)
                 ElseIf (Cnt = 5) Then
-                    EnvController.set_DefaultPulse(CtlNum, Cnt + 1, CDbl(_TextPulse_5.Text))
+                    EnvController.DefaultPulse(CtlNum, Cnt + 1) = CDbl(_TextPulse_5.Text)
                 ElseIf (Cnt = 6) Then
-                    EnvController.set_DefaultPulse(CtlNum, Cnt + 1, CDbl(_TextPulse_6.Text))
+                    EnvController.DefaultPulse(CtlNum, Cnt + 1) = CDbl(_TextPulse_6.Text)
                 ElseIf (Cnt = 7) Then
-                    EnvController.set_DefaultPulse(CtlNum, Cnt + 1, CDbl(_TextPulse_7.Text))
+                    EnvController.DefaultPulse(CtlNum, Cnt + 1) = CDbl(_TextPulse_7.Text)
                 End If
             Next Cnt
 		End If

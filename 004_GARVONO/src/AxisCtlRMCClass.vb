@@ -1080,7 +1080,7 @@ L1:     Check_Ready = retun
         End If
 
         ' The start time and date go to Check_Timer together with ms on every pass.
-        mi = CSng(Timer)
+        mi = CSng(DateAndTime.Timer)
         sw = Today
 
         reject1 = ""

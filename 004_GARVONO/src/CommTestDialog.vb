@@ -325,10 +325,10 @@ Friend Class CommTestDialog
 						USB_SHOT_Success_Flg = ConnectFlg
 					End If
 					If USB_SHOT_Success_Flg Then
-						Filler = Timer
+						Filler = DateAndTime.Timer
 						' Waits about two seconds while still pumping messages, so clicks on this
 						' dialog can run before the test starts.
-						Do While Timer < (Filler + 2)
+						Do While DateAndTime.Timer < (Filler + 2)
 							Application.DoEvents()
 						Loop 
 						' USB tests always pass a read wait of 0 instead of Read_Wait.
@@ -342,8 +342,8 @@ Friend Class CommTestDialog
 						USB_HIT_Success_Flg = ConnectFlg
 					End If
 					If USB_HIT_Success_Flg Then
-						Filler = Timer
-						Do While Timer < (Filler + 2)
+						Filler = DateAndTime.Timer
+						Do While DateAndTime.Timer < (Filler + 2)
 							Application.DoEvents()
 						Loop 
 						ConnectFlg = connect_Test.Connect_Test(Interface_Renamed, COMMObj, TextWrt.Text, TextCheck.Text, 0)

@@ -110,7 +110,7 @@ sd_end:
 rd_ptr:
         If Read_Wait <> 0 Then
             tw = Read_Wait
-            tf = Timer
+            tf = DateAndTime.Timer
             tn = Today
             Do
                 '念のため

@@ -54,7 +54,7 @@ Partial Friend Class DeviceControllerDialog
                     End If
                     ' 移動ピッチ 入力ﾁｪｯｸ   
                     If Not Me.CheckSyosuKeta(.Item(i, 12).Value, SyosuKeta) Then
-                        If Language() = True Then
+                        If Language = True Then
                             MsgBox("移動ﾋﾟｯﾁ：小数部は" & SyosuKeta & "桁まで", MsgBoxStyle.Exclamation, My.Application.Info.Title)
                         Else
                             MsgBox(My.Resources.str556 & " : Decimal places is to " & SyosuKeta, MsgBoxStyle.Exclamation, My.Application.Info.Title)
@@ -65,7 +65,7 @@ Partial Friend Class DeviceControllerDialog
 
                     ' 移動距離 入力ﾁｪｯｸ    
                     If Not Me.CheckSyosuKeta(.Item(i, 13).Value, SyosuKeta) Then
-                        If Language() = True Then
+                        If Language = True Then
                             MsgBox("移動距離：小数部は" & SyosuKeta & "桁まで", MsgBoxStyle.Exclamation, My.Application.Info.Title)
                         Else
                             MsgBox(My.Resources.str557 & " : Decimal places is to " & SyosuKeta, MsgBoxStyle.Exclamation, My.Application.Info.Title)
@@ -85,7 +85,7 @@ Partial Friend Class DeviceControllerDialog
                         ' k = 0 to 3 covers rows 5 to 8 (XY, Z, R, A), and a failure marks the row
                         ' it came from.
                         If Not Me.SeparateSpeed(.Item(i, 5 + k).Value, STR1, STR2, STR) Then
-                            If Language() = True Then
+                            If Language = True Then
                                 MsgBox("速度指定文字列エラー", MsgBoxStyle.Exclamation, My.Application.Info.Title)
                             Else
                                 MsgBox(My.Resources.str1014, MsgBoxStyle.Exclamation, My.Application.Info.Title)
@@ -236,7 +236,7 @@ ErrorHandler:
                         (.Item(i, 4).Value = "度") Or (.Item(i, 4).Value = My.Resources.str590) Then
                         ' 1ﾊﾟﾙｽ移動量　入力ﾁｪｯｸ   
                         If Not (Me.CheckSyosuKeta(.Item(i, 3).Value, 15)) Then
-                            If Language() = True Then
+                            If Language = True Then
                                 MsgBox("1ﾊﾟﾙｽ移動量：小数部は15桁まで", MsgBoxStyle.Exclamation, My.Application.Info.Title)
                             Else
                                 MsgBox(My.Resources.str1008 & " : Decimal places is to 15.", MsgBoxStyle.Exclamation, My.Application.Info.Title)
@@ -249,7 +249,7 @@ ErrorHandler:
                         SyosuKeta = Me.GetSyosuKeta(.Item(i, 3).Value)
                         ' 移動ピッチ 入力ﾁｪｯｸ   
                         If Not (Me.CheckSyosuKeta(.Item(i, 5).Value, SyosuKeta)) Then
-                            If Language() = True Then
+                            If Language = True Then
                                 MsgBox("移動ﾋﾟｯﾁ：小数部は" & SyosuKeta & "桁まで", MsgBoxStyle.Exclamation, My.Application.Info.Title)
                             Else
                                 MsgBox(My.Resources.str556 & " : Decimal places is to " & SyosuKeta, MsgBoxStyle.Exclamation, My.Application.Info.Title)
@@ -259,7 +259,7 @@ ErrorHandler:
                         End If
                         ' 移動距離 入力ﾁｪｯｸ   
                         If Not (Me.CheckSyosuKeta(.Item(i, 6).Value, SyosuKeta)) Then
-                            If Language() = True Then
+                            If Language = True Then
                                 MsgBox("移動距離：小数部は" & SyosuKeta & "桁まで", MsgBoxStyle.Exclamation, My.Application.Info.Title)
                             Else
                                 MsgBox(My.Resources.str557 & " : Decimal places is to " & SyosuKeta, MsgBoxStyle.Exclamation, My.Application.Info.Title)

@@ -52,9 +52,9 @@ Set_Fontvalue_Err:
 		End If
 		
 		' Only the first character of each stored format goes into its box.
-		TxtComm.Text = Left(CommFormat, 1)
-		TxtWait.Text = Left(WaitFormat, 1)
-		TxtWaitUntil.Text = Left(WaitUntilFormat, 1)
+		TxtComm.Text = VB.Left(CommFormat, 1)
+		TxtWait.Text = VB.Left(WaitFormat, 1)
+		TxtWaitUntil.Text = VB.Left(WaitUntilFormat, 1)
 		
 		Call DispLblComm()
 		Call DispLblWait()

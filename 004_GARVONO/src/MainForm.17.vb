@@ -121,8 +121,8 @@ Partial Friend Class MainForm
 									' TmpPPPU here holds the start time. The loop waits about two
 									' seconds after the driver connects, pumping window messages,
 									' before the first command is sent.
-									TmpPPPU = Timer
-									Do While Timer < TmpPPPU + 2
+									TmpPPPU = DateAndTime.Timer
+									Do While DateAndTime.Timer < TmpPPPU + 2
 										Application.DoEvents()
 									Loop
 									Connect_Test_Result = (con.Connect_Test(DeviceList.Dev_IF(idx), Com_IO, test_str, check_str, comm_wait))
@@ -136,8 +136,8 @@ Partial Friend Class MainForm
 								End If
 
 								If USB_HIT_Success_Flg = True Then
-									TmpPPPU = Timer
-									Do While Timer < TmpPPPU + 2
+									TmpPPPU = DateAndTime.Timer
+									Do While DateAndTime.Timer < TmpPPPU + 2
 										Application.DoEvents()
 									Loop
 									Connect_Test_Result = (con.Connect_Test(DeviceList.Dev_IF(idx), Com_IO, test_str, check_str, comm_wait))

@@ -300,7 +300,7 @@ Partial Friend Class MainForm
         BeepSound = False
 
         ' Avoids a doubled backslash when the program sits in a drive root.
-        If Right(My.Application.Info.DirectoryPath, 1) = "\" Then
+        If VB.Right(My.Application.Info.DirectoryPath, 1) = "\" Then
             SettingTblFile = My.Application.Info.DirectoryPath & "GARVONO.sgt"
         Else
             SettingTblFile = My.Application.Info.DirectoryPath & "\" & "GARVONO.sgt"
@@ -311,14 +311,14 @@ Partial Friend Class MainForm
         SetDefault()
 
         EMSFile = "GARVONO.sga"
-        If Right(My.Application.Info.DirectoryPath, 1) = "\" Then
+        If VB.Right(My.Application.Info.DirectoryPath, 1) = "\" Then
             EMSCurPath = My.Application.Info.DirectoryPath & EMSFile
         Else
             EMSCurPath = My.Application.Info.DirectoryPath & "\" & EMSFile
         End If
 
         SGDFile = "*.sgv" '1030
-        If Right(My.Application.Info.DirectoryPath, 1) = "\" Then
+        If VB.Right(My.Application.Info.DirectoryPath, 1) = "\" Then
             SGDCurPath = My.Application.Info.DirectoryPath & SGDFile
         Else
             SGDCurPath = My.Application.Info.DirectoryPath & "\" & SGDFile
@@ -554,25 +554,25 @@ ErrVal:
             ' The slot from Get_DevList is flagged True before its fields are filled. State 0
             ' matches the "Disable" text.
             DeviceList(DevNum) = True
-            DeviceList.set_Dev_Name(DevNum, ListX.Text)
-            DeviceList.set_Dev_Alias(DevNum, ListX.SubItems(1).Text)
-            DeviceList.set_Dev_kind(DevNum, DevSel.Set_Device) '2011/04/28
-            DeviceList.set_Dev_State(DevNum, 0)
+            DeviceList.Dev_Name(DevNum) = ListX.Text
+            DeviceList.Dev_Alias(DevNum) = ListX.SubItems(1).Text
+            DeviceList.Dev_kind(DevNum) = DevSel.Set_Device '2011/04/28
+            DeviceList.Dev_State(DevNum) = 0
 
             If DevSel.Set_Device = 1 Then
-                DeviceList.set_Dev_Env(DevNum, EnvController.Get_Num())
+                DeviceList.Dev_Env(DevNum) = EnvController.Get_Num()
             ElseIf DevSel.Set_Device = 2 Then
-                DeviceList.set_Dev_Env(DevNum, EnvKeisoku.Get_Num())
+                DeviceList.Dev_Env(DevNum) = EnvKeisoku.Get_Num()
             ElseIf DevSel.Set_Device = 3 Then
-                DeviceList.set_Dev_Env(DevNum, EnvSeigyo.Get_Num())
+                DeviceList.Dev_Env(DevNum) = EnvSeigyo.Get_Num()
             ElseIf DevSel.Set_Device = 4 Then
                 ' Kind 4 takes its environment number from EnvKeisoku, as kind 2 does, and also
                 ' gets mark 1 below.
-                DeviceList.set_Dev_Env(DevNum, EnvKeisoku.Get_Num())
+                DeviceList.Dev_Env(DevNum) = EnvKeisoku.Get_Num()
             End If
         End If
         If DevSel.Set_Device = 4 Then
-            DeviceList.set_Dev_Mark(DevNum, 1)
+            DeviceList.Dev_Mark(DevNum) = 1
         End If
 
         If DevSel.Set_Device = 5 Then
@@ -608,16 +608,16 @@ ErrVal:
 
             DevNum = DeviceList.Get_DevList()
             DeviceList(DevNum) = True
-            DeviceList.set_Dev_Name(DevNum, ListX.Text)
-            DeviceList.set_Dev_Alias(DevNum, ListX.SubItems(1).Text)
-            DeviceList.set_Dev_kind(DevNum, DevSel.Set_Device)
+            DeviceList.Dev_Name(DevNum) = ListX.Text
+            DeviceList.Dev_Alias(DevNum) = ListX.SubItems(1).Text
+            DeviceList.Dev_kind(DevNum) = DevSel.Set_Device
             If ExtDevState Then  '1030
-                DeviceList.set_Dev_State(DevNum, 1)
+                DeviceList.Dev_State(DevNum) = 1
             Else
-                DeviceList.set_Dev_State(DevNum, 0)
+                DeviceList.Dev_State(DevNum) = 0
             End If
-            DeviceList.set_Dev_IF(DevNum, 5)
-            DeviceList.set_Dev_Env(DevNum, EnvExtDev.Get_Num())
+            DeviceList.Dev_IF(DevNum) = 5
+            DeviceList.Dev_Env(DevNum) = EnvExtDev.Get_Num()
 
             ' The entry stays in the list even when this message is shown.
             If ExtDevState = False Then '1030

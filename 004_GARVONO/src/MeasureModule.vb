@@ -284,7 +284,7 @@ Module MeasureModule
             ' Exe_Wait is in tenths of a second, so 25 waits 2.5 s. DoEvents keeps the form
             ' responsive during the wait, but Exe_Stop is only checked after the wait ends.
             If Timer_Count <> 0 Then
-                Timer_Start = Timer
+                Timer_Start = DateAndTime.Timer
                 T = Today
                 Do
                     Application.DoEvents()
@@ -673,7 +673,7 @@ Module MeasureModule
                             If MoveFlg = True Then
                                 Timer_Count = ExeProc(Exe_Mode).Exe_Wait(Exe_Cnt) * 0.1
                                 If Timer_Count <> 0 Then
-                                    Timer_Start = Timer
+                                    Timer_Start = DateAndTime.Timer
                                     T = Today
                                     Do
                                         Application.DoEvents()
@@ -684,7 +684,7 @@ Module MeasureModule
                     Else
                         Timer_Count = ExeProc(Exe_Mode).Exe_Wait(Exe_Cnt) * 0.1
                         If Timer_Count <> 0 Then
-                            Timer_Start = Timer
+                            Timer_Start = DateAndTime.Timer
                             T = Today
                             Do
                                 Application.DoEvents()
@@ -972,7 +972,7 @@ Exe_Mesure_Exit:
         ' 1.5 s.
         If EnvKeisoku.Write_Wait(EnvNum) <> 0 Then
             Timer_Count = EnvKeisoku.Write_Wait(EnvNum) * 0.1  'コントローラ移動後の遅延を発生させる「秒」
-            Timer_Start = Timer
+            Timer_Start = DateAndTime.Timer
             T = Today
             Do
                 Application.DoEvents()
@@ -1017,7 +1017,7 @@ Exe_Mesure_Exit:
                 ' Read_Wait, in tenths of a second, always runs before the first read of an
                 ' attempt, even when it is 0.
                 Timer_Count = EnvKeisoku.Read_Wait(EnvNum) * 0.1    '計測器読み込み前の遅延を発生させる「秒」
-                Timer_Start = Timer
+                Timer_Start = DateAndTime.Timer
                 T = Today
                 Do
                     Application.DoEvents()
@@ -1068,7 +1068,7 @@ Continue_WriteEnd:
                 'リトライ間隔の待機
                 If ChkReAD = False And EnvKeisoku.Retry_Interval(EnvNum) > 0 And EnvKeisoku.Retry_Num(EnvNum) > 0 Then
                     Timer_Count = EnvKeisoku.Retry_Interval(EnvNum)   '計測器読み込み前の遅延を発生させる「秒」
-                    Timer_Start = Timer
+                    Timer_Start = DateAndTime.Timer
                     T = Today
                     Do
                         Application.DoEvents()
@@ -1154,7 +1154,7 @@ Exe_Kido_Err:
 
         If EnvKeisoku.Write_Wait(EnvNum) <> 0 Then
             Timer_Count = EnvKeisoku.Write_Wait(EnvNum) * 0.1  'コントローラ移動後の遅延を発生させる「秒」
-            Timer_Start = Timer
+            Timer_Start = DateAndTime.Timer
             T = Today
             Do
                 Application.DoEvents()
@@ -1184,7 +1184,7 @@ Exe_Kido_Err:
                 End If
 
                 Timer_Count = EnvKeisoku.Read_Wait(EnvNum) * 0.1    '計測器読み込み前の遅延を発生させる「秒」
-                Timer_Start = Timer
+                Timer_Start = DateAndTime.Timer
                 T = Today
                 Do
                     Application.DoEvents()
@@ -1222,7 +1222,7 @@ Continue_WriteEnd:
                 'リトライ間隔の待機
                 If ChkReAD = False And EnvKeisoku.Retry_Interval(EnvNum) > 0 And EnvKeisoku.Retry_Num(EnvNum) > 0 Then
                     Timer_Count = EnvKeisoku.Retry_Interval(EnvNum)   '計測器読み込み前の遅延を発生させる「秒」
-                    Timer_Start = Timer
+                    Timer_Start = DateAndTime.Timer
                     T = Today
                     Do
                         Application.DoEvents()
@@ -1272,7 +1272,7 @@ KKeisoku_Exit:
         If EnvKeisoku.Wrt_Str(EnvNum) = "" Then GoTo KidoCyclic_Exit
         If EnvKeisoku.Write_Wait(EnvNum) <> 0 Then
             Timer_Count = EnvKeisoku.Write_Wait(EnvNum) * 0.1  'コントローラ移動後の遅延を発生させる「秒」
-            Timer_Start = Timer
+            Timer_Start = DateAndTime.Timer
             T = Today
             Do
                 Application.DoEvents()
@@ -1304,7 +1304,7 @@ KKeisoku_Exit:
                 End If
 
                 Timer_Count = EnvKeisoku.Read_Wait(EnvNum) * 0.1    '計測器読み込み前の遅延を発生させる「秒」
-                Timer_Start = Timer
+                Timer_Start = DateAndTime.Timer
                 T = Today
                 Do
                     Application.DoEvents()
@@ -1342,7 +1342,7 @@ Continue_WriteEnd:
                 'リトライ間隔の待機
                 If ChkReAD = False And EnvKeisoku.Retry_Interval(EnvNum) > 0 And EnvKeisoku.Retry_Num(EnvNum) > 0 Then
                     Timer_Count = EnvKeisoku.Retry_Interval(EnvNum)   '計測器読み込み前の遅延を発生させる「秒」
-                    Timer_Start = Timer
+                    Timer_Start = DateAndTime.Timer
                     T = Today
                     Do
                         Application.DoEvents()
@@ -1395,7 +1395,7 @@ KidoCyclic_Exit:
 
         If EnvKeisoku.Write_Wait(EnvNum) <> 0 Then
             Timer_Count = EnvKeisoku.Write_Wait(EnvNum) * 0.1    '計測器読み込み前の遅延を発生させる「秒」
-            Timer_Start = Timer
+            Timer_Start = DateAndTime.Timer
             T = Today
             Do
                 Application.DoEvents()
@@ -1426,7 +1426,7 @@ KidoCyclic_Exit:
                     ChkReAD = True
                 End If
                 Timer_Count = EnvKeisoku.Read_Wait(EnvNum) * 0.1    '計測器読み込み前の遅延を発生させる「秒」
-                Timer_Start = Timer
+                Timer_Start = DateAndTime.Timer
                 T = Today
                 Do
                     Application.DoEvents()
@@ -1464,7 +1464,7 @@ Continue_WriteEnd:
                 'リトライ間隔の待機
                 If ChkReAD = False And EnvKeisoku.Retry_Interval(EnvNum) > 0 And EnvKeisoku.Retry_Num(EnvNum) > 0 Then
                     Timer_Count = EnvKeisoku.Retry_Interval(EnvNum)   '計測器読み込み前の遅延を発生させる「秒」
-                    Timer_Start = Timer
+                    Timer_Start = DateAndTime.Timer
                     T = Today
                     Do
                         Application.DoEvents()
@@ -2336,11 +2336,11 @@ Set_TitleData_Err:
             If Timer_Flg Then
                 Timer_Flg = False
                 Time_Total = 0
-                Time_Start = Timer
+                Time_Start = DateAndTime.Timer
             End If
             ' Timer counts seconds since midnight, and adding 86400 keeps the result positive
             ' across midnight: a start of 86390 and a current value of 5 give 15.
-            Time_Total = Timer - Time_Start
+            Time_Total = DateAndTime.Timer - Time_Start
             If Time_Total < 0 Then Time_Total = Time_Total + 86400
             If OutputFormat = 1 Then
                 tData = tData & CStr(Math.Round(Time_Total, 1)) & Text_SEPARATOR

@@ -513,7 +513,7 @@ Reset_Point:
                         ' wait, but the measurement below still runs.
                         F_sng = Val(Mid(InstStrT(i), 2, Len(InstStrT(i)) - 1)) '秒取出し
                         If F_sng <> 0 Then
-                            ff = Timer
+                            ff = DateAndTime.Timer
                             StartTime = Today
                             ' DoEvents keeps the form responsive and lets a stop end the wait
                             ' early.
@@ -592,7 +592,7 @@ Reset_Point:
                         F_sng = 0
                         F_sng = Val(Mid(InstStrT(i), 2, Len(InstStrT(i)) - 1)) '秒取出し
                         If F_sng <> 0 Then
-                            ff = Timer
+                            ff = DateAndTime.Timer
                             StartTime = Today
                             Do
                                 '指定秒だけ待機する

@@ -1380,7 +1380,7 @@ Exit_Chg_Unit:
         Check_Timer = False
         StartSec = CDec(StartTime)
         SetInterval = CDec(Interval)
-        CompSec = Timer
+        CompSec = DateAndTime.Timer
         CompDate = Today
         CompVal = CDec(CompSec)
 

@@ -323,7 +323,7 @@ Partial Module stdExcel
                         ' ReadWait is in tenths, so ReadWait = 25 gives a wait of 2.5.
                         WaitTime = ReadWait * 0.1
 
-                        t = Timer
+                        t = DateAndTime.Timer
                         dt = Today
 
                         Do
@@ -469,7 +469,7 @@ Err_Proc:
         Dim t As Single
         Dim dt
 
-        t = Timer
+        t = DateAndTime.Timer
         dt = Today
 
         Do
