@@ -8,6 +8,7 @@ Partial Friend Class AxisCtlClass
     Private Const m_def_AxisNo As Short = 1
     Private Const m_def_CurrentPosition As Short = 0
     Private Const m_def_GrpNo As Short = 1
+    Private Const MARK_FC911 As Short = DEV_FC911
 
     Private m_DevListNo As Short
     Dim m_AxisNo As Short

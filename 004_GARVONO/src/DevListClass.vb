@@ -22,6 +22,13 @@ Friend Class DevListClass
 	''' </summary>
 	Private Device_List(32) As Dev_List
 	
+	' Kinds whose environment slot Del_DevList frees, and the model whose defaults a freed
+	' controller slot gets (the same as EnvControllerClass gives every free slot).
+	Private Const VCI As Short = DEV_Controller
+	Private Const LCR As Short = DEV_Keisoku
+	Private Const VTF As Short = DEV_Seigyo
+	Private Const ENV_VCI As Short = DEV_SHOT304GS
+	
     Public Sub Class_Initialize_Renamed()
 
         Dim Dev_num As Short
@@ -111,6 +118,31 @@ Friend Class DevListClass
 		End Get
 		Set(ByVal Value As String)
 			Device_List(Num).d_Dev_Alias = Value
+		End Set
+	End Property
+	''' <summary>
+	''' Dev_Exist, Dev_Cnt, Dev_Flg and Dev_RegFlag are the Enable flag under the names the callers
+	''' use: set when a device is registered in slot Num, cleared by Init_Data and moved by
+	''' Del_DevList.
+	''' </summary>
+	Public ReadOnly Property Dev_Exist(ByVal Num As Short) As Boolean
+		Get
+			Dev_Exist = Enable(Num)
+		End Get
+	End Property
+	Public ReadOnly Property Dev_Cnt(ByVal Num As Short) As Boolean
+		Get
+			Dev_Cnt = Enable(Num)
+		End Get
+	End Property
+	Public WriteOnly Property Dev_Flg(ByVal Num As Short) As Boolean
+		Set(ByVal Value As Boolean)
+			Enable(Num) = Value
+		End Set
+	End Property
+	Public WriteOnly Property Dev_RegFlag(ByVal Num As Short) As Boolean
+		Set(ByVal Value As Boolean)
+			Enable(Num) = Value
 		End Set
 	End Property
     Public Property Dev_USBType(ByVal Num As Short) As Short

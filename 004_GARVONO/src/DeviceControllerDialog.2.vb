@@ -62,6 +62,31 @@ Partial Friend Class DeviceControllerDialog
         End Set
     End Property
 
+    ''' <summary>
+    ''' IsUsed, LsUse and StageIsUsing are the per-axis use flag Connect under the names the grid
+    ''' routines use.
+    ''' </summary>
+    Public Property IsUsed(ByVal Axis As Short) As Boolean
+        Get
+            IsUsed = Connect(Axis)
+        End Get
+        Set(ByVal Value As Boolean)
+            Connect(Axis) = Value
+        End Set
+    End Property
+
+    Public ReadOnly Property LsUse(ByVal Axis As Short) As Boolean
+        Get
+            LsUse = Connect(Axis)
+        End Get
+    End Property
+
+    Public ReadOnly Property StageIsUsing(ByVal Axis As Short) As Boolean
+        Get
+            StageIsUsing = Connect(Axis)
+        End Get
+    End Property
+
     Public Property AxisName(ByVal Axis As Short) As String
         Get
             AxisName = d_AxisName(Axis)

@@ -26,7 +26,7 @@ Partial Friend Class DeviceControllerDialog
 				' whichever language filled the grid.
 				OneFlag = (.Item(I, 1).Value = "使用する") Or (.Item(I, 1).Value = My.Resources.str564) 
 				' This per-axis use flag is what CheckGraphicAxis tests.
-				Me.Item(AxNum) = OneFlag
+				Me.IsUsed(AxNum) = OneFlag
 
 				AxisName(AxNum) = CStr(.Item(I, 2).Value)
 
@@ -127,7 +127,7 @@ Partial Friend Class DeviceControllerDialog
 				AxNum = I - 1
 
                 OneFlag = (.Item(I, 1).Value = "使用する") Or (.Item(I, 1).Value = My.Resources.str564)
-                Me.Item(AxNum) = OneFlag
+                Me.IsUsed(AxNum) = OneFlag
 
 				AxisName(AxNum) = CStr(.Item(I, 2).Value)
 				Speed1(AxNum) = CStr(.Item(I, 3).Value)
@@ -176,7 +176,7 @@ Partial Friend Class DeviceControllerDialog
 				AxNum = I - 1
 
                 OneFlag = (.Item(I, 1).Value = "使用する") Or (.Item(I, 1).Value = My.Resources.str564)
-                Me.Item(AxNum) = OneFlag
+                Me.IsUsed(AxNum) = OneFlag
 
 				AxisName(AxNum) = CStr(.Item(I, 2).Value)
 
@@ -305,7 +305,7 @@ L100:
         For I = 0 To 2
             wNo = GraphicAxisCtl.Axis(EnvNum, I)
             If wNo <> 0 Then
-                If Me.Item(wNo) = False Then
+                If Me.IsUsed(wNo) = False Then
                     OK = False
                     Exit For
                 End If

@@ -30,9 +30,8 @@ Partial Friend Class DeviceControllerDialog
         d_Answer = False
 		
 		' SetGridType must run first, because ReadyFGrid here and both dispatches in
-		' OKButton_Click branch on d_GridType. For SHOT-102 it reads AnsMode, so the grid type is
-		' fixed for the life of the dialog. Changing the answer-mode combo afterwards does not
-		' switch grids.
+		' OKButton_Click branch on d_GridType. For SHOT-102 it reads AnsMode, and
+		' CmbAnsMode_SelectedIndexChanged runs it again when the answer-mode combo changes.
 		SetGridType()
 		
 		'フォームのタイトルを設定する
@@ -447,6 +446,21 @@ Partial Friend Class DeviceControllerDialog
 				CmbAnsMode.Enabled = False
 				FrameAnsMode.Enabled = False
 		End Select
+	End Sub
+	
+	''' <summary>
+	''' SHOT-102 only: Mark-102 (index 0) and MINI-5P (index 1) set AnsMode and with it the grid
+	''' type, 3 or 6, so the grid is built again for the new choice. The selection ReadyCmbAnsMode
+	''' makes at load equals d_NowCmbAnsMode and changes nothing.
+	''' </summary>
+	Private Sub CmbAnsMode_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+		If MarkType <> sigma_lib.MARK.SHOT_102 Then Exit Sub
+		If CmbAnsMode.SelectedIndex = d_NowCmbAnsMode Then Exit Sub
+		d_NowCmbAnsMode = CmbAnsMode.SelectedIndex
+		AnsMode = (d_NowCmbAnsMode = 0)
+		SetGridType()
+		ReadyFGrid()
+		DispFGrid()
 	End Sub
 	
 	Private Sub ReadyCmbTriggerIO()

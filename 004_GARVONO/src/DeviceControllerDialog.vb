@@ -207,6 +207,41 @@ Partial Friend Class DeviceControllerDialog
     Const GRID_RMC As Short = 11
     Const GRID_FC As Short = 12
 
+    ''' <summary>
+    ''' Grid types by layout, as CheckInputErr selects them; CSG_LA is the CSG layout of SHOT-102 in
+    ''' MINI-5P mode.
+    ''' </summary>
+    Private Enum eSEL As Short
+        MINI = GRID_MINI
+        CSG = GRID_CSG
+        SG102 = GRID_102
+        SG200 = GRID_2XX
+        MS = GRID_MS
+        CSG_LA = GRID_5P
+        OMEC = GRID_OMEC
+        ECCSG = GRID_ECC
+        FC = GRID_FC
+    End Enum
+
+    ''' <summary>
+    ''' Bio models by MarkType, paired 2-axis/4-axis in the order CheckInputBio pairs them (62/66,
+    ''' 63/67, 64/68, 65/69).
+    ''' </summary>
+    Private Enum eMACHINE As Short
+        SGBIO = DEV_BS302GS_001
+        SGBIO4 = DEV_BS304GS_001
+        SGBIO_XY = DEV_BS302GS_002
+        SGBIO_XY4 = DEV_BS304GS_002
+        SGBIO_FC4 = DEV_BS302GS_005
+        SGBIO4_FC4 = DEV_BS304GS_005
+        SGBIO_FC = DEV_BS302GS_010
+        SGBIO4_FC = DEV_BS304GS_010
+    End Enum
+
+    ' OLE colour values, as RedAtNotUse passes them to ColorTranslator.FromOle.
+    Const vbRed As Integer = &HFF
+    Const vbBlack As Integer = &H0
+
     Dim d_AxisName(AXIS_MAX) As String
 
     Dim d_MinSpeed(AXIS_MAX) As Integer

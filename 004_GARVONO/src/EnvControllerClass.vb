@@ -8,6 +8,7 @@ Friend Class EnvControllerClass
     Private Structure Controller_Env
         Dim d_Enable As Boolean
         Dim d_ControllerType As Short
+        Dim d_ControllerName As String
         Dim d_AxisNum As Short
         <VBFixedArray(8)> Dim d_Connect() As Boolean
         <VBFixedArray(8)> Dim d_AxisName() As String
@@ -147,6 +148,25 @@ Friend Class EnvControllerClass
         Set(ByVal Value As Boolean)
             If Num >= 1 And Num <= 32 Then
                 Controller_Data(Num).d_Enable = Value
+            End If
+        End Set
+    End Property
+    ''' <summary>
+    ''' The in-use flag (Enable) under the name the older settings reader sets.
+    ''' </summary>
+    Public WriteOnly Property Env_RegFlg(ByVal Num As Short) As Boolean
+        Set(ByVal Value As Boolean)
+            Enable(Num) = Value
+        End Set
+    End Property
+
+    Public Property ControllerName(ByVal Num As Short) As String
+        Get
+            ControllerName = Controller_Data(Num).d_ControllerName
+        End Get
+        Set(ByVal Value As String)
+            If Num >= 1 And Num <= 32 Then
+                Controller_Data(Num).d_ControllerName = Value
             End If
         End Set
     End Property

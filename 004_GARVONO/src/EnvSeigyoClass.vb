@@ -44,6 +44,14 @@ Friend Class EnvSeigyoClass
             If Num >= 1 And Num <= 32 Then Seigyo_Data(Num).d_Enable = Value
         End Set
     End Property
+    ''' <summary>
+    ''' The in-use flag (Enable) under the name the older settings reader sets.
+    ''' </summary>
+    Public WriteOnly Property Env_RegFlg(ByVal Num As Short) As Boolean
+        Set(ByVal Value As Boolean)
+            Enable(Num) = Value
+        End Set
+    End Property
     Public Property Wrt_Str(ByVal Num As Short) As String
         Get
             Wrt_Str = Seigyo_Data(Num).d_Wrt_Str

@@ -47,6 +47,14 @@ Friend Class GraphicAxisCtlClass
             End If
         End Set
     End Property
+    ''' <summary>
+    ''' The in-use flag (Enable) under the name the older settings reader sets.
+    ''' </summary>
+    Public WriteOnly Property Env_RegFlg(ByVal Num As Short) As Boolean
+        Set(ByVal Value As Boolean)
+            Enable(Num) = Value
+        End Set
+    End Property
 
     Public Property AxisCtlType(ByVal Num As Short) As Boolean
         Get

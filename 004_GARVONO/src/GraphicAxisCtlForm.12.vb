@@ -44,7 +44,7 @@ Partial Friend Class GraphicAxisCtlForm
             Call ConvZahyoToPctZahyo(1, StdGraphicModule.CurY, PctY)
         Else
             PntY = ConvCursorToZahyo(1, CInt(eventArgs.Y))
-            PctY = ConvCursorToPctZahyo(0, CInt(eventArgs.Y))
+            PctY = ConvCursorToPctZahyo(1, CInt(eventArgs.Y))
             If StdModule.GraphicAxisCtl.Snap(CtlNum) = True Then
                 res = GetNearVal(PntY, StdModule.GraphicAxisCtl.GridInterval(CtlNum))
                 PntY = res

@@ -51,8 +51,8 @@ Friend Class HIT_SHOT
     End Enum
 
     ''' <summary>
-    ''' These values are out of order and leave gaps. InsideInformation also accepts the raw values
-    ''' 12 and 15, which have no member here.
+    ''' These values are out of order and leave gaps. 12 ("?:-") and 15 ("?:L") are the raw values
+    ''' InsideInformation here accepts; HIT8 names them iSubVersion and iLogicalPosition.
     ''' </summary>
     Enum xInsideInformation As Integer
         iVersion = 1
@@ -62,6 +62,8 @@ Friend Class HIT_SHOT
         iOrgSpeed = 10
         iName = 11
         iMode = 14
+        iSubVersion = 12
+        iLogicalPosition = 15
     End Enum
 
     ''' <summary>
@@ -306,8 +308,6 @@ Friend Class HIT_SHOT
         Select Case Func
             Case xInsideInformation.iVersion
                 Return "?:V"
-            ' There is no enum member for 12, so callers must convert the number to
-            ' xInsideInformation.
             Case 12
                 Return "?:-"
             Case xInsideInformation.iPulse

@@ -86,6 +86,47 @@ Partial Friend Class MainForm
     ''' </summary>
     Const HELP_SETINDEX As Integer = &H5
     Const HELP_SETWINPOS As Integer = &H203
+    ''' <summary>
+    ''' Kind, model and interface codes as DeviceList holds them in Dev_kind, Dev_Mark and Dev_IF.
+    ''' The model names here are found before the driver classes of the same spelling.
+    ''' </summary>
+    Private Const SG As Short = DEV_Controller
+    Private Const PAT As Short = DEV_PAT001
+    Private Const MARK102 As Short = DEV_MARK102
+    Private Const MARK100 As Short = DEV_MINI5P
+    Private Const CSG600R_TYPE_NO As Short = DEV_CSG602R
+    Private Const MARK202 As Short = DEV_SHOT702
+    Private Const SHOT302GS As Short = DEV_SHOT302GS
+    Private Const SHOT304GS As Short = DEV_SHOT304GS
+    Private Const GIP101 As Short = DEV_GIP101
+    Private Const OMEC2 As Short = DEV_OMEC2BG
+    Private Const OMEC4 As Short = DEV_OMEC4BG
+    Private Const FINE501 As Short = DEV_FINE01
+    Private Const FINE503 As Short = DEV_FINE503
+    Private Const PKAID02_TYPE_NO As Short = DEV_PKAID02
+    Private Const HIT8 As Short = DEV_HIT
+    Private Const PGC04 As Short = DEV_PGC04
+    Private Const HSC103 As Short = DEV_HSC103
+    Private Const ECC As Short = DEV_ECC100
+    Private Const STG_ECC100 As Short = DEV_ECC100
+    Private Const RMC102 As Short = DEV_RMC102
+    Private Const FC911_Type_No As Short = DEV_FC911
+    Private Const RS232C As Short = IF_RS232C
+    Private Const GPIB As Short = IF_GPIB
+    Private Const USB As Short = IF_USB
+    Private Const LAN As Short = IF_LAN
+    Private Const PORT_RS232 As Short = IF_RS232C
+    Private Const PORT_GPIB As Short = IF_GPIB
+    Private Const PORT_USB As Short = IF_USB
+    Private Const PORT_LAN As Short = IF_LAN
+    Private Const MAX_DEVICE As Short = DEV_MAX
+    Private Const C_MAXAXIS As Short = AXIS_MAX
+    Private Const JAPANESE As Boolean = True
+    Private Const MAX_INSTSHEET As Short = MAX_INST_SHEET
+    Private Const MAX_INSTTABLE As Short = MAX_SEL
+    Private Const PHS_TX As Short = IO_WRITE
+    Private Const PHS_RX As Short = IO_READ
+    Private Const PHS_BOTH As Short = IO_WRITEREAD
     Private HeadX As ColumnHeader
     Private ListX As ListViewItem
     Private ImgX As Image
@@ -143,6 +184,8 @@ Partial Friend Class MainForm
     Private Const FORMAT_US_COL As String = "COLUMN"
     Private Const FORMAT_US_ROW As String = "ROW"
     Private Const FORMAT_US_RANGE As String = "RANGE"
+    ' Format code 4, as the sheet grid's combo stores a cell-type sheet in Format_Renamed.
+    Private Const FORMAT_CELL As Short = 4
     ''' <summary>
     ''' The grid reuses one editing control for every combo-box cell, so this reference follows
     ''' whichever cell is being edited. A handler added to it each time editing starts must be

@@ -15,6 +15,15 @@ Friend Class Mark204
         Mark204AMMS = 11
     End Enum
 
+    ''' <summary>
+    ''' Axis numbers as the builders write them; Wa (0) is all axes.
+    ''' </summary>
+    Enum AxisType
+        Wa = 0
+        A1 = 1
+        A4 = 4
+    End Enum
+
     Private Sub Class_Initialize_Renamed()
         ' New instances start as Mark204SP until MarkType is set.
         MarkKind = Mark204Type.Mark204SP

@@ -25,6 +25,10 @@ Friend Class PGC04_SHOT
         iOrgSpeed = 10
         iName = 11
         iMode = 14
+        iUnitPulse = 12
+        iDistance = 12
+        iUserCommand = 15
+        iLoader = 15
     End Enum
     Public Enum FcmdFunction
         Program = 1
@@ -263,8 +267,8 @@ Friend Class PGC04_SHOT
         Select Case Func
             Case xInsideInformation.iVersion
                 InsideInformation = "?:V"
-            ' 12 and 15 are raw numbers with no matching member in xInsideInformation. Callers
-            ' must pass them cast to the enum.
+            ' 12 ("?:-") is iUnitPulse/iDistance and 15 ("?:L") is iUserCommand/iLoader, the
+            ' names PGC04 and HSC103 use.
             Case 12
                 InsideInformation = "?:-"
             Case xInsideInformation.iPulse

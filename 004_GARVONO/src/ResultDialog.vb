@@ -12,6 +12,9 @@ Friend Class ResultDialog
     Dim WkGridHeight As Integer
     Dim CmdOutputRefCount As Short
 
+    ' Output table entries 1 to MAX_TBL are the grid rows; entry 0 is the default output.
+    Const OUTPUT_MAX As Short = MAX_TBL
+
     Private Sub Set_Fontvalue()
 
         Dim tmp As Byte

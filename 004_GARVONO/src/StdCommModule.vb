@@ -20,6 +20,33 @@ Friend Module StdCommModule
 
     Public Const IF_LAN As Short = 4
 
+    Public Enum enDEVIF As Short
+        RS232C = IF_RS232C
+        GP_IB = IF_GPIB
+        USB = IF_USB
+        LAN_IP = IF_LAN
+    End Enum
+
+    Public Enum E_IFTYPE As Short
+        RS232C = IF_RS232C
+        GPIB = IF_GPIB
+        USB = IF_USB
+        LAN = IF_LAN
+    End Enum
+
+    Public Enum DevKind As Short
+        RS232C_CONTROL = IF_RS232C
+        GPIB_CONTROL = IF_GPIB
+        USB_CONTROL = IF_USB
+        LAN_CONTROL = IF_LAN
+    End Enum
+
+    Public Enum egDevIF As Short
+        Dev_COM = IF_RS232C
+        Dev_GP = IF_GPIB
+        Dev_USB = IF_USB
+    End Enum
+
     Public Const IF_EXTDEV As Short = 5
 
     Public Const EXTDEV_PORT As String = "External"
@@ -132,3 +159,12 @@ Friend Module StdCommModule
     End Function
 
 End Module
+
+Namespace PublicDeviceInterface
+    Public Enum DeviceInterface As Short
+        IFRS232C = IF_RS232C
+        IFGPIB = IF_GPIB
+        IFUSB = IF_USB
+        IFLAN = IF_LAN
+    End Enum
+End Namespace

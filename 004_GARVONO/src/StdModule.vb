@@ -59,9 +59,34 @@ Module StdModule
     Public Const DEV_KIDO As Short = 4
     Public Const DEV_ExtDev As Short = 5
 
+    Public Enum enDEVKind As Short
+        AXIS_controller = DEV_Controller
+        Keisoku = DEV_Keisoku
+        Seigyo = DEV_Seigyo
+    End Enum
+
+    Public Enum EnumDeviceType As Short
+        AXIS = DEV_Controller
+        MEASURE = DEV_Keisoku
+        EXTDEV = DEV_Seigyo
+        HIOKI = DEV_KIDO
+        EXTERNALDEV = DEV_ExtDev
+    End Enum
+
+    Public Enum egDevType As Short
+        Dev_Motor = DEV_Controller
+        Dev_VI = DEV_Keisoku
+        Dev_DIO = DEV_Seigyo
+    End Enum
+
     '【 Structure Dev_List Dev_Kido 】
     Public Const DEV_KIDO_NORMAL As Short = 1  '//  従来ドライバー
     Public Const DEV_KIDO_SR3 As Short = 2     '//  シリアル変換器利用
+
+    Public Enum EnumMeasMark As Short
+        DMM_MARK = DEV_KIDO_NORMAL
+        KID_MARK = DEV_KIDO_SR3
+    End Enum
 
     Public Const DEV_Comm_NO As Short = 0     '//  非通信
     Public Const DEV_Comm_OK As Short = 1     '//  通信可
@@ -79,6 +104,15 @@ Module StdModule
     Public Const OUT_FILE_NONE As Short = 0
     Public Const OUT_FILE_TEXT As Short = 1
     Public Const OUT_FILE_EXCEL As Short = 2
+
+    ''' <summary>
+    ''' OutputFormat codes, in the order of the output option buttons 0 to 2.
+    ''' </summary>
+    Public Enum FileFormat As Short
+        TAB_Csv = OUT_FILE_NONE
+        Excel_Csv = OUT_FILE_TEXT
+        Excel_Book = OUT_FILE_EXCEL
+    End Enum
 
     Public Const MAX_EXCEL_CLM As Short = 256
     Public Const TX_SEPARATOR As String = ","
@@ -241,6 +275,60 @@ Module StdModule
     Public Const DEV_ECC100 As Short = 76
     Public Const DEV_RMC102 As Short = 77
     Public Const DEV_FC911 As Short = 78
+
+    Public Enum enCTRLMark As Short
+        Hit = DEV_HIT
+        PGC04 = DEV_PGC04
+        Q55 = DEV_HSC103
+    End Enum
+
+    Public Enum EnumCtlType As Short
+        ctlGSC01 = DEV_PAT001
+        ' The eight-axis grouped move of DoMeas, like MeasureModule's, is for HIT-M.
+        ctlGSC02 = DEV_HIT
+        ctlGIP101 = DEV_GIP101
+        ctlRM102 = DEV_RMC102
+    End Enum
+
+    ''' <summary>
+    ''' Controller types that CheckPitchBai tests. ControllerType holds the model codes above (1 to
+    ''' 78), none of which is one of these, so they lie above that range.
+    ''' </summary>
+    Public Enum enCTYPE As Short
+        OSAKI = 101
+        OSAKIPlus = 102
+        MonitorJr = 103
+        SIGMA2 = 104
+        SIGMA2A = 105
+        SIGMA2B = 106
+        SIGMA2DL = 107
+        VIRTUAL = 108
+        SGCNT = 109
+        SIGMA3 = 110
+        SIGMA3A = 111
+        SIGMA3B = 112
+        SIGMA3C = 113
+        [GLOBAL] = 114
+        CoboControlA = 115
+        CoboControl = 116
+        CoboControl_SGA200 = 117
+    End Enum
+    Public Const SG3_Type As Short = 118
+
+    Public Const CON12_CTLNO As Short = DEV_MARK503
+    Public Const CON13_CTLNO As Short = DEV_MARK501
+    Public Const CON14_CTLNO As Short = DEV_MARK502
+    Public Const CON31_CTLNO As Short = DEV_FINE501
+    Public Const CON32_CTLNO As Short = DEV_FINE502
+    Public Const CON33_CTLNO As Short = DEV_FINE503
+    Public Const CON34_CTLNO As Short = DEV_FINE01
+    Public Const CON50_CTLNO As Short = DEV_OMEC2BF
+    Public Const CON51_CTLNO As Short = DEV_OMEC2BG
+    Public Const CON52_CTLNO As Short = DEV_OMEC4BF
+    Public Const CON53_CTLNO As Short = DEV_OMEC4BG
+    Public Const CON70_CTLNO As Short = DEV_PKAID02
+    Public Const CON76_CTLNO As Short = DEV_ECC100
+    Public Const CON78_CTLNO As Short = DEV_FC911
 
     ''' <summary>
     ''' Values repeat between the two groups (PAT001 and CSG522R are both 0), so a ComboDev value
@@ -1764,3 +1852,64 @@ inGetStatus_Exit:
 
 
 End Module
+
+Namespace sigma_lib
+    ''' <summary>
+    ''' Controller models by their model code (Dev_Mark, ControllerType, MarkType).
+    ''' </summary>
+    Public Enum MARK As Short
+        CSG_522R = DEV_CSG522R
+        CSG_532R_602R = DEV_CSG532R
+        GSC_02 = DEV_CSG602R
+        MINI_5D = DEV_MINI5D
+        SHOT_102 = DEV_MARK102
+        Mark_202 = DEV_MARK202
+        Mark_202AM = DEV_MARK202AM
+        Mark_204 = DEV_MARK204
+        Mark_204AM = DEV_MARK204AM
+        Mark_204MS = DEV_MARK204MS
+        Mark_204AMMS = DEV_MARK204AMMS
+        Mark_503 = DEV_MARK503
+        MARK_501 = DEV_MARK501
+        MARK_502 = DEV_MARK502
+        GSC_01 = DEV_PAT001
+        FINE_501 = DEV_FINE501
+        FINE_502 = DEV_FINE502
+        FINE_503 = DEV_FINE503
+        FINE_01Gamma = DEV_FINE01
+        OMEC_2BF = DEV_OMEC2BF
+        OMEC_2BG = DEV_OMEC2BG
+        OMEC_4BF = DEV_OMEC4BF
+        OMEC_4BG = DEV_OMEC4BG
+        SHOT_302GS = DEV_SHOT302GS
+        SHOT_304GS = DEV_SHOT304GS
+        BS_302GS_001 = DEV_BS302GS_001
+        BS_302GS_002 = DEV_BS302GS_002
+        BS_302GS_005 = DEV_BS302GS_005
+        BS_302GS_010 = DEV_BS302GS_010
+        BS_304GS_001 = DEV_BS304GS_001
+        BS_304GS_002 = DEV_BS304GS_002
+        BS_304GS_005 = DEV_BS304GS_005
+        BS_304GS_010 = DEV_BS304GS_010
+        PKA_ID_02 = DEV_PKAID02
+        SHOT_702 = DEV_SHOT702
+        GIP_101 = DEV_GIP101
+        GIP_101B = DEV_GIP101
+        HIT_M = DEV_HIT
+        PGC_04 = DEV_PGC04
+        PGC_04U = DEV_PGC04
+        HSC_103 = DEV_HSC103
+        ECC100 = DEV_ECC100
+        RMC_102 = DEV_RMC102
+        FC_SERIES = DEV_FC911
+    End Enum
+End Namespace
+
+Namespace PublicDeviceKind
+    Public Enum DeviceKind As Short
+        Controller = DEV_Controller
+        Keisoku = DEV_Keisoku
+        Seigyo = DEV_Seigyo
+        ExtDevice = DEV_ExtDev
+    End Enum
+End Namespace

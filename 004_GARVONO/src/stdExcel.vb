@@ -15,6 +15,11 @@ Partial Module stdExcel
     Public AreaStr As String
     Dim IO_ChrMode As Boolean
 
+    Const g_VBTrue As Boolean = True
+    Const g_VBFalse As Boolean = False
+    Const g_STRUE As Short = -1
+    Const g_SFALSE As Short = 0
+
 
     '-----------------------------------------------------------------------
     ' function: Exl_ObjectCheck() As Boolean
