@@ -1,0 +1,73 @@
+Imports GARVONO
+
+''' <summary>
+''' Where the jobs' tests begin: behind the licence check. The stand-ins refuse, so the program
+''' itself never gets past MainForm_Load's check here; this does what MainForm_Load does after
+''' it (MainForm.3.vb, from the title on), on the program's default MainForm, without showing it.
+''' </summary>
+Friend Module Behind
+
+    ''' <summary>The program's default MainForm, set up as after the check.</summary>
+    Public Function Start(Optional ByVal japanese As Boolean = False) As MainForm
+        Dim f As MainForm = Nothing
+        Ui.Run(Sub()
+                   Dim old = GARVONO.My.MyProject.Forms.MainForm
+                   If old IsNot Nothing AndAlso Not old.IsDisposed Then old.Dispose()
+                   GARVONO.My.MyProject.Forms.MainForm = Nothing
+                   f = GARVONO.My.MyProject.Forms.MainForm
+                   StdModule.Language = japanese
+                   If Not japanese Then Ui.CallPrivate(f, "Set_Language")
+                   SetUp(f)
+               End Sub)
+        Return f
+    End Function
+
+    Private Sub SetUp(ByVal f As MainForm)
+        Ui.SetPrivate(f, "_tabPageManager", New TabPageManager(f.SSTab1))
+        f.SSTab1.SelectedIndex = 0
+        f.ComboFuncMain.SelectedIndex = 0
+        MainForm_hWnd = f.Handle.ToInt32
+        For Each head In {"Name", "Alias", "Interface", "Port", "State"}
+            f.ListView1.Columns.Add(head, 100)
+        Next
+        For Each head In {"Name", "Interface", "Port", "Position", "Interval"}
+            f.ListViewUse.Columns.Add(head, 100)
+        Next
+        Init_Data()
+        Init_Comm_Data()
+        KeisokuType = 2
+        f.ComboFuncMain.SelectedIndex = 0
+        Ui.CallPrivate(f, "Init_Info")
+        f.TextFile.Text = OutputFile
+        Ui.SetPrivate(f, "Sv_ExePosition", CShort(2))
+        Ui.CallPrivate(f, "Load_ProcData")
+        Mes_MarkLink = False
+        If Mes_Mode <> 1 And Mes_Mode <> 2 Then Mes_Mode = 1
+        f.ComboFunc.SelectedIndex = If(Mes_Mode = 2, 2, 0)
+        If Mes_Cnt < 1 Then Mes_Cnt = 1
+        Ui.CallPrivate(f, "Set_MesCnt")
+        Ui.CallPrivate(f, "Stop_Operation", True, True)
+        f.StopMes.Enabled = False
+        InitPlan()
+        Excel_Close = False
+        Excel_CloseMsg = True
+        Text_SEPARATOR = ","
+        Text_SpaceNum = 15
+        ExcelDisplayMode = 0
+        Time_Write = False
+        Return_Org = True
+        Auto_Test = False
+        BeepSound = False
+        SettingTblFile = IO.Path.Combine(GARVONO.My.MyProject.Application.Info.DirectoryPath, "GARVONO.sgt")
+        ReadSettingTbl()
+        f.Init_ExcelTab()
+        SetDefault()
+        EMSFile = "GARVONO.sga"
+        EMSCurPath = IO.Path.Combine(GARVONO.My.MyProject.Application.Info.DirectoryPath, EMSFile)
+        SGDFile = "*.sgv"
+        SGDCurPath = IO.Path.Combine(GARVONO.My.MyProject.Application.Info.DirectoryPath, SGDFile)
+        TerminalEndFlg = True
+        HighSpeedFlg = False
+        ExtDevState = True
+    End Sub
+End Module
