@@ -1,4 +1,4 @@
-' Part of the stand-ins for the NI-488.2 GPIB library (NI4882.vb) and the sigma koki USB driver
+' Part of the stand-ins for the NI-488.2 GPIB library (NI4882.vb) and the stage controllers' USB driver
 ' libraries (SigmaUsb.vb): the line both use to move an instrument's strings to and from a peer
 ' on this machine (127.0.0.1), at the TCP port that an environment variable names.
 

@@ -1,4 +1,4 @@
-' Stand-in for the sigma koki USB driver libraries sigma_usb_shot_1221 (SHOT-series controllers)
+' Stand-in for the stage controllers' USB driver libraries sigma_usb_shot_1221 (SHOT-series controllers)
 ' and sigma_usb_hit_1221 (HIT-series controllers), whose USBClass GARVONO drives a stage
 ' controller on USB through. It is a stand-in: there is no USB controller here. The controller with
 ' ID n is found when the environment variable GARVONO_USB_n holds a TCP port: its command strings
