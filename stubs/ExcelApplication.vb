@@ -146,6 +146,16 @@ Namespace ExcelAutomation
             Return Book
         End Function
 
+        Friend Sub Minimized(ByVal Book As Workbook)
+            If Active IsNot Book Then Return
+            For i = Books.Count - 1 To 0 Step -1
+                If Books(i) IsNot Book AndAlso Books(i).WindowState <> -4140 Then
+                    Active = Books(i)
+                    Return
+                End If
+            Next
+        End Sub
+
         Friend Sub Closed(ByVal Book As Workbook)
             Books.Remove(Book)
             If Active Is Book Then Active = If(Books.Count = 0, Nothing, Books(Books.Count - 1))
@@ -190,6 +200,8 @@ Namespace ExcelAutomation
             End Get
             Set(ByVal value As Integer)
                 Book.WindowState = value
+                ' As in Excel, minimizing the active window activates the next one not minimized.
+                If value = -4140 Then Book.Books.Minimized(Book)
             End Set
         End Property
 

@@ -8,7 +8,7 @@ Namespace ExcelAutomation
 
     Public Class Workbook
 
-        Private ReadOnly Books As Workbooks
+        Friend ReadOnly Books As Workbooks
         Private ReadOnly Styles As New Dictionary(Of String, Short)
         Private ReadOnly FilePath As String
         Friend ReadOnly Book As IWorkbook

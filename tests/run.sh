@@ -9,4 +9,4 @@ mkdir -p "$shim_dir"
 [ -f "$shim_dir/ptyshim.so" ] || gcc -shared -fPIC -o "$shim_dir/ptyshim.so" ../shared/serial/ptyshim.c -ldl
 export LD_PRELOAD="$shim_dir/ptyshim.so"
 export MONO_IOMAP=all
-exec xvfb-run -a -s "-screen 0 1280x1024x24" dotnet test tests/GARVONO.Tests.vbproj "$@"
+exec xvfb-run -a -s "-screen 0 1280x1024x24 -noreset" dotnet test tests/GARVONO.Tests.vbproj "$@"

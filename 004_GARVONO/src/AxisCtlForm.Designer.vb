@@ -9,6 +9,7 @@ Partial Class AxisCtlForm
 		AxisControll = New AxisCtlClass(7) {}
 		'This call is required by the Windows Form Designer.
 		InitializeComponent()
+		TextCurrentPos = New System.Windows.Forms.TextBox() {_TextCurrentPos_0, _TextCurrentPos_1, _TextCurrentPos_2, _TextCurrentPos_3, _TextCurrentPos_4, _TextCurrentPos_5, _TextCurrentPos_6, _TextCurrentPos_7}
 		
 	End Sub
 	'Form overrides dispose to clean up the component list.
@@ -20,6 +21,7 @@ Partial Class AxisCtlForm
 		End If
 		MyBase.Dispose(Disposing)
 	End Sub
+	Public TextCurrentPos() As System.Windows.Forms.TextBox
 	Public WithEvents Mnu_Dsp_All As System.Windows.Forms.ToolStripMenuItem
 	Public WithEvents Mnu_Dsp_Ax1 As System.Windows.Forms.ToolStripMenuItem
 	Public WithEvents Mnu_Dsp_Ax2 As System.Windows.Forms.ToolStripMenuItem

@@ -222,6 +222,7 @@ Friend Class DevListClass
             Dev_kind(Num) = 0
             Dev_Mark(Num) = 0
             Dev_Name(Num) = ""
+            Dev_Alias(Num) = ""
             Dev_IF(Num) = 0
             ' -1 marks an entry with no port number and no environment position.
             Dev_No(Num) = CShort("-1")

@@ -468,7 +468,7 @@ Partial Friend Class DeviceControllerDialog
         'キャンセルされたことにする
         d_Answer = False
         '画面を閉じる
-        Me.Dispose()
+        Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
     End Sub
     '////////////////////////////////////////////////////////////////////////////////////////////////////////////////////
     '/////////////////   キャンセルボタンのクリックイベント（ここまで）   /////////////////

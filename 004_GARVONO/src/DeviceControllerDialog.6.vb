@@ -209,8 +209,8 @@ Partial Friend Class DeviceControllerDialog
             End If
         Else
             d_Answer = True
-            ' d_Answer is set before the form is disposed.
-            Me.Dispose()
+            ' d_Answer is set before the form is closed.
+            Me.DialogResult = System.Windows.Forms.DialogResult.OK
         End If
 
     End Sub

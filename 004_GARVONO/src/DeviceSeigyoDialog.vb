@@ -80,7 +80,7 @@ Friend Class DeviceSeigyoDialog
 
     Private Sub CancelButton_Renamed_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CancelButton_Renamed.Click
         d_Answer = False
-        Me.Dispose()
+        Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
     End Sub
 
     Private Sub DeviceSeigyoDialog_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
@@ -149,9 +149,9 @@ Friend Class DeviceSeigyoDialog
         End If
         Red_Str = TextRead.Text
         d_Answer = True
-        ' The results live in plain fields, so the caller reads them after Dispose rather than
+        ' The results live in plain fields, so the caller reads them after the dialog closes rather than
         ' from the controls.
-        Me.Dispose()
+        Me.DialogResult = System.Windows.Forms.DialogResult.OK
     End Sub
 
     Private Sub TextRead_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs)

@@ -18,14 +18,17 @@ Partial Friend Class GraphicAxisCtlForm
     End Sub
 
     ''' <summary>
-    ''' Inverse of ConvZahyoToPctZahyo for a mouse position in pixels.
+    ''' Inverse of ConvZahyoToPctZahyo for a mouse position in pixels, rounded for the axis unit
+    ''' as the area and offset are (NumRound: whole pulses), so that a click moves by whole pulses.
     ''' </summary>
     Private Function ConvCursorToZahyo(ByVal Axis As Short, ByVal Cursor As Single) As Double
         Dim Pct As Double = Cursor * CurArea(Axis) / PctSize(Axis)
+        Dim unit As String = "パルス"
+        If AxisControll(Axis).AxisNo <> 0 Then unit = EnvController.unit(CtlNum, AxisControll(Axis).AxisNo)
         If (Axis = 0) = GraphicAxisCtl.AxisDir(CtlNum, Axis) Then
-            ConvCursorToZahyo = CurOffset(Axis) + Pct
+            ConvCursorToZahyo = NumRound(CurOffset(Axis) + Pct, unit)
         Else
-            ConvCursorToZahyo = CurOffset(Axis) + CurArea(Axis) - Pct
+            ConvCursorToZahyo = NumRound(CurOffset(Axis) + CurArea(Axis) - Pct, unit)
         End If
     End Function
 

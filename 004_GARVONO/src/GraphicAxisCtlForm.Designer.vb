@@ -6,6 +6,7 @@ Partial Class GraphicAxisCtlForm
 		MyBase.New()
 		'この呼び出しは Windows Form デザイナで必要です。
 		InitializeComponent()
+		TextCurrentPos = New System.Windows.Forms.TextBox() {_TextCurrentPos_0, _TextCurrentPos_1, _TextCurrentPos_2}
 	End Sub
 	'Form は、コンポーネント一覧をクリーンアップするために dispose をオーバーライドします。
 	<System.Diagnostics.DebuggerNonUserCode()> Protected Overloads Overrides Sub Dispose(ByVal Disposing As Boolean)
@@ -67,6 +68,7 @@ Partial Class GraphicAxisCtlForm
 	Private StepVal As Integer
 	Private mFRValue(7) As Double
 	Private Dsp_Err As Boolean
+	Public TextCurrentPos() As System.Windows.Forms.TextBox
 	Private AxisControll(3) As Object
 	Private AllAxisControll As Object
 	Private FormLoadFlg As Boolean = True

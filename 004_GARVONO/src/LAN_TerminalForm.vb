@@ -41,7 +41,7 @@ Partial Public Class LAN_TerminalForm
         End If
     End Function
 
-    Private Sub TerminalForm_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+    Private Sub TerminalForm_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Shown
         Dim Ret As Boolean
 
         ' Term_IOobj must be assigned before the form loads, because Load and Closing use it

@@ -505,7 +505,7 @@ UnknownError:
         ' 256 rows, one per SelectTbl entry (0 to 255).
         DGVGrid.RowCount = 256
 
-        ' Column 6 is kept hidden, zero width and read-only; the user never sees or edits it.
+        ' Column 6 is kept hidden, at minimum width and read-only; the user never sees or edits it.
         DGVGrid.Columns.Item(6).Visible = False
 
         For i = 0 To 6
@@ -520,7 +520,7 @@ UnknownError:
         DGVGrid.Columns.Item(3).Width = 160
         DGVGrid.Columns.Item(4).Width = 60
         DGVGrid.Columns.Item(5).Width = 90
-        DGVGrid.Columns.Item(6).Width = 0
+        DGVGrid.Columns.Item(6).Width = DGVGrid.Columns.Item(6).MinimumWidth
 
         If Language = True Then
             DGVGrid.Columns.Item(0).HeaderText = "№"

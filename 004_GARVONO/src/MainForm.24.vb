@@ -167,28 +167,27 @@ Partial Friend Class MainForm
 				Select Case InstSheet(ix).Format_Renamed
 					' In Japanese mode the grid shows the format constant itself. In English mode
 					' it is replaced by the matching US text.
-					Case FORMAT_ALL
+					Case 0
 						DGVSheet.Item(2, ix).Value = FORMAT_ALL
 						If Language = False Then
 							DGVSheet.Item(2, ix).Value = FORMAT_US_ALL
 						End If
-					Case FORMAT_FORM
+					Case 4
 						DGVSheet.Item(2, ix).Value = FORMAT_FORM
 						If Language = False Then
 							DGVSheet.Item(2, ix).Value = FORMAT_US_FORM
 						End If
-					Case FORMAT_COL
+					Case 1
 						DGVSheet.Item(2, ix).Value = FORMAT_COL
 						If Language = False Then
 							DGVSheet.Item(2, ix).Value = FORMAT_US_COL
 						End If
-					Case FORMAT_ROW
+					Case 2
 						DGVSheet.Item(2, ix).Value = FORMAT_ROW
 						If Language = False Then
 							DGVSheet.Item(2, ix).Value = FORMAT_US_ROW
 						End If
-					' Cell format sheets are shown under the range format name.
-					Case FORMAT_RANGE, FORMAT_CELL
+					Case 3
 						DGVSheet.Item(2, ix).Value = FORMAT_RANGE
 						If Language = False Then
 							DGVSheet.Item(2, ix).Value = FORMAT_US_RANGE
@@ -444,7 +443,7 @@ Err_DispAllSheetName:
 
 
         Select Case InstSheet(CurInstSheetNo).Format_Renamed
-            Case FORMAT_ALL '全般形式
+            Case 0 '全般形式
                 '全般形式表示
                 FramRange.Visible = False
                 FramCell.Visible = False
@@ -476,7 +475,7 @@ Err_DispAllSheetName:
                 FramCell.Top = FramRange.Top
                 FramCell.Left = FramRange.Left
 
-            Case FORMAT_FORM, FORMAT_COL, FORMAT_ROW, FORMAT_RANGE
+            Case 1, 2, 3
                 '表範囲形式,列縦形式,行横形式,ブック単位形式
                 '表，行，列，ブック表示
                 FramSheetAll.Visible = False
@@ -625,14 +624,14 @@ Err_DispAllSheetName:
         Call ReadyRangeDisp()
 
         Select Case InstSheet(CurInstSheetNo).Format_Renamed
-            Case FORMAT_ALL '全般形式
+            Case 0 '全般形式
                 '全般形式表示
                 Call DispAllTypeValue(CurInstSheetNo)
         
             Case FORMAT_CELL
                 '任意セル数指定時
 
-            Case FORMAT_FORM, FORMAT_COL, FORMAT_ROW, FORMAT_RANGE
+            Case 1, 2, 3
                 Call DispSelectTbl(CurInstSheetNo)
 
         End Select

@@ -799,6 +799,7 @@ Partial Class MainForm
         'SerialPort1
         '
         Me.SerialPort1.DtrEnable = True
+        Me.SerialPort1.PortName = "COM1"
         Me.SerialPort1.RtsEnable = True
         '
         'SerialPort2

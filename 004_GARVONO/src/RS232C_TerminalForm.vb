@@ -72,7 +72,7 @@ Public Class RS232C_TerminalForm
 	'出力　　：無し
 	'戻り値　：無し
 	'------------------------------------------------------------------------------
-	Private Sub TerminalForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+	Private Sub TerminalForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Shown
 		Dim RetFlag As Boolean
 		' Closing sets both flags back to True.
 		Term_IOobj.IO_Read_Stop = False

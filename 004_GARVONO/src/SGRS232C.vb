@@ -54,6 +54,10 @@ Public Class SGRS232C
         ' The unit is seconds. SGIORead calls Start_Timer(TimeOut * 10), which multiplies by 100,
         ' so 10 gives a 10000 ms timer.
         TimeOut = 10
+        ' The port's defaults, which NullDiscard, ParityReplace and RThreshold start from: False,
+        ' "?" and 1.
+        d_ParityReplace = 63
+        d_ReceiveBytesThreshold = 1
 
         IO_d_WrtAddDelimiter = True
         IO_d_Read_DoEvents = True
@@ -155,13 +159,19 @@ Public Class SGRS232C
         End Set
     End Property
 
+    ''' <summary>
+    ''' Kept in d_DiscardNull and handed to the port only when it changes: Mono's SerialPort has no
+    ''' DiscardNull (reading or setting it throws). ParityReplace and RThreshold are kept the same
+    ''' way, for the same reason.
+    ''' </summary>
     Public Property NullDiscard() As Boolean
         Get
-            NullDiscard = RSPort.DiscardNull
+            NullDiscard = d_DiscardNull
         End Get
         Set(ByVal value As Boolean)
-            If Not RSPort.IsOpen Then
+            If Not RSPort.IsOpen And value <> d_DiscardNull Then
                 RSPort.DiscardNull = value
+                d_DiscardNull = value
             End If
         End Set
     End Property
@@ -183,25 +193,27 @@ Public Class SGRS232C
     ''' </summary>
     Public Property ParityReplace() As String
         Get
-            ParityReplace = RSPort.ParityReplace
+            ParityReplace = d_ParityReplace
 
         End Get
         Set(ByVal value As String)
-            If Not RSPort.IsOpen Then
+            If Not RSPort.IsOpen And value <> d_ParityReplace Then
                 RSPort.ParityReplace = value
+                d_ParityReplace = value
             End If
         End Set
     End Property
 
     Public Property RThreshold() As Integer
         Get
-            RThreshold = RSPort.ReceivedBytesThreshold
+            RThreshold = d_ReceiveBytesThreshold
         End Get
         Set(ByVal value As Integer)
             ' Accepted only while the current threshold is 0. Unlike the other setters, this one
             ' does not check whether the port is open.
-            If value >= 0 And RSPort.ReceivedBytesThreshold = 0 Then
+            If value >= 0 And d_ReceiveBytesThreshold = 0 Then
                 RSPort.ReceivedBytesThreshold = value
+                d_ReceiveBytesThreshold = value
             End If
         End Set
     End Property
@@ -524,7 +536,8 @@ Rd_Txt:
                 System.Windows.Forms.Application.DoEvents()
             End If
             ReadData = ""
-            ReadData = RSPort.ReadExisting()
+            ' Mono's ReadExisting waits for data when none has come; asked only when some has.
+            If RSPort.BytesToRead > 0 Then ReadData = RSPort.ReadExisting()
             If ReadData <> "" Then
                 TempStr = TempStr + ReadData
                 ReadData = ""

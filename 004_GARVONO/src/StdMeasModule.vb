@@ -379,8 +379,8 @@ ErrorExit:
         Dim SrcBook
 
         Exl_CheckOpenBook = BOOK_CLOSED
-        iStr = InStrRev(BookPath, "\")
-        ' A path with no backslash is reported as BOOK_NONE even if the file exists in the current
+        iStr = InStrRev(Replace(BookPath, "/", "\"), "\")
+        ' A path with no "\" or "/" is reported as BOOK_NONE even if the file exists in the current
         ' folder.
         If iStr = 0 Then
             ' "\"が存在しない

@@ -40,7 +40,8 @@ Public Class TabPageManager
         _tabControl.SuspendLayout()
 
         ' Clearing and re-adding every visible page puts a re-shown page back at its original
-        ' position instead of at the end.
+        ' position instead of at the end. No page is selected while the pages are rebuilt.
+        _tabControl.SelectedIndex = -1
         _tabControl.TabPages.Clear()
 
         For i As Integer = 0 To _tabPageInfos.Length - 1

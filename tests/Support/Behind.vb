@@ -16,6 +16,8 @@ Friend Module Behind
                    GARVONO.My.MyProject.Forms.MainForm = Nothing
                    f = GARVONO.My.MyProject.Forms.MainForm
                    StdModule.Language = japanese
+                   ProtectFlg = True
+                   SGLCESInfo = New SGSelect.RegInfo
                    If Not japanese Then Ui.CallPrivate(f, "Set_Language")
                    SetUp(f)
                End Sub)
@@ -33,6 +35,10 @@ Friend Module Behind
         For Each head In {"Name", "Interface", "Port", "Position", "Interval"}
             f.ListViewUse.Columns.Add(head, 100)
         Next
+        Dim sorter As New MainForm.ListViewItemComparer
+        sorter.ColumnModes = New MainForm.ListViewItemComparer.ComparerMode() {MainForm.ListViewItemComparer.ComparerMode.String, MainForm.ListViewItemComparer.ComparerMode.Integer}
+        Ui.SetPrivate(f, "listViewItemSorter", sorter)
+        f.ListViewUse.ListViewItemSorter = sorter
         Init_Data()
         Init_Comm_Data()
         KeisokuType = 2

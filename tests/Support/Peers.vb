@@ -16,6 +16,7 @@ Public Class Responder
     Private ReadOnly socat As Process
     Private ReadOnly worker As Thread
     Private stream As Stream
+    Private output As Stream
     Private stopping As Boolean
 
     ''' <summary>Listens on 127.0.0.1 at a free port; answer Nothing means no reply.</summary>
@@ -30,12 +31,16 @@ Public Class Responder
     ''' <summary>Makes the serial line portPath (a pty pair through ../shared/serial/pair) and answers on its peer end.</summary>
     Public Sub New(ByVal portPath As String, ByVal answer As Func(Of String, String))
         Me.answer = answer
+        File.Delete(portPath)
+        File.Delete(portPath & ".peer")
         socat = Process.Start(New ProcessStartInfo("socat", "pty,raw,echo=0,link=" & portPath & " pty,raw,echo=0,link=" & portPath & ".peer") With {.UseShellExecute = False})
         For i = 1 To 100
             If File.Exists(portPath & ".peer") Then Exit For
             Thread.Sleep(50)
         Next
-        stream = New FileStream(portPath & ".peer", FileMode.Open, FileAccess.ReadWrite)
+        ' Separate streams for each way: one FileStream would share its buffer between them.
+        stream = New FileStream(portPath & ".peer", FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
+        output = New FileStream(portPath & ".peer", FileMode.Open, FileAccess.Write, FileShare.ReadWrite)
         worker = New Thread(AddressOf Serve) With {.IsBackground = True}
         worker.Start()
     End Sub
@@ -57,6 +62,7 @@ Public Class Responder
             Do Until stopping
                 Using client = listener.AcceptTcpClient()
                     stream = client.GetStream()
+                    output = stream
                     Serve()
                 End Using
             Loop
@@ -80,8 +86,8 @@ Public Class Responder
                     Dim reply = answer(got)
                     If reply IsNot Nothing Then
                         Dim bytes = System.Text.Encoding.ASCII.GetBytes(reply & vbCrLf)
-                        stream.Write(bytes, 0, bytes.Length)
-                        stream.Flush()
+                        output.Write(bytes, 0, bytes.Length)
+                        output.Flush()
                     End If
                 Else
                     line.Append(c)
@@ -95,6 +101,7 @@ Public Class Responder
         stopping = True
         If listener IsNot Nothing Then listener.Stop()
         If stream IsNot Nothing Then stream.Dispose()
+        If output IsNot Nothing Then output.Dispose()
         If socat IsNot Nothing AndAlso Not socat.HasExited Then socat.Kill()
     End Sub
 End Class

@@ -29,7 +29,7 @@ Public Module Ui
                 AddHandler t.Tick,
                     Sub()
                         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                            If f Is host OrElse Not f.Visible OrElse Not f.Modal OrElse handled.Contains(f) Then Continue For
+                            If f Is host OrElse Not f.Visible OrElse Not f.Modal OrElse handled.Contains(f) OrElse Not IsShown(f) Then Continue For
                             If onModal IsNot Nothing AndAlso onModal(f) Then
                                 handled.Add(f)
                             ElseIf IsMessageBox(f) Then
@@ -60,6 +60,12 @@ Public Module Ui
             Thread.Sleep(10)
         Loop
     End Sub
+
+    ''' <summary>True once the form's Load has run and Shown was raised (Mono keeps it in shown_raised).</summary>
+    Public Function IsShown(ByVal f As Form) As Boolean
+        Dim fi = GetType(Form).GetField("shown_raised", BindingFlags.Instance Or BindingFlags.NonPublic)
+        Return fi Is Nothing OrElse CBool(fi.GetValue(f))
+    End Function
 
     Public Function IsMessageBox(ByVal f As Form) As Boolean
         Return f.GetType().FullName.Contains("MessageBox")
@@ -110,6 +116,6 @@ Public Module Ui
         uiThread.IsBackground = True
         uiThread.SetApartmentState(ApartmentState.STA)
         uiThread.Start()
-        ready.WaitOne()
+        If Not ready.WaitOne(30000) Then Throw New TimeoutException("the UI thread did not start (no display?)")
     End Sub
 End Module

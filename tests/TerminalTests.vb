@@ -1,0 +1,302 @@
+''' <summary>
+''' Device terminals (issue 14): MainForm's Terminal button (CommandTerm_Click, MainForm.4.vb) opens
+''' the RS-232C, GPIB, USB or LAN terminal on the selected device's port; Enter sends the typed
+''' command and shows the answer.
+''' </summary>
+Public Class TerminalTests
+
+    Private Const Status As String = "+000000000,+000000000,K,K,R"
+
+    '--- helpers -------------------------------------------------------------
+
+    ''' <summary>
+    ''' Adds a controller through DeviceAddDialog and selects it; gives it the interface and port
+    ''' number DeviceSetDialog stores and, when connect, opens that port with the program's
+    ''' connection probe and marks it connected as the dialog's OK does. Returns its list number.
+    ''' </summary>
+    Private Shared Function AddController(ByVal f As MainForm, ByVal devIF As Short, ByVal devNo As Short, ByVal connect As Boolean) As Short
+        DeviceList.Class_Initialize_Renamed()
+        EnvController.Class_Initialize_Renamed()
+        Ui.Run(Sub() Ui.CallPrivate(f, "CommandAdd_Click", f.CommandAdd, EventArgs.Empty),
+               Function(m)
+                   Dim d = TryCast(m, DeviceAddDialog)
+                   If d Is Nothing Then Return False
+                   d._DeviceOption_0.PerformClick()
+                   d.OKButton.PerformClick()
+                   Return True
+               End Function)
+        Dim n As Short = CShort(f.ListView1.Items.Count)
+        DeviceList.Dev_Mark(n) = 60
+        DeviceList.Dev_IF(n) = devIF
+        DeviceList.Dev_No(n) = devNo
+        If connect Then
+            Ui.Run(Sub()
+                       Dim io = Get_IOobj(devIF, devNo)
+                       Assert.True(New ConnectTestClass().Connect_Test(CInt(devIF), io, "", ""))
+                       If io.IO_Open_State Then DeviceList.Dev_State(n) = 1
+                   End Sub)
+        End If
+        Pick(f, n)
+        Return n
+    End Function
+
+    ''' <summary>
+    ''' Clicks Terminal; once a terminal window is up, runs script on it (within the window's own
+    ''' read loop, where a user's typing lands), then presses its Exit button. Returns the texts
+    ''' of the message boxes shown meanwhile.
+    ''' </summary>
+    Private Shared Function WithTerminal(ByVal f As MainForm, ByVal script As Action(Of Object)) As List(Of String)
+        Dim failure As Exception = Nothing
+        Dim done = False
+        Dim forms = ""
+        Ui.Run(Sub()
+                   Dim t As New Timer With {.Interval = 50}
+                   AddHandler t.Tick,
+                       Sub()
+                           Dim term = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType().Name.EndsWith("_TerminalForm") AndAlso x.Visible)
+                           If term Is Nothing Then Return
+                           t.Stop()
+                           Try
+                               script(term)
+                           Catch ex As Exception
+                               failure = ex
+                           End Try
+                           CType(term.Controls.Find("ButtonExit", True)(0), Button).PerformClick()
+                           done = True
+                       End Sub
+                   t.Start()
+                   Click(f)
+                   Dim limit = DateTime.Now.AddSeconds(20)
+                   Do Until done OrElse DateTime.Now > limit
+                       Application.DoEvents()
+                       Threading.Thread.Sleep(10)
+                   Loop
+                   t.Dispose()
+                   If Not done Then forms = String.Join(", ", Application.OpenForms.Cast(Of Form).Select(Function(x) x.GetType().Name & "/" & x.Visible))
+               End Sub)
+        If failure IsNot Nothing Then Throw New Exception("terminal script failed: " & failure.Message, failure)
+        Assert.True(done, "no terminal window opened; open: " & forms & "; messages: " & String.Join(" | ", Ui.Messages))
+        Return New List(Of String)(Ui.Messages)
+    End Function
+
+    ''' <summary>Selects row n (1-based) as a click on the list does.</summary>
+    Private Shared Sub Pick(ByVal f As MainForm, ByVal n As Integer)
+        Ui.Run(Sub()
+                   f.ListView1.SelectedItems.Clear()
+                   f.ListView1.Items(n - 1).Selected = True
+                   Ui.SetPrivate(f, "SelItem", CShort(n))
+               End Sub)
+    End Sub
+
+    ''' <summary>The Terminal button's click.</summary>
+    Private Shared Sub Click(ByVal f As MainForm)
+        Ui.CallPrivate(f, "CommandTerm_Click", f.CommandTerm, EventArgs.Empty)
+    End Sub
+
+    ''' <summary>Types text into the terminal's command box and presses Enter.</summary>
+    Private Shared Sub Type(ByVal term As Object, ByVal text As String)
+        term.SendText.Text = text
+        Ui.CallPrivate(term, "SendText_KeyDown", term.SendText, New KeyEventArgs(Keys.Enter))
+    End Sub
+
+    ''' <summary>Types Q: and a move, and checks the window shows each command with its answer.</summary>
+    Private Shared Sub QueryAndMove(ByVal term As Object)
+        Type(term, "Q:")
+        Assert.Equal("Q:" & vbCrLf & Status & vbCrLf, term.ReceiveText.Text)
+        Type(term, "M:1+P1000")
+        Assert.Equal("Q:" & vbCrLf & Status & vbCrLf & "M:1+P1000" & vbCrLf & "OK" & vbCrLf, term.ReceiveText.Text)
+    End Sub
+
+    Private Shared Function Stage() As Responder
+        Return New Responder(AddressOf New StageResponder().Answer)
+    End Function
+
+    ''' <summary>
+    ''' A serial line made as Responder(portPath) makes it (a socat pty pair, the port's end named
+    ''' path in the current directory), answering on the peer end through a read stream and a write
+    ''' stream: with Responder's one read-write FileStream, Mono sends back what it had read of the
+    ''' line (e.g. "Q:" & vbCr) ahead of each answer. Responder's Kill also leaves the links behind.
+    ''' </summary>
+    Private NotInheritable Class SerialPeer
+        Implements IDisposable
+        Private ReadOnly received As New List(Of String)
+        Private ReadOnly path As String
+        Private ReadOnly socat As Process
+        Private ReadOnly reader, writer As IO.FileStream
+
+        Public Sub New(ByVal path As String, ByVal answer As Func(Of String, String))
+            Me.path = path
+            IO.File.Delete(path)
+            IO.File.Delete(path & ".peer")
+            socat = Process.Start(New ProcessStartInfo("socat", "pty,raw,echo=0,link=" & path & " pty,raw,echo=0,link=" & path & ".peer") With {.UseShellExecute = False})
+            For i = 1 To 100
+                If IO.File.Exists(path & ".peer") Then Exit For
+                Threading.Thread.Sleep(50)
+            Next
+            reader = New IO.FileStream(path & ".peer", IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite, 1)
+            writer = New IO.FileStream(path & ".peer", IO.FileMode.Open, IO.FileAccess.Write, IO.FileShare.ReadWrite, 1)
+            Dim worker As New Threading.Thread(Sub() Serve(answer)) With {.IsBackground = True}
+            worker.Start()
+        End Sub
+
+        Private Sub Serve(ByVal answer As Func(Of String, String))
+            Dim line As New Text.StringBuilder
+            Dim one(0) As Byte
+            Try
+                Do While reader.Read(one, 0, 1) = 1
+                    Dim c = ChrW(one(0))
+                    If c <> vbCr AndAlso c <> vbLf Then
+                        line.Append(c)
+                    ElseIf line.Length > 0 Then
+                        SyncLock received
+                            received.Add(line.ToString())
+                        End SyncLock
+                        Dim reply = Text.Encoding.ASCII.GetBytes(answer(line.ToString()) & vbCrLf)
+                        line.Clear()
+                        writer.Write(reply, 0, reply.Length)
+                        writer.Flush()
+                    End If
+                Loop
+            Catch
+            End Try
+        End Sub
+
+        Public Function Lines() As String()
+            SyncLock received
+                Return received.ToArray()
+            End SyncLock
+        End Function
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            If Not socat.HasExited Then socat.Kill()
+            socat.WaitForExit()
+            reader.Dispose()
+            writer.Dispose()
+            IO.File.Delete(path)
+            IO.File.Delete(path & ".peer")
+        End Sub
+    End Class
+
+    '--- the four terminals --------------------------------------------------
+
+    <Fact>
+    Public Sub Rs232cTerminalSendsTheCommandAndShowsTheAnswer()
+        Using peer As New SerialPeer("COM1", AddressOf New StageResponder().Answer)
+            Dim f = Behind.Start()
+            Try
+                AddController(f, IF_RS232C, 1, True)
+                Dim shown = WithTerminal(f, Sub(term)
+                                                Assert.Equal("COM1", term.TextID.Text)
+                                                QueryAndMove(term)
+                                            End Sub)
+                Assert.Empty(shown)
+                Assert.Equal({"Q:", "M:1+P1000"}, peer.Lines())
+                Assert.False(RSTerm(1))
+            Finally
+                RSobj(1).SGIOClose()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub GpibTerminalSendsTheCommandAndShowsTheAnswer()
+        Using peer = Stage()
+            Environment.SetEnvironmentVariable("GARVONO_GPIB_5", CStr(peer.Port))
+            Dim f = Behind.Start()
+            Try
+                AddController(f, IF_GPIB, 5, True)
+                WithTerminal(f, Sub(term) QueryAndMove(term))
+                Assert.Equal({"Q:", "M:1+P1000"}, peer.Lines())
+                Assert.False(GPTerm(5))
+            Finally
+                GPobj(5).SGIOClose()
+                Environment.SetEnvironmentVariable("GARVONO_GPIB_5", Nothing)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UsbTerminalSendsTheCommandAndShowsTheAnswer()
+        Using peer = Stage()
+            Environment.SetEnvironmentVariable("GARVONO_USB_1", CStr(peer.Port))
+            Dim f = Behind.Start()
+            Try
+                AddController(f, IF_USB, 1, True)
+                WithTerminal(f, Sub(term) QueryAndMove(term))
+                Assert.Equal({"Q:", "M:1+P1000"}, peer.Lines())
+                Assert.False(USBTerm(1))
+            Finally
+                USBobj(1).SGIOClose()
+                Environment.SetEnvironmentVariable("GARVONO_USB_1", Nothing)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LanTerminalSendsTheCommandAndShowsTheAnswer()
+        Using peer = Stage()
+            Dim f = Behind.Start()
+            LANobj(1).PortNum = peer.Port
+            Try
+                AddController(f, IF_LAN, 1, True)
+                WithTerminal(f, Sub(term) QueryAndMove(term))
+                Assert.Equal({"Q:", "M:1+P1000"}, peer.Lines())
+                Assert.False(LANTerm(1))
+            Finally
+                LANobj(1).SGIOClose()
+            End Try
+        End Using
+    End Sub
+
+    '--- one terminal per port; refusals ---------------------------------------
+
+    <Fact>
+    Public Sub SecondTerminalOnAPortIsRefusedUntilTheFirstCloses()
+        Using peer = Stage()
+            Dim f = Behind.Start()
+            LANobj(1).PortNum = peer.Port
+            Try
+                AddController(f, IF_LAN, 1, True)
+                Dim open = 0
+                Dim shown = WithTerminal(f, Sub(term)
+                                                Click(f)
+                                                open = Application.OpenForms.OfType(Of LAN_TerminalForm).Count(Function(x) x.Visible)
+                                            End Sub)
+                Assert.Equal({GARVONO.My.Resources.Resources.str1043}, shown)
+                Assert.Equal(1, open)
+                shown = WithTerminal(f, Sub(term) Type(term, "Q:"))
+                Assert.Empty(shown)
+                Assert.Equal({"Q:"}, peer.Lines())
+            Finally
+                LANobj(1).SGIOClose()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TerminalIsRefusedForAnUnconnectedDeviceAnEcc100AndAnExternalDevice()
+        Dim f = Behind.Start()
+        Dim n = AddController(f, IF_LAN, 1, False)
+        Ui.Run(Sub() Click(f))
+        Assert.Equal({GARVONO.My.Resources.Resources.str1039}, Ui.Messages)
+
+        DeviceList.Dev_State(n) = 1
+        DeviceList.Dev_Mark(n) = 76
+        Ui.Run(Sub() Click(f))
+        Assert.Equal({"This controller cannot use Terminal."}, Ui.Messages)
+
+        Ui.Run(Sub() Ui.CallPrivate(f, "CommandAdd_Click", f.CommandAdd, EventArgs.Empty),
+               Function(m)
+                   Dim d = TryCast(m, DeviceAddDialog)
+                   If d Is Nothing Then Return False
+                   d._DeviceOption_4.PerformClick()
+                   d.OKButton.PerformClick()
+                   Return True
+               End Function)
+        Pick(f, 2)
+        Ui.Run(Sub() Click(f))
+        Assert.Equal({"The external device cannot use a terminal."}, Ui.Messages)
+        Ui.Run(Sub() Assert.DoesNotContain(Application.OpenForms.OfType(Of LAN_TerminalForm), Function(x) x.Visible))
+        Assert.False(LANTerm(1))
+    End Sub
+End Class
