@@ -31,9 +31,36 @@ Public Class DeviceListTests
                                             Try
                                                 action()
                                             Catch ex As Exception
+                                                laterFailure = ex
                                             End Try
                                         End Sub))
         Return True
+    End Function
+
+    ''' <summary>A failure inside a Later step (it runs outside the Ui.Run body); Run rethrows it.</summary>
+    Private Shared laterFailure As Exception
+
+    ''' <summary>Ui.Run, then any failure of a dialog step it ran.</summary>
+    Private Shared Sub Run(ByVal body As Action, Optional ByVal onModal As Func(Of Form, Boolean) = Nothing)
+        laterFailure = Nothing
+        Ui.Run(body, onModal)
+        If laterFailure IsNot Nothing Then Throw New Exception("dialog step failed: " & laterFailure.Message, laterFailure)
+    End Sub
+
+    ''' <summary>Clicks the button with the given text anywhere on the form.</summary>
+    Private Shared Sub Click(ByVal f As Control, ByVal text As String)
+        Dim b = FindButton(f, text)
+        If b Is Nothing Then Throw New InvalidOperationException("no button " & text & " on " & f.GetType().Name)
+        b.PerformClick()
+    End Sub
+
+    Private Shared Function FindButton(ByVal c As Control, ByVal text As String) As Button
+        For Each child As Control In c.Controls
+            If TypeOf child Is Button AndAlso child.Text.Replace("&", "") = text Then Return CType(child, Button)
+            Dim found = FindButton(child, text)
+            If found IsNot Nothing Then Return found
+        Next
+        Return Nothing
     End Function
 
     ''' <summary>CommandAdd, answering DeviceAddDialog with the option of the kind (1 controller, 2 instrument, 3 control device).</summary>
@@ -46,27 +73,27 @@ Public Class DeviceListTests
     End Function
 
     Private Shared Sub AddDevice(ByVal f As MainForm, ByVal kind As Integer)
-        Ui.Run(Sub() Ui.CallPrivate(f, "CommandAdd_Click", f.CommandAdd, EventArgs.Empty),
-               Function(m) AnswerAdd(m, kind))
+        Run(Sub() Ui.CallPrivate(f, "CommandAdd_Click", f.CommandAdd, EventArgs.Empty),
+            Function(m) AnswerAdd(m, kind))
     End Sub
 
     ''' <summary>Selects row n (1-based) as a click on the list does.</summary>
     Private Shared Sub Pick(ByVal f As MainForm, ByVal n As Integer)
-        Ui.Run(Sub()
-                   f.ListView1.SelectedItems.Clear()
-                   f.ListView1.Items(n - 1).Selected = True
-               End Sub)
+        Run(Sub()
+                f.ListView1.SelectedItems.Clear()
+                f.ListView1.Items(n - 1).Selected = True
+            End Sub)
     End Sub
 
     ''' <summary>CommandSet on the selected row; setUp fills DeviceSetDialog and ends with its OK or Cancel, other dialogs go to others.</summary>
     Private Shared Sub Configure(ByVal f As MainForm, ByVal setUp As Action(Of DeviceSetDialog), Optional ByVal others As Func(Of Form, Boolean) = Nothing)
-        Ui.Run(Sub() Ui.CallPrivate(f, "CommandSet_Click", f.CommandSet, EventArgs.Empty),
-               Function(m)
-                   If others IsNot Nothing AndAlso others(m) Then Return True
-                   Dim d = TryCast(m, DeviceSetDialog)
-                   If d Is Nothing Then Return False
-                   Return Later(d, Sub() setUp(d))
-               End Function)
+        Run(Sub() Ui.CallPrivate(f, "CommandSet_Click", f.CommandSet, EventArgs.Empty),
+            Function(m)
+                If others IsNot Nothing AndAlso others(m) Then Return True
+                Dim d = TryCast(m, DeviceSetDialog)
+                If d Is Nothing Then Return False
+                Return Later(d, Sub() setUp(d))
+            End Function)
     End Sub
 
     ''' <summary>LAN_Settings: host and port typed, then OK.</summary>
@@ -128,11 +155,11 @@ Public Class DeviceListTests
         Assert.True(EnvController(1))
         Assert.True(EnvKeisoku(1))
 
-        Ui.Run(Sub()
-                   For i = 3 To 33
-                       Ui.CallPrivate(f, "CommandAdd_Click", f.CommandAdd, EventArgs.Empty)
-                   Next
-               End Sub, Function(m) AnswerAdd(m, 3))
+        Run(Sub()
+                For i = 3 To 33
+                    Ui.CallPrivate(f, "CommandAdd_Click", f.CommandAdd, EventArgs.Empty)
+                Next
+            End Sub, Function(m) AnswerAdd(m, 3))
         Assert.Equal(32, f.ListView1.Items.Count)
         Assert.Equal({GARVONO.My.Resources.Resources.str1038}, Ui.Messages.ToArray())
         Assert.True(DeviceList.Dev_Exist(32))
@@ -166,7 +193,7 @@ Public Class DeviceListTests
         Environment.CurrentDirectory = dir
         Try
             Dim stage As New StageResponder
-            Using peer As New TmpSerialPeer("COM1", AddressOf stage.Answer)
+            Using peer As New Responder("COM1", AddressOf stage.Answer)
                 Dim f = Start()
                 AddDevice(f, 1)
                 Pick(f, 1)
@@ -227,36 +254,31 @@ Public Class DeviceListTests
         Dim f = Start()
         AddDevice(f, 1)
         Pick(f, 1)
-        Dim answer As Func(Of RS232C_Settings, Boolean) = Nothing
+        Dim given As String = Nothing
+        Dim ok As Boolean
         Dim settings = Function(m As Form)
                            Dim r = TryCast(m, RS232C_Settings)
-                           Return r IsNot Nothing AndAlso answer(r)
+                           If r Is Nothing Then Return False
+                           given = r.PortText.Text & "/" & r.RadioButton9600.Checked
+                           r.PortText.Text = "5"
+                           r.RadioButton19200.Checked = True
+                           If ok Then r.RSOKButton.PerformClick() Else r.RSNGButton.PerformClick()
+                           Return True
                        End Function
-        answer = Function(r)
-                     r.PortText.Text = "5"
-                     r.RadioButton19200.Checked = True
-                     r.RSNGButton.PerformClick()
-                     Return True
-                 End Function
         Configure(f, Sub(d)
                          d.ComboDev.SelectedIndex = 4
                          d.CommandComm.PerformClick()
                          d.OKButton.PerformClick()
                      End Sub, settings)
+        Assert.Equal("1/True", given)
         Assert.Equal((1, 9600), (RSobj(1).CommPort, RSobj(1).Baudrate))
-        answer = Function(r)
-                     Assert.Equal("1", r.PortText.Text)
-                     Assert.True(r.RadioButton9600.Checked)
-                     r.PortText.Text = "5"
-                     r.RadioButton19200.Checked = True
-                     r.RSOKButton.PerformClick()
-                     Return True
-                 End Function
+        ok = True
         Configure(f, Sub(d)
                          d.CommandComm.PerformClick()
                          d.OKButton.PerformClick()
                      End Sub, settings)
         Assert.Equal((5, 19200), (RSobj(1).CommPort, RSobj(1).Baudrate))
+        Assert.Equal("COM5", RSobj(1).RSobj.PortName)
     End Sub
 
     '--- parameters ----------------------------------------------------------
@@ -317,7 +339,7 @@ Public Class DeviceListTests
         AddDevice(f, 1)
         AddDevice(f, 2)
         Pick(f, 1)
-        Ui.Run(Sub() Ui.CallPrivate(f, "CommandDel_Click", f.CommandDel, EventArgs.Empty))
+        Run(Sub() Ui.CallPrivate(f, "CommandDel_Click", f.CommandDel, EventArgs.Empty))
         Assert.Equal(1, f.ListView1.Items.Count)
         Assert.Equal(GARVONO.My.Resources.Resources.str124, f.ListView1.Items(0).Text)
         Assert.Equal(2S, DeviceList.Dev_kind(1))
@@ -328,7 +350,7 @@ Public Class DeviceListTests
         Pick(f, 1)
         Plan.MarkDevice = 1
         Try
-            Ui.Run(Sub() Ui.CallPrivate(f, "CommandDel_Click", f.CommandDel, EventArgs.Empty))
+            Run(Sub() Ui.CallPrivate(f, "CommandDel_Click", f.CommandDel, EventArgs.Empty))
         Finally
             Plan.MarkDevice = -1
         End Try
@@ -343,7 +365,7 @@ Public Class DeviceListTests
             Dim f = Start()
             AddShot302GSOnLan(f, peer.Port)
             AddDevice(f, 2)
-            Ui.Run(Sub() Ui.CallPrivate(f, "CommandClear_Click", f.CommandClear, EventArgs.Empty))
+            Run(Sub() Ui.CallPrivate(f, "CommandClear_Click", f.CommandClear, EventArgs.Empty))
             Assert.Equal(0, f.ListView1.Items.Count)
             Assert.False(DeviceList.Dev_Exist(1))
             Assert.False(DeviceList.Dev_Exist(2))
@@ -358,30 +380,33 @@ Public Class DeviceListTests
     Public Sub DeviceFileSavedClearedAndLoadedComesBackTheSame()
         Dim stage As New StageResponder
         Dim file = Path.Combine(Path.GetTempPath(), "dev-" & Guid.NewGuid().ToString("N") & ".sgv")
-        Using peer As New Responder(AddressOf stage.Answer)
-            Dim f = Start()
-            AddShot302GSOnLan(f, peer.Port)
-            EnvController.AxisName(1, 1) = "Xstage"
-            Pick(f, 1)
-            Dim fileDialog = Function(m As Form)
-                                 If Not m.GetType().FullName.Contains("FileDialog") Then Return False
-                                 Return Later(m, Sub() Ui.Press(m, Nothing))
-                             End Function
-            SGDFile = file
-            Ui.Run(Sub() f.Mnu_DeviceFile_Save_Click(f.Mnu_DeviceFile_Save, EventArgs.Empty), fileDialog)
-            Assert.True(IO.File.Exists(file))
-            Ui.Run(Sub() Ui.CallPrivate(f, "CommandClear_Click", f.CommandClear, EventArgs.Empty))
-            Assert.Equal(0, f.ListView1.Items.Count)
+        Try
+            Using peer As New Responder(AddressOf stage.Answer)
+                Dim f = Start()
+                AddShot302GSOnLan(f, peer.Port)
+                EnvController.AxisName(1, 1) = "Xstage"
+                Pick(f, 1)
+                Dim fileDialog = Function(m As Form)
+                                     If Not m.GetType().FullName.Contains("CommonDialog") Then Return False
+                                     Return Later(m, Sub() Click(m, If(m.Text.StartsWith("Save"), "Save", "Open")))
+                                 End Function
+                SGDFile = file
+                Run(Sub() f.Mnu_DeviceFile_Save_Click(f.Mnu_DeviceFile_Save, EventArgs.Empty), fileDialog)
+                Assert.True(IO.File.Exists(file))
+                Run(Sub() Ui.CallPrivate(f, "CommandClear_Click", f.CommandClear, EventArgs.Empty))
+                Assert.Equal(0, f.ListView1.Items.Count)
 
-            Ui.Run(Sub() f.Mnu_DeviceFile_Load_Click(f.Mnu_DeviceFile_Load, EventArgs.Empty), fileDialog)
-            Assert.Equal(1, f.ListView1.Items.Count)
-            Assert.Equal({1S, 60S, 4S, 1S}, {DeviceList.Dev_kind(1), DeviceList.Dev_Mark(1), DeviceList.Dev_IF(1), DeviceList.Dev_No(1)})
-            Assert.Equal(("127.0.0.1", peer.Port), (LANobj(1).Host, LANobj(1).PortNum))
-            Assert.Equal("Xstage", EnvController.AxisName(DeviceList.Dev_Env(1), 1))
-            Assert.Equal("Q:", EnvController.Test_Str(DeviceList.Dev_Env(1)))
-            Assert.IsType(Of SHOT302GS)(SGobj(DeviceList.Dev_Env(1)))
-        End Using
-        IO.File.Delete(file)
+                Run(Sub() f.Mnu_DeviceFile_Load_Click(f.Mnu_DeviceFile_Load, EventArgs.Empty), fileDialog)
+                Assert.Equal({GARVONO.My.Resources.Resources.str123, "LAN", "LAN1"}, {f.ListView1.Items(0).Text, f.ListView1.Items(0).SubItems(2).Text, f.ListView1.Items(0).SubItems(3).Text})
+                Assert.Equal({1S, 60S, 4S, 1S}, {DeviceList.Dev_kind(1), DeviceList.Dev_Mark(1), DeviceList.Dev_IF(1), DeviceList.Dev_No(1)})
+                Assert.Equal(("127.0.0.1", peer.Port), (LANobj(1).Host, LANobj(1).PortNum))
+                Assert.Equal("Xstage", EnvController.AxisName(DeviceList.Dev_Env(1), 1))
+                Assert.Equal("Q:", EnvController.Test_Str(DeviceList.Dev_Env(1)))
+                Assert.IsType(Of SHOT302GS)(SGobj(DeviceList.Dev_Env(1)))
+            End Using
+        Finally
+            IO.File.Delete(file)
+        End Try
     End Sub
 
     '--- issue 7: Set_SGObj --------------------------------------------------
@@ -391,74 +416,21 @@ Public Class DeviceListTests
         Dim f = Start()
         AddDevice(f, 1)
         Pick(f, 1)
-        Dim models As New List(Of String)
-        Ui.Run(Sub()
-                   For i = 0 To 17
-                       Dim d As New DeviceSetDialog With {.Dev_Num = 1}
-                       d.Show()
-                       d.ComboDev.SelectedIndex = i
-                       Dim model = d.ComboDev.Text
-                       d.OKButton.PerformClick()
-                       Dim made = SGobj(1).GetType().Name
-                       SGobj(1) = Nothing
-                       Ui.CallPrivate(f, "Set_SGObj", CShort(1))
-                       models.Add(model & "=" & made & "/" & SGobj(1).GetType().Name)
-                   Next
-               End Sub)
-        Assert.Equal(18, models.Count)
-        For Each m In models
-            Dim p = m.Split("="c)(1).Split("/"c)
-            Assert.True(p(0) = p(1), m)
-        Next
-    End Sub
-End Class
-
-Public Class TmpSerialPeer
-    Implements IDisposable
-    Private ReadOnly socat As Process
-    Private ReadOnly rd As IO.Stream, wr As IO.Stream
-    Public ReadOnly Received As New List(Of String)
-    Public Sub New(ByVal portPath As String, ByVal answer As Func(Of String, String))
-        socat = Process.Start(New ProcessStartInfo("socat", "pty,raw,echo=0,link=" & portPath & " pty,raw,echo=0,link=" & portPath & ".peer") With {.UseShellExecute = False})
-        For i = 1 To 100
-            If IO.File.Exists(portPath & ".peer") Then Exit For
-            Threading.Thread.Sleep(50)
-        Next
-        rd = New IO.FileStream(portPath & ".peer", IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite)
-        wr = New IO.FileStream(portPath & ".peer", IO.FileMode.Open, IO.FileAccess.Write, IO.FileShare.ReadWrite)
-        Dim t As New Threading.Thread(Sub()
-                                          Dim line As New System.Text.StringBuilder
-                                          Dim one(0) As Byte
-                                          Try
-                                              Do While rd.Read(one, 0, 1) = 1
-                                                  Dim c = ChrW(one(0))
-                                                  If c = vbLf Or c = vbCr Then
-                                                      If line.Length = 0 Then Continue Do
-                                                      SyncLock Received
-                                                          Received.Add(line.ToString())
-                                                      End SyncLock
-                                                      Dim reply = answer(line.ToString())
-                                                      line.Clear()
-                                                      If reply IsNot Nothing Then
-                                                          Dim b = System.Text.Encoding.ASCII.GetBytes(reply & vbCrLf)
-                                                          wr.Write(b, 0, b.Length) : wr.Flush()
-                                                      End If
-                                                  Else
-                                                      line.Append(c)
-                                                  End If
-                                              Loop
-                                          Catch
-                                          End Try
-                                      End Sub) With {.IsBackground = True}
-        t.Start()
-    End Sub
-    Public Function Lines() As String()
-        SyncLock Received
-            Return Received.ToArray()
-        End SyncLock
-    End Function
-    Public Sub Dispose() Implements IDisposable.Dispose
-        If Not socat.HasExited Then socat.Kill()
-        rd.Dispose() : wr.Dispose()
+        Dim made As New List(Of String), rebuilt As New List(Of String)
+        Run(Sub()
+                For i = 0 To 17
+                    Dim d As New DeviceSetDialog With {.Dev_Num = 1}
+                    d.Show()
+                    d.ComboDev.SelectedIndex = i
+                    Dim model = d.ComboDev.Text
+                    d.OKButton.PerformClick()
+                    made.Add(model & "=" & SGobj(1).GetType().Name)
+                    SGobj(1) = Nothing
+                    Ui.CallPrivate(f, "Set_SGObj", CShort(1))
+                    rebuilt.Add(model & "=" & SGobj(1).GetType().Name)
+                Next
+            End Sub)
+        Assert.Equal(made, rebuilt)
+        Assert.Equal(18, made.Distinct().Count())
     End Sub
 End Class

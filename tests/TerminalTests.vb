@@ -15,6 +15,7 @@ Public Class TerminalTests
     ''' connection probe and marks it connected as the dialog's OK does. Returns its list number.
     ''' </summary>
     Private Shared Function AddController(ByVal f As MainForm, ByVal devIF As Short, ByVal devNo As Short, ByVal connect As Boolean) As Short
+        ' The device list outlives Behind.Start; emptied as MainForm's clear of the list does.
         DeviceList.Class_Initialize_Renamed()
         EnvController.Class_Initialize_Renamed()
         Ui.Run(Sub() Ui.CallPrivate(f, "CommandAdd_Click", f.CommandAdd, EventArgs.Empty),
@@ -111,77 +112,11 @@ Public Class TerminalTests
         Return New Responder(AddressOf New StageResponder().Answer)
     End Function
 
-    ''' <summary>
-    ''' A serial line made as Responder(portPath) makes it (a socat pty pair, the port's end named
-    ''' path in the current directory), answering on the peer end through a read stream and a write
-    ''' stream: with Responder's one read-write FileStream, Mono sends back what it had read of the
-    ''' line (e.g. "Q:" & vbCr) ahead of each answer. Responder's Kill also leaves the links behind.
-    ''' </summary>
-    Private NotInheritable Class SerialPeer
-        Implements IDisposable
-        Private ReadOnly received As New List(Of String)
-        Private ReadOnly path As String
-        Private ReadOnly socat As Process
-        Private ReadOnly reader, writer As IO.FileStream
-
-        Public Sub New(ByVal path As String, ByVal answer As Func(Of String, String))
-            Me.path = path
-            IO.File.Delete(path)
-            IO.File.Delete(path & ".peer")
-            socat = Process.Start(New ProcessStartInfo("socat", "pty,raw,echo=0,link=" & path & " pty,raw,echo=0,link=" & path & ".peer") With {.UseShellExecute = False})
-            For i = 1 To 100
-                If IO.File.Exists(path & ".peer") Then Exit For
-                Threading.Thread.Sleep(50)
-            Next
-            reader = New IO.FileStream(path & ".peer", IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite, 1)
-            writer = New IO.FileStream(path & ".peer", IO.FileMode.Open, IO.FileAccess.Write, IO.FileShare.ReadWrite, 1)
-            Dim worker As New Threading.Thread(Sub() Serve(answer)) With {.IsBackground = True}
-            worker.Start()
-        End Sub
-
-        Private Sub Serve(ByVal answer As Func(Of String, String))
-            Dim line As New Text.StringBuilder
-            Dim one(0) As Byte
-            Try
-                Do While reader.Read(one, 0, 1) = 1
-                    Dim c = ChrW(one(0))
-                    If c <> vbCr AndAlso c <> vbLf Then
-                        line.Append(c)
-                    ElseIf line.Length > 0 Then
-                        SyncLock received
-                            received.Add(line.ToString())
-                        End SyncLock
-                        Dim reply = Text.Encoding.ASCII.GetBytes(answer(line.ToString()) & vbCrLf)
-                        line.Clear()
-                        writer.Write(reply, 0, reply.Length)
-                        writer.Flush()
-                    End If
-                Loop
-            Catch
-            End Try
-        End Sub
-
-        Public Function Lines() As String()
-            SyncLock received
-                Return received.ToArray()
-            End SyncLock
-        End Function
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            If Not socat.HasExited Then socat.Kill()
-            socat.WaitForExit()
-            reader.Dispose()
-            writer.Dispose()
-            IO.File.Delete(path)
-            IO.File.Delete(path & ".peer")
-        End Sub
-    End Class
-
     '--- the four terminals --------------------------------------------------
 
     <Fact>
     Public Sub Rs232cTerminalSendsTheCommandAndShowsTheAnswer()
-        Using peer As New SerialPeer("COM1", AddressOf New StageResponder().Answer)
+        Using peer As New Responder("COM1", AddressOf New StageResponder().Answer)
             Dim f = Behind.Start()
             Try
                 AddController(f, IF_RS232C, 1, True)

@@ -155,9 +155,8 @@ Public Class EnvSGTERM
             Frame7.Text = "End Symbol"
             _OptEndStr_0.Text = "Not Use"
             _OptEndStr_1.Text = "Use"
-            CmbEndType.Items.Clear()
-            CmbEndType.Items.Add("All")
-            CmbEndType.Items.Add("Sheet")
+            CmbEndType.Items(0) = "All"
+            CmbEndType.Items(1) = "Sheet"
 
             Frame12.Text = "Auto Communication Test"
             _OptAutoTest_0.Text = "No"
@@ -184,9 +183,8 @@ Public Class EnvSGTERM
             _OptExcelClose_0.Text = "Not Exit"
             _OptExcelClose_1.Text = "Exit"
             LblExcelClose.Text = "Show Message"
-            CmbExcelClose.Items.Clear()
-            CmbExcelClose.Items.Add("Yes")
-            CmbExcelClose.Items.Add("No")
+            CmbExcelClose.Items(0) = "Yes"
+            CmbExcelClose.Items(1) = "No"
 
             Frame16.Text = "Excel State (In the running of Instruction sheet) "
             Frame17.Text = "Scroll"
@@ -319,6 +317,7 @@ Public Class EnvSGTERM
 
         ' All choices already sit in the shared variables, so the caller reads them there rather
         ' than from this form.
+        Me.Close()
         Me.Dispose()
 
     End Sub
@@ -436,6 +435,7 @@ Public Class EnvSGTERM
     Private Sub CancelButton_Renamed_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CancelButton_Renamed.Click
 
         ' Cancel writes no shared variable, so a colour picked with the change button is dropped.
+        Me.Close()
         Me.Dispose()
 
     End Sub

@@ -439,13 +439,9 @@ Partial Class MainForm
         DGVSheet.RowCount = 128
 
         If Language = False Then
-            ' Items are replaced by position, so the designer must already hold at least five
-            ' items in DGVSheet_CL3.
-            DGVSheet_CL3.Items.Item(0) = FORMAT_US_ALL
-            DGVSheet_CL3.Items.Item(1) = FORMAT_US_COL
-            DGVSheet_CL3.Items.Item(2) = FORMAT_US_ROW
-            DGVSheet_CL3.Items.Item(3) = FORMAT_US_RANGE
-            DGVSheet_CL3.Items.Item(4) = FORMAT_US_FORM
+            ' Items are replaced in the designer's order, which the format codes 0 to 4 follow.
+            DGVSheet_CL3.Items.Clear()
+            DGVSheet_CL3.Items.AddRange(New Object() {FORMAT_US_ALL, FORMAT_US_COL, FORMAT_US_ROW, FORMAT_US_RANGE, FORMAT_US_FORM})
         End If
         DGVSheet_CL3.DisplayStyleForCurrentCellOnly = True
 
@@ -549,11 +545,10 @@ UnknownError:
         Else
             DGVGrid_CL5.Text = "Browse"
 
-            ' Items are replaced by position, so DGVGrid_CL6 must already hold at least three. In
-            ' Japanese mode the designer's text is kept.
-            DGVGrid_CL6.Items.Item(0) = "Send"
-            DGVGrid_CL6.Items.Item(1) = "Receive"
-            DGVGrid_CL6.Items.Item(2) = "Send&Receive"
+            ' Items are replaced in the designer's order. In Japanese mode the designer's text is
+            ' kept.
+            DGVGrid_CL6.Items.Clear()
+            DGVGrid_CL6.Items.AddRange(New Object() {"Send", "Receive", "Send&Receive"})
         End If
         DGVGrid_CL4.DisplayStyleForCurrentCellOnly = True
         DGVGrid_CL6.DisplayStyleForCurrentCellOnly = True

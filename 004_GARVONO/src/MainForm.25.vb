@@ -393,7 +393,7 @@ Partial Friend Class MainForm
 				e.Cancel = True
 			Else
 				Me.DGVGrid.Item(e.ColumnIndex, e.RowIndex).Value = UCase(buf)
-				InstSheet(CurInstSheetNo).SelectTbl(RowNo).Range = buf
+				InstSheet(CurInstSheetNo).SelectTbl(RowNo).Range = UCase(buf)
 				' An empty range resets the row to its defaults: white, no device, send and
 				' receive, result to InstBook sheet "Result".
 				If buf = "" Then

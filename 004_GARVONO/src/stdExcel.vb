@@ -144,7 +144,7 @@ ErrorHand:
 
         Dim KcBook As String
         Dim i, cnt As Short
-        i = InStrRev(stdDefine.InstBook, "\")          'ファイル名のパス名部分をカット
+        i = InStrRev(Replace(stdDefine.InstBook, "/", "\"), "\")          'ファイル名のパス名部分をカット
         If i = 0 Then
             KcBook = stdDefine.InstBook
         Else
@@ -240,7 +240,7 @@ ErrorHand:
         Dim i, cnt As Short
         ' A backslash past position 32767 overflows Short, and that raises an error that goes to
         ' the handler.
-        i = CType(InStrRev(Book, "\"), Short)          'ファイル名のパス名部分をカット
+        i = CType(InStrRev(Replace(Book, "/", "\"), "\"), Short)          'ファイル名のパス名部分をカット
         Dim KcBook As String
         If i = 0 Then
             KcBook = Book

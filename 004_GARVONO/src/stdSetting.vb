@@ -143,6 +143,7 @@ Module stdSetting
     Public Sub InitSelectTbl(ByRef ix1 As Short)
         Dim         i As Short
 
+        InstSheet(ix1).Initialize()
         For i = 0 To 255
             Call InitSelectTbl_Sub(ix1, i)
         Next
@@ -150,7 +151,6 @@ Module stdSetting
 
     Public Sub InitSelectTbl_Sub(ByRef ix1 As Short, ByRef ix2 As Short)
 
-        InstSheet(ix1).Initialize()
         InstSheet(ix1).SelectTbl(ix2).Color = System.Drawing.ColorTranslator.ToOle(System.Drawing.Color.White)
         InstSheet(ix1).SelectTbl(ix2).DeviceNo = 0
         InstSheet(ix1).SelectTbl(ix2).IOType = 2        'GPIB
