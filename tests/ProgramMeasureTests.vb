@@ -52,7 +52,7 @@ Public Class ProgramMeasureTests
         WithStageAndMeter(
             Sub(f, meter)
                 f._OptionForm_1.Checked = True
-                TypeInto(f, f.TextFile, "TextFile_Validating", outFile)
+                ChooseOutput(f, outFile)
                 Ui.CallPrivate(f, "StartMes_Click", f.StartMes, EventArgs.Empty)
                 Assert.Equal({R.str1053}, Ui.Messages)
                 Assert.Equal(9, meter.Reads)
@@ -84,7 +84,7 @@ Public Class ProgramMeasureTests
                 Excel_Close = True
                 Excel_CloseMsg = False
                 f._OptionForm_2.Checked = True
-                TypeInto(f, f.TextFile, "TextFile_Validating", book)
+                ChooseOutput(f, book)
                 Ui.CallPrivate(f, "StartMes_Click", f.StartMes, EventArgs.Empty)
                 Assert.Equal({R.str1053}, Ui.Messages)
             End Sub)
@@ -114,7 +114,7 @@ Public Class ProgramMeasureTests
                 RSobj(3).SGIOClose()
                 DeviceList.Dev_State(DeviceNumber("Meter")) = 0
                 f._OptionForm_1.Checked = True
-                TypeInto(f, f.TextFile, "TextFile_Validating", outFile)
+                ChooseOutput(f, outFile)
                 Ui.CallPrivate(f, "StartMes_Click", f.StartMes, EventArgs.Empty)
                 Assert.Equal({R.str1052}, Ui.Messages)
                 Assert.Equal(0, meter.Reads)
@@ -132,7 +132,7 @@ Public Class ProgramMeasureTests
             Sub(f, meter)
                 meter.OnRead = Sub(n) If n = 2 Then f.BeginInvoke(New MethodInvoker(Sub() Ui.CallPrivate(f, "StopMes_Click", f.StopMes, EventArgs.Empty)))
                 f._OptionForm_1.Checked = True
-                TypeInto(f, f.TextFile, "TextFile_Validating", outFile)
+                ChooseOutput(f, outFile)
                 Ui.CallPrivate(f, "StartMes_Click", f.StartMes, EventArgs.Empty)
                 Assert.Equal(2, meter.Reads)
                 Assert.True(f.StartMes.Enabled)
@@ -148,18 +148,20 @@ Public Class ProgramMeasureTests
     ''' <summary>
     ''' A fresh MainForm on the program-instruction page, a stage and an instrument registered and
     ''' connected, the procedure "stage, then instrument" at the measure position, the count 3;
-    ''' then body. Ports are closed and the peers stopped afterwards.
+    ''' then body. The output option starts at "none", as MainForm_Load leaves it for a new
+    ''' setting. Ports are closed and the peers stopped afterwards.
     ''' </summary>
-    Private Sub WithStageAndMeter(ByVal body As Action(Of MainForm, SerialMeter))
+    Private Sub WithStageAndMeter(ByVal body As Action(Of MainForm, Meter))
         Dim f = Behind.Start()
         Dim stage As New StageResponder
+        Dim meter As New Meter
         Dim mode = Mode_PGCHIT
         Using lan As New Responder(Pgc04(stage)),
-              meter As New SerialMeter(Path.Combine(Environment.CurrentDirectory, "COM3"))
+              serial As New Responder(Path.Combine(Environment.CurrentDirectory, "COM3"), AddressOf meter.Answer)
             Try
                 Ui.Run(Sub()
                            f.InitAllData()
-                           AsLoadLeavesIt(f)
+                           f._OptionForm_0.Checked = True
                            AddLanStage(f, lan.Port)
                            AddSerialMeter(f, 3)
                            f.ComboFuncMain.SelectedIndex = 2
@@ -174,16 +176,6 @@ Public Class ProgramMeasureTests
                 Mode_PGCHIT = mode
             End Try
         End Using
-    End Sub
-
-    ''' <summary>The procedure list's sorter and the output option, as MainForm_Load sets them
-    ''' (MainForm.3.vb:245-260; Behind.Start leaves them out).</summary>
-    Private Sub AsLoadLeavesIt(ByVal f As MainForm)
-        f._OptionForm_0.Checked = True
-        Dim sorter As New MainForm.ListViewItemComparer
-        sorter.ColumnModes = {MainForm.ListViewItemComparer.ComparerMode.String, MainForm.ListViewItemComparer.ComparerMode.Integer}
-        Ui.SetPrivate(f, "listViewItemSorter", sorter)
-        f.ListViewUse.ListViewItemSorter = sorter
     End Sub
 
     ''' <summary>A PGC-04 on LAN1 (the models offered on LAN are PGC-04, HIT-M and FC; SHOT-302GS
@@ -267,6 +259,13 @@ Public Class ProgramMeasureTests
                End Function)
     End Sub
 
+    ''' <summary>The output file as Browse (CommandRefFile_Click) leaves it once the file is picked;
+    ''' the file box itself is disabled.</summary>
+    Private Sub ChooseOutput(ByVal f As MainForm, ByVal file As String)
+        f.TextFile.Text = file
+        OutputFile = file
+    End Sub
+
     ''' <summary>Types text into a box and leaves it (its Validating handler runs and accepts).</summary>
     Private Sub TypeInto(ByVal f As MainForm, ByVal box As TextBox, ByVal validating As String, ByVal text As String)
         box.Text = text
@@ -279,64 +278,19 @@ Public Class ProgramMeasureTests
         Return Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "progmeas-" & Guid.NewGuid().ToString("N"))).FullName
     End Function
 
-    ''' <summary>
-    ''' The instrument on the other end of a serial pty pair (socat): it answers each query line
-    ''' with the next number. (Support's Responder(portPath) sends back what it has read before
-    ''' each answer under Mono, whose FileStream shares one buffer for reading and writing; this
-    ''' peer reads and writes the line through two streams.)
-    ''' </summary>
-    Private Class SerialMeter
-        Implements IDisposable
-        Private ReadOnly portPath As String
-        Private ReadOnly socat As Process
-        Private ReadOnly input, output As FileStream
+    ''' <summary>The instrument: it answers each query with the next number.</summary>
+    Private Class Meter
         Public Reads As Integer
         ''' <summary>Called with the query's number before it is answered.</summary>
         Public OnRead As Action(Of Integer) = Sub(n)
                                               End Sub
 
-        Public Sub New(ByVal portPath As String)
-            Me.portPath = portPath
-            File.Delete(portPath) : File.Delete(portPath & ".peer")
-            socat = Process.Start(New ProcessStartInfo("socat", "pty,raw,echo=0,link=" & portPath & " pty,raw,echo=0,link=" & portPath & ".peer") With {.UseShellExecute = False})
-            For i = 1 To 100
-                If File.Exists(portPath & ".peer") Then Exit For
-                Thread.Sleep(50)
-            Next
-            input = New FileStream(portPath & ".peer", FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
-            output = New FileStream(portPath & ".peer", FileMode.Open, FileAccess.Write, FileShare.ReadWrite)
-            Dim t As New Thread(AddressOf Serve) With {.IsBackground = True}
-            t.Start()
-        End Sub
-
-        Private Sub Serve()
-            Dim got As New System.Text.StringBuilder
-            Dim one(0) As Byte
-            Try
-                Do While input.Read(one, 0, 1) = 1
-                    If one(0) <> 10 And one(0) <> 13 Then
-                        got.Append(ChrW(one(0)))
-                    ElseIf got.ToString() = Query Then
-                        got.Clear()
-                        Dim n = Interlocked.Increment(Reads)
-                        OnRead(n)
-                        Dim reply = System.Text.Encoding.ASCII.GetBytes(CStr(n * 1.5) & vbCrLf)
-                        output.Write(reply, 0, reply.Length)
-                        output.Flush()
-                    Else
-                        got.Clear()
-                    End If
-                Loop
-            Catch
-            End Try
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            input.Dispose()
-            output.Dispose()
-            If Not socat.HasExited Then socat.Kill()
-            File.Delete(portPath) : File.Delete(portPath & ".peer")
-        End Sub
+        Public Function Answer(ByVal line As String) As String
+            If line <> Query Then Return Nothing
+            Dim n = Interlocked.Increment(Reads)
+            OnRead(n)
+            Return CStr(n * 1.5)
+        End Function
     End Class
 #End Region
 End Class

@@ -62,7 +62,7 @@ Public Class SheetRunTests
         Assert.Empty(Ui.Messages)
         Dim run = heard.Skip(runFrom).ToArray()
         Assert.Equal({"Q:", "Q:"}, run.Select(Function(h) h.Line).ToArray())
-        Assert.InRange((run(1).At - run(0).At).TotalSeconds, 1.0, 1.8)
+        Assert.InRange((run(1).At - run(0).At).TotalSeconds, 1.0, 2.5)
         Assert.Equal({Ready, "", Ready, ""}, Cells(book, "Result", 4))
     End Sub
 

@@ -1245,7 +1245,8 @@ Get_DivData_Exit:
             km = km - 0.5
         End If
         pulse = Val(km).ToString
-        Chg_Unit = CInt(pulse)
+        ' Away from zero, so that a whole number of pulses stays whole (1 - 0.5 rounds back to 1).
+        Chg_Unit = Math.Round(CDbl(pulse), MidpointRounding.AwayFromZero)
 Exit_Chg_Unit:
     End Function
     ''' <summary>
