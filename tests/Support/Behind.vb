@@ -16,7 +16,16 @@ Friend Module Behind
                    GARVONO.My.MyProject.Forms.MainForm = Nothing
                    f = GARVONO.My.MyProject.Forms.MainForm
                    StdModule.Language = japanese
+                   ' The device tables are module-level: as a fresh process has them.
+                   DeviceList = New DevListClass
+                   EnvController = New EnvControllerClass
+                   EnvKeisoku = New EnvKeisokuClass
+                   EnvSeigyo = New EnvSeigyoClass
+                   GraphicAxisCtl = New GraphicAxisCtlClass
+                   EnvExtDev = New EnvExtDevClass
+                   PGCCom.Mode_PGCHIT = False
                    ProtectFlg = True
+                   SGLCESFlg = False
                    SGLCESInfo = New SGSelect.RegInfo
                    If Not japanese Then Ui.CallPrivate(f, "Set_Language")
                    SetUp(f)
