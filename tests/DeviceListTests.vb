@@ -9,22 +9,6 @@ Public Class DeviceListTests
 
     '--- helpers -------------------------------------------------------------
 
-    ''' <summary>
-    ''' Behind.Start, with the device tables as a fresh process has them (they are module-level and
-    ''' would otherwise keep another test's devices).
-    ''' </summary>
-    Private Shared Function Start() As MainForm
-        Dim f = Behind.Start()
-        DeviceList = New DevListClass
-        EnvController = New EnvControllerClass
-        EnvKeisoku = New EnvKeisokuClass
-        EnvSeigyo = New EnvSeigyoClass
-        GraphicAxisCtl = New GraphicAxisCtlClass
-        EnvExtDev = New EnvExtDevClass
-        PGCCom.Mode_PGCHIT = False
-        Return f
-    End Function
-
     ''' <summary>Runs action once the current modal hand-off has returned, so the dialogs it opens are handed over too.</summary>
     Private Shared Function Later(ByVal f As Form, ByVal action As Action) As Boolean
         f.BeginInvoke(New MethodInvoker(Sub()
@@ -141,7 +125,7 @@ Public Class DeviceListTests
 
     <Fact>
     Public Sub AddFillsRowAndSlotsAndRefusesThe33rd()
-        Dim f = Start()
+        Dim f = Behind.Start()
         AddDevice(f, 1)
         AddDevice(f, 2)
         Assert.Equal({GARVONO.My.Resources.Resources.str123, "?", "Unknown", "Unknown", "Disable"},
@@ -171,7 +155,7 @@ Public Class DeviceListTests
     Public Sub ConfigureShot302GSOnLanPassesTheTestWithQ()
         Dim stage As New StageResponder
         Using peer As New Responder(AddressOf stage.Answer)
-            Dim f = Start()
+            Dim f = Behind.Start()
             Dim shown = AddShot302GSOnLan(f, peer.Port)
             Assert.Equal({"+000000000,+000000000,K,K,R", "1"}, shown.ToArray())
             Assert.Contains("Q:", peer.Lines())
@@ -194,7 +178,7 @@ Public Class DeviceListTests
         Try
             Dim stage As New StageResponder
             Using peer As New Responder("COM1", AddressOf stage.Answer)
-                Dim f = Start()
+                Dim f = Behind.Start()
                 AddDevice(f, 1)
                 Pick(f, 1)
                 Dim shown As New List(Of String)
@@ -229,7 +213,7 @@ Public Class DeviceListTests
     <Fact>
     Public Sub TestStringWithoutReplyGivesNG()
         Using peer As New Responder(Function(l) If(l = "Q:", "+000000000,+000000000,K,K,R", Nothing))
-            Dim f = Start()
+            Dim f = Behind.Start()
             AddDevice(f, 1)
             Pick(f, 1)
             Dim shown As New List(Of String)
@@ -251,7 +235,7 @@ Public Class DeviceListTests
 
     <Fact>
     Public Sub Rs232cSettingsHandsBackBaudAndPortToRSobj()
-        Dim f = Start()
+        Dim f = Behind.Start()
         AddDevice(f, 1)
         Pick(f, 1)
         Dim given As String = Nothing
@@ -298,7 +282,7 @@ Public Class DeviceListTests
 
     <Fact>
     Public Sub ControllerParametersAreKeptOnOkAndDroppedOnCancel()
-        Dim f = Start()
+        Dim f = Behind.Start()
         AddDevice(f, 1)
         Pick(f, 1)
         Configure(f, Sub(d)
@@ -335,7 +319,7 @@ Public Class DeviceListTests
 
     <Fact>
     Public Sub DeleteRemovesTheDeviceAndRefusesOneInUse()
-        Dim f = Start()
+        Dim f = Behind.Start()
         AddDevice(f, 1)
         AddDevice(f, 2)
         Pick(f, 1)
@@ -362,7 +346,7 @@ Public Class DeviceListTests
     Public Sub ClearEmptiesTheList()
         Dim stage As New StageResponder
         Using peer As New Responder(AddressOf stage.Answer)
-            Dim f = Start()
+            Dim f = Behind.Start()
             AddShot302GSOnLan(f, peer.Port)
             AddDevice(f, 2)
             Run(Sub() Ui.CallPrivate(f, "CommandClear_Click", f.CommandClear, EventArgs.Empty))
@@ -382,7 +366,7 @@ Public Class DeviceListTests
         Dim file = Path.Combine(Path.GetTempPath(), "dev-" & Guid.NewGuid().ToString("N") & ".sgv")
         Try
             Using peer As New Responder(AddressOf stage.Answer)
-                Dim f = Start()
+                Dim f = Behind.Start()
                 AddShot302GSOnLan(f, peer.Port)
                 EnvController.AxisName(1, 1) = "Xstage"
                 Pick(f, 1)
@@ -413,7 +397,7 @@ Public Class DeviceListTests
 
     <Fact>
     Public Sub SetSGObjMakesTheDriverThatTheModelChoiceNames()
-        Dim f = Start()
+        Dim f = Behind.Start()
         AddDevice(f, 1)
         Pick(f, 1)
         Dim made As New List(Of String), rebuilt As New List(Of String)

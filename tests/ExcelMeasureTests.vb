@@ -20,13 +20,8 @@ Public Class ExcelMeasureTests
 
     Public Sub New()
         Call New ExcelAutomation.Application().Quit()
-        DeviceList = New DevListClass
-        EnvController = New EnvControllerClass
-        EnvKeisoku = New EnvKeisokuClass
-        EnvSeigyo = New EnvSeigyoClass
-        EnvExtDev = New EnvExtDevClass
         f = Behind.Start()
-        ShownBehindTheCheck(f)
+        Behind.Show(f)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -71,7 +66,7 @@ Public Class ExcelMeasureTests
         Ui.Run(Sub()
                    f._OptSave_1.Checked = True
                    Ui.CallPrivate(f, "CmdSaveFileRef_Click", f, EventArgs.Empty)
-               End Sub, Function(m) Choose(f.CDlSave, m, text))
+               End Sub, Function(m) Ui.AnswerFile(m, text))
         Start()
         Assert.Empty(Ui.Messages)
         Dim lines = File.ReadAllLines(text)
@@ -149,18 +144,6 @@ Public Class ExcelMeasureTests
 #End Region
 
 #Region "Set-up"
-    ''' <summary>Behind the check MainForm_Load has run and the window is on screen. The job's own
-    ''' MainForm.Show() (ReadyExcelMeasTab, StartMeasEnd) must not run MainForm_Load (the check)
-    ''' at a first showing, so it is taken off the Load event before the window shows.</summary>
-    Private Shared Sub ShownBehindTheCheck(ByVal f As MainForm)
-        Dim events = CType(GetType(ComponentModel.Component).GetProperty("Events", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f), ComponentModel.EventHandlerList)
-        Dim key = GetType(Form).GetField("LoadEvent", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
-        For Each d In events(key).GetInvocationList()
-            If d.Method.Name = "MainForm_Load" Then events.RemoveHandler(key, d)
-        Next
-        Ui.Run(Sub() f.Show())
-    End Sub
-
     ''' <summary>Adds a device with the program's Add dialog: option 0 controller, 1 instrument,
     ''' 4 external device.</summary>
     Private Function AddDevice(ByVal optionNo As Integer) As Short
@@ -212,7 +195,7 @@ Public Class ExcelMeasureTests
                    f.SSTab1.SelectedIndex = 1
                    Ui.CallPrivate(f, "CmdInstFileRef_Click", f, EventArgs.Empty)
                End Sub,
-               Function(m) Choose(f.CDlOpen, m, book))
+               Function(m) Ui.AnswerFile(m, book))
         Assert.Empty(Ui.Messages)
     End Sub
 
@@ -225,16 +208,6 @@ Public Class ExcelMeasureTests
                End Sub)
         Assert.Equal(item, f.DGV(col, 0).Value)
     End Sub
-
-    ''' <summary>Types the file's name into a file dialog and presses its Open/Save button.</summary>
-    Private Shared Function Choose(ByVal dialog As FileDialog, ByVal m As Form, ByVal file As String) As Boolean
-        Dim field = Function(name As String) GetType(FileDialog).GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(dialog)
-        If field("form") IsNot m Then Return False
-        CType(field("fileNameComboBox"), ComboBox).Text = file
-        ' Pressed after this tick, so that a question the dialog asks (overwrite?) is answered.
-        m.BeginInvoke(New MethodInvoker(AddressOf CType(field("openSaveButton"), Button).PerformClick))
-        Return True
-    End Function
 
     ''' <summary>StartExcel; each tick of the step form's window (while it is open) goes to onStep.</summary>
     Private Sub Start(Optional ByVal onStep As Action(Of Form) = Nothing, Optional ByVal onModal As Func(Of Form, Boolean) = Nothing)

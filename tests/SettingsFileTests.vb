@@ -59,7 +59,7 @@ Public Class SettingsFileTests
                        End Sub)
                 Assert.Equal(2, procRows.Length)
 
-                Ui.Run(Sub() f.Mnu_File_Save_Click(f.Mnu_File_Save, EventArgs.Empty), PickFile(f.CDlSave, sga))
+                Ui.Run(Sub() f.Mnu_File_Save_Click(f.Mnu_File_Save, EventArgs.Empty), Function(m) Ui.AnswerFile(m, sga))
                 Assert.True(Ui.Messages.Count = 0, String.Join(" // ", Ui.Messages))
                 Assert.StartsWith("[Program]" & GARVONO.My.MyProject.Application.Info.Title, File.ReadAllLines(sga)(0))
 
@@ -357,23 +357,9 @@ Public Class SettingsFileTests
         End Try
     End Sub
 
-    ''' <summary>Answers the program's file dialog: types the path and presses Open/Save.</summary>
-    Private Shared Function PickFile(dlg As FileDialog, fileName As String) As Func(Of Form, Boolean)
-        Return Function(d)
-                   Dim form = GetType(CommonDialog).GetField("form", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(dlg)
-                   If d IsNot form Then Return False
-                   Dim fd = GetType(FileDialog)
-                   CType(fd.GetField("fileNameComboBox", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(dlg), ComboBox).Text = fileName
-                   Dim openSave = CType(fd.GetField("openSaveButton", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(dlg), Button)
-                   ' Pressed after this tick, so a message box the dialog opens is answered as usual.
-                   d.BeginInvoke(New MethodInvoker(AddressOf openSave.PerformClick))
-                   Return True
-               End Function
-    End Function
-
     ''' <summary>File > Load settings, answering the program's open dialog with the path.</summary>
     Private Shared Sub LoadFile(f As MainForm, fileName As String)
-        Ui.Run(Sub() f.Mnu_File_Load_Click(f.Mnu_File_Load, EventArgs.Empty), PickFile(f.CDlOpen, fileName))
+        Ui.Run(Sub() f.Mnu_File_Load_Click(f.Mnu_File_Load, EventArgs.Empty), Function(m) Ui.AnswerFile(m, fileName))
     End Sub
 
     ''' <summary>Writes a settings file as the older programs did, with CRLF line ends.</summary>

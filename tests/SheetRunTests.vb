@@ -28,13 +28,7 @@ Public Class SheetRunTests
                                  Return stage.Answer(l)
                              End Function)
         f = Behind.Start()
-        DeviceList = New DevListClass
-        EnvController = New EnvControllerClass
-        EnvKeisoku = New EnvKeisokuClass
-        EnvSeigyo = New EnvSeigyoClass
-        GraphicAxisCtl = New GraphicAxisCtlClass
-        EnvExtDev = New EnvExtDevClass
-        ShownBehindTheCheck(f)
+        Behind.Show(f)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -150,7 +144,7 @@ Public Class SheetRunTests
         Dim b = Workbook("B.xlsx", "FXA1:M:1+P200", "FXA1:G:", "FXA1:Q:", "END")
         Auto_Test = True
         Dim sgaA = Path.Combine(dir, "A.sga"), sgaB = Path.Combine(dir, "B.sga")
-        Ui.Run(Sub() f.Mnu_File_Save_Click(f.Mnu_File_Save, EventArgs.Empty), Function(m) AnswerFile(m, sgaA))
+        Ui.Run(Sub() f.Mnu_File_Save_Click(f.Mnu_File_Save, EventArgs.Empty), Function(m) Ui.AnswerFile(m, sgaA))
         File.WriteAllText(sgaB, File.ReadAllText(sgaA).Replace(a, b))
         Dim sgt = Path.Combine(dir, "GARVONO.sgt")
         File.WriteAllLines(sgt, {sgaA, "", sgaB})
@@ -206,7 +200,7 @@ Public Class SheetRunTests
         Assert.Equal("Send&Receive", f.DGVGrid(5, 0).Value)
         Ui.Run(Sub() Ui.CallPrivate(f, "DGVGrid_CellContentClick", f.DGVGrid, New DataGridViewCellEventArgs(4, 0)),
                Function(m)
-                   If AnswerFile(m, answers) Then Return True
+                   If Ui.AnswerFile(m, answers) Then Return True
                    Dim r = TryCast(m, ResultSetDialog)
                    If r Is Nothing Then Return False
                    Return Later(r, Sub()
@@ -314,7 +308,7 @@ Public Class SheetRunTests
             Assert.Equal(terminal, TerminalEnv())
 
             Dim sga = Path.Combine(dir, "env.sga")
-            Ui.Run(Sub() f.Mnu_File_Save_Click(f.Mnu_File_Save, EventArgs.Empty), Function(m) AnswerFile(m, sga))
+            Ui.Run(Sub() f.Mnu_File_Save_Click(f.Mnu_File_Save, EventArgs.Empty), Function(m) Ui.AnswerFile(m, sga))
             Ui.Run(Sub()
                        f.InitAllData()
                        PlanEndStrFlg = False
@@ -359,7 +353,7 @@ Public Class SheetRunTests
         Dim failures As New List(Of Exception)
         Ui.Run(Sub() Ui.CallPrivate(f, "Mnu_Env_SGTERM_Click", f, EventArgs.Empty),
                Function(m)
-                   If AnswerFile(m, listed) Then Return True
+                   If Ui.AnswerFile(m, listed) Then Return True
                    If TypeOf m Is EnvSGTERM Then Return Later(m, Sub() answer(CType(m, EnvSGTERM)), failures)
                    If TypeOf m Is FormatDialog Then
                        Dim fd = CType(m, FormatDialog)
@@ -412,17 +406,6 @@ Public Class SheetRunTests
 #End Region
 
 #Region "Set-up"
-    ''' <summary>Behind the check MainForm_Load has run and the window is on screen: the run's own
-    ''' MainForm.Show() must not run MainForm_Load (the check), so it is taken off the Load event.</summary>
-    Private Shared Sub ShownBehindTheCheck(ByVal f As MainForm)
-        Dim events = CType(GetType(ComponentModel.Component).GetProperty("Events", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f), ComponentModel.EventHandlerList)
-        Dim key = GetType(Form).GetField("LoadEvent", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
-        For Each d In events(key).GetInvocationList()
-            If d.Method.Name = "MainForm_Load" Then events.RemoveHandler(key, d)
-        Next
-        Ui.Run(Sub() f.Show())
-    End Sub
-
     ''' <summary>Runs action once the current modal hand-off has returned, so that the dialogs it
     ''' opens are handed over too; what it throws is kept in failures.</summary>
     Private Shared Function Later(ByVal m As Form, ByVal action As Action, Optional ByVal failures As List(Of Exception) = Nothing) As Boolean
@@ -502,7 +485,7 @@ Public Class SheetRunTests
         Ui.Run(Sub() f.SSTab1.SelectedIndex = 1)
         Dim book = Workbook("Inst.xlsx", cells)
         Ui.Run(Sub() Ui.CallPrivate(f, "CmdRefInstBook_Click", f.CmdRefInstBook, EventArgs.Empty),
-               Function(m) AnswerFile(m, book))
+               Function(m) Ui.AnswerFile(m, book))
         Click("CmdGetSheet")
         Assert.Equal("Steps", f.DGVSheet(1, 0).Value)
         Ui.Run(Sub()
@@ -534,20 +517,6 @@ Public Class SheetRunTests
             book.Write(s)
         End Using
         Return file
-    End Function
-
-    ''' <summary>
-    ''' Answers a file dialog as a user does: types path as the file name and presses Open/Save
-    ''' (Mono's dialog form, CommonDialog.DialogForm, and its FileDialog's own controls).
-    ''' </summary>
-    Private Shared Function AnswerFile(ByVal m As Form, ByVal path As String) As Boolean
-        Dim fl = BindingFlags.Instance Or BindingFlags.NonPublic
-        Dim owner = m.GetType().GetField("owner", fl)
-        If owner Is Nothing OrElse Not TypeOf owner.GetValue(m) Is FileDialog Then Return False
-        Dim d = CType(owner.GetValue(m), FileDialog)
-        CType(GetType(FileDialog).GetField("fileNameComboBox", fl).GetValue(d), ComboBox).Text = path
-        CType(GetType(FileDialog).GetField("openSaveButton", fl).GetValue(d), Button).PerformClick()
-        Return True
     End Function
 
     ''' <summary>The texts of the first n cells of column A of a sheet of a saved workbook.</summary>

@@ -68,7 +68,7 @@ Public Class StageWindowTests
                Function(m)
                    Dim g = TryCast(m, GraphicAxisCtlForm)
                    If g Is Nothing Then Return onModal IsNot Nothing AndAlso onModal(m)
-                   If Not Shown(g) Then Return False
+                   If Not Ui.IsShown(g) Then Return False
                    g.BeginInvoke(New MethodInvoker(Sub()
                                                        Try
                                                            body(g)
@@ -82,14 +82,6 @@ Public Class StageWindowTests
                End Function)
         If failure IsNot Nothing Then Throw New Exception("graphic window: " & failure.Message, failure)
     End Sub
-
-    ''' <summary>
-    ''' True once the form's Load has run and Shown was raised (Mono's Form.shown_raised): the
-    ''' window is visible while its Load still runs and pumps messages.
-    ''' </summary>
-    Private Shared Function Shown(ByVal f As Form) As Boolean
-        Return CBool(GetType(Form).GetField("shown_raised", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(f))
-    End Function
 
     Private Shared Function Click(ByVal x As Integer, ByVal y As Integer) As MouseEventArgs
         Return New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)
@@ -206,20 +198,6 @@ Public Class StageWindowTests
         End Using
     End Sub
 
-    ''' <summary>
-    ''' Answers a file dialog as a user does: types path as the file name and presses Open/Save
-    ''' (Mono's dialog form, CommonDialog.DialogForm, and its FileDialog's own controls).
-    ''' </summary>
-    Private Shared Function AnswerFile(ByVal m As Form, ByVal path As String) As Boolean
-        Dim fl = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
-        Dim owner = m.GetType().GetField("owner", fl)
-        If owner Is Nothing OrElse Not TypeOf owner.GetValue(m) Is FileDialog OrElse Not Shown(m) Then Return False
-        Dim d = CType(owner.GetValue(m), FileDialog)
-        CType(GetType(FileDialog).GetField("fileNameComboBox", fl).GetValue(d), ComboBox).Text = path
-        CType(GetType(FileDialog).GetField("openSaveButton", fl).GetValue(d), Button).PerformClick()
-        Return True
-    End Function
-
     <Fact>
     Public Sub GraphicWindowPointsSavedToSgpLoadBack()
         Dim stage As New StageResponder
@@ -242,7 +220,7 @@ Public Class StageWindowTests
                                          Next
                                          g.mnuFileLoad.PerformClick()
                                          Assert.Equal({"0", "0", "0", "1200", "-300", "0"}, {g.DGV1(1, 1).Value, g.DGV1(1, 2).Value, g.DGV1(1, 3).Value, g.DGV1(2, 1).Value, g.DGV1(2, 2).Value, g.DGV1(2, 3).Value}.Select(Function(v) CStr(v)).ToArray())
-                                     End Sub, Function(m) AnswerFile(m, file))
+                                     End Sub, Function(m) Ui.AnswerFile(m, file))
                 Assert.Equal("[MemoryNum]10", IO.File.ReadAllLines(file)(0))
             Finally
                 Ui.Run(Sub() RemoveController(n))

@@ -33,6 +33,20 @@ Friend Module Behind
         Return f
     End Function
 
+    ''' <summary>
+    ''' Puts the form set up by Start on screen, as the program has it after its Load: the job's own
+    ''' MainForm.Show() must not run MainForm_Load (the check) at a first showing, so that handler
+    ''' is taken off the form's Load event first.
+    ''' </summary>
+    Public Sub Show(ByVal f As MainForm)
+        Dim events = CType(GetType(System.ComponentModel.Component).GetProperty("Events", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(f), System.ComponentModel.EventHandlerList)
+        Dim key = GetType(Form).GetField("LoadEvent", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic).GetValue(Nothing)
+        For Each d In events(key).GetInvocationList()
+            If d.Method.Name = "MainForm_Load" Then events.RemoveHandler(key, d)
+        Next
+        Ui.Run(Sub() f.Show())
+    End Sub
+
     Private Sub SetUp(ByVal f As MainForm)
         Ui.SetPrivate(f, "_tabPageManager", New TabPageManager(f.SSTab1))
         f.SSTab1.SelectedIndex = 0

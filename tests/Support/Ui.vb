@@ -67,6 +67,21 @@ Public Module Ui
         Return fi Is Nothing OrElse CBool(fi.GetValue(f))
     End Function
 
+    ''' <summary>
+    ''' Answers a file dialog as a user does: types path as the file name and presses Open/Save
+    ''' (Mono's dialog form, CommonDialog.DialogForm, and its FileDialog's own controls).
+    ''' </summary>
+    Public Function AnswerFile(ByVal m As Form, ByVal path As String) As Boolean
+        Dim fl = BindingFlags.Instance Or BindingFlags.NonPublic
+        Dim owner = m.GetType().GetField("owner", fl)
+        If owner Is Nothing OrElse Not TypeOf owner.GetValue(m) Is FileDialog OrElse Not IsShown(m) Then Return False
+        Dim d = CType(owner.GetValue(m), FileDialog)
+        CType(GetType(FileDialog).GetField("fileNameComboBox", fl).GetValue(d), ComboBox).Text = path
+        ' Pressed after this tick, so that a question the dialog asks (overwrite?) is answered too.
+        m.BeginInvoke(New MethodInvoker(AddressOf CType(GetType(FileDialog).GetField("openSaveButton", fl).GetValue(d), Button).PerformClick))
+        Return True
+    End Function
+
     Public Function IsMessageBox(ByVal f As Form) As Boolean
         Return f.GetType().FullName.Contains("MessageBox")
     End Function
