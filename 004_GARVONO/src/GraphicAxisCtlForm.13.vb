@@ -287,29 +287,20 @@ errHandle:
     ''' move runs; CurX, CurY and CurZ follow it and the current position mark moves with it.
     ''' Load reads the positions itself once the plots are ready.
     ''' </summary>
-    Private Sub _TextCurrentPos_0_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _TextCurrentPos_0.TextChanged
+    Private Sub _TextCurrentPos_XY_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _TextCurrentPos_0.TextChanged, _TextCurrentPos_1.TextChanged
         Dim PctX, PctY As Single
         If FormLoadFlg = True Then Exit Sub
         Call ConvZahyoToPctZahyo(0, CurX, PctX)
         Call ConvZahyoToPctZahyo(1, CurY, PctY)
         Call DrawPoint(PctArea, PctX, PctY, ColorTranslator.ToOle(PctArea.BackColor))
-        CurX = Val(_TextCurrentPos_0.Text)
+        If eventSender Is _TextCurrentPos_0 Then
+            CurX = Val(_TextCurrentPos_0.Text)
+        Else
+            CurY = Val(_TextCurrentPos_1.Text)
+        End If
         Call DispZeroLine(PctArea)
         Call DispGrid(PctArea)
         Call ConvZahyoToPctZahyo(0, CurX, PctX)
-        Call DrawPoint(PctArea, PctX, PctY, &HFFFF00)
-        PctArea.Refresh()
-    End Sub
-
-    Private Sub _TextCurrentPos_1_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _TextCurrentPos_1.TextChanged
-        Dim PctX, PctY As Single
-        If FormLoadFlg = True Then Exit Sub
-        Call ConvZahyoToPctZahyo(0, CurX, PctX)
-        Call ConvZahyoToPctZahyo(1, CurY, PctY)
-        Call DrawPoint(PctArea, PctX, PctY, ColorTranslator.ToOle(PctArea.BackColor))
-        CurY = Val(_TextCurrentPos_1.Text)
-        Call DispZeroLine(PctArea)
-        Call DispGrid(PctArea)
         Call ConvZahyoToPctZahyo(1, CurY, PctY)
         Call DrawPoint(PctArea, PctX, PctY, &HFFFF00)
         PctArea.Refresh()
