@@ -322,9 +322,12 @@ Public Class DeviceListTests
         Dim f = Behind.Start()
         AddDevice(f, 1)
         AddDevice(f, 2)
+        DeviceList.Dev_Alias(1) = "ST1"
+        DeviceList.Dev_Alias(2) = "DM1"
         Pick(f, 1)
         Run(Sub() Ui.CallPrivate(f, "CommandDel_Click", f.CommandDel, EventArgs.Empty))
         Assert.Equal(1, f.ListView1.Items.Count)
+        Assert.Equal("DM1", DeviceList.Dev_Alias(1))
         Assert.Equal(GARVONO.My.Resources.Resources.str124, f.ListView1.Items(0).Text)
         Assert.Equal(2S, DeviceList.Dev_kind(1))
         Assert.True(DeviceList.Dev_Exist(1))
@@ -382,6 +385,7 @@ Public Class DeviceListTests
 
                 Run(Sub() f.Mnu_DeviceFile_Load_Click(f.Mnu_DeviceFile_Load, EventArgs.Empty), fileDialog)
                 Assert.Equal({GARVONO.My.Resources.Resources.str123, "LAN", "LAN1"}, {f.ListView1.Items(0).Text, f.ListView1.Items(0).SubItems(2).Text, f.ListView1.Items(0).SubItems(3).Text})
+                Assert.Equal("1", f.TextCntMark.Text)
                 Assert.Equal({1S, 60S, 4S, 1S}, {DeviceList.Dev_kind(1), DeviceList.Dev_Mark(1), DeviceList.Dev_IF(1), DeviceList.Dev_No(1)})
                 Assert.Equal(("127.0.0.1", peer.Port), (LANobj(1).Host, LANobj(1).PortNum))
                 Assert.Equal("Xstage", EnvController.AxisName(DeviceList.Dev_Env(1), 1))

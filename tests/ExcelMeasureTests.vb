@@ -61,7 +61,9 @@ Public Class ExcelMeasureTests
         Assert.IsType(Of Date)(title.Cells(16, 2).Value)
         Assert.Equal(book, title.Cells(5, 2).Value)
 
-        ' The same plan into a text file.
+        ' The same plan into a text file, the reading now split into two values at the point.
+        EnvKeisoku.Data_Div(DeviceList.Dev_Env(2)) = 2
+        EnvKeisoku.Sep_Str(DeviceList.Dev_Env(2)) = "."
         Dim text = Path.Combine(dir, "result.txt")
         Ui.Run(Sub()
                    f._OptSave_1.Checked = True
@@ -70,9 +72,9 @@ Public Class ExcelMeasureTests
         Start()
         Assert.Empty(Ui.Messages)
         Dim lines = File.ReadAllLines(text)
-        Dim head = Array.IndexOf(lines, "Stage_Axis1(Pulse),Stage_Axis2(Pulse),Meter_Data1,")
+        Dim head = Array.IndexOf(lines, "Stage_Axis1(Pulse),Stage_Axis2(Pulse),Meter_Data1,Meter_Data2,")
         Assert.True(head > 0, String.Join(vbLf, lines))
-        Assert.Equal({"1000,2000,3.5", "1500,-500,4.5", "0,300,5.5", ""}, lines.Skip(head + 1).Take(4).ToArray())
+        Assert.Equal({"1000,2000,3,5", "1500,-500,4,5", "0,300,5,5", ""}, lines.Skip(head + 1).Take(4).ToArray())
         Assert.Equal({GARVONO.My.Resources.Resources.str1076, GARVONO.My.Resources.Resources.str1077, GARVONO.My.Resources.Resources.str1078}, lines.Skip(head + 5).Select(Function(l) l.Split(","c)(0)).ToArray())
         Assert.Equal(head + 8, lines.Length)
     End Sub
@@ -81,6 +83,7 @@ Public Class ExcelMeasureTests
     Public Sub StepRunWritesARowWithItsMarkForEachNext()
         AddStageAndMeter()
         OpenPlan(Instructions("Plan.xlsx", {"X", "Y", "Meter"}, {1000, 2000}, {1500, -500}, {0, 300}))
+        Assert.Equal({GARVONO.My.Resources.Resources.str512, GARVONO.My.Resources.Resources.str513}, f.CmbMeasType.Items.Cast(Of String)())
         Ui.Run(Sub()
                    f.CmbMeasType.SelectedIndex = 1
                    f.TxtMark.Text = "OK"

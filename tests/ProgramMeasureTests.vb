@@ -51,6 +51,7 @@ Public Class ProgramMeasureTests
         Dim outFile = Path.Combine(NewFolder(), "result.txt")
         WithStageAndMeter(
             Sub(f, meter)
+                Assert.Equal({"LAN", "LAN1"}, f.ListViewUse.FindItemWithText("Stage").SubItems.Cast(Of ListViewItem.ListViewSubItem).Skip(1).Take(2).Select(Function(c) c.Text))
                 f._OptionForm_1.Checked = True
                 ChooseOutput(f, outFile)
                 Ui.CallPrivate(f, "StartMes_Click", f.StartMes, EventArgs.Empty)
@@ -104,15 +105,18 @@ Public Class ProgramMeasureTests
     End Sub
 
     ''' <summary>A device of the procedure whose line was closed since (DeviceSetDialog's OK with
-    ''' the port off leaves it unconnected): the start is refused with the code's message, and
-    ''' nothing is asked or written.</summary>
+    ''' the port off leaves it unconnected): DeviceUseDialog then lists only the other device, and
+    ''' choosing it adds that device; the start is refused with the code's message, and nothing is
+    ''' asked or written.</summary>
     <Fact>
     Public Sub RunWithAnUnconnectedDeviceIsRefused()
         Dim outFile = Path.Combine(NewFolder(), "result.txt")
         WithStageAndMeter(
             Sub(f, meter)
-                RSobj(3).SGIOClose()
-                DeviceList.Dev_State(DeviceNumber("Meter")) = 0
+                LANobj(1).SGIOClose()
+                DeviceList.Dev_State(DeviceNumber("Stage")) = 0
+                UseDevice(f, "Meter", 3)
+                Assert.Equal({DeviceNumber("Meter")}, ExeProc(3).Exe_Tbl.Skip(1).Take(ExeProc(3).Exe_Cnt))
                 f._OptionForm_1.Checked = True
                 ChooseOutput(f, outFile)
                 Ui.CallPrivate(f, "StartMes_Click", f.StartMes, EventArgs.Empty)

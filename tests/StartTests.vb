@@ -200,7 +200,7 @@ Public Class StartTests
                End Function)
         Assert.False(forced, "the splash did not close itself")
         Assert.Equal(GARVONO.My.MyProject.Application.Info.Title, s.LblTitle.Text)
-        Assert.Matches("^Version \d+\.\d+\.\d+$", s.LblVersion.Text)
+        Assert.Equal("Version " & VerStr, s.LblVersion.Text)
     End Sub
 
     <Fact>
@@ -215,7 +215,7 @@ Public Class StartTests
                    f.Mnu_Info_Help_Click(f.Mnu_Info_Help, EventArgs.Empty)
                End Sub)
         Assert.Equal("About " & GARVONO.My.MyProject.Application.Info.Title, about.Text)
-        Assert.Matches("^Version \d+\.\d+\.\d+$", about.LblVersion.Text)
+        Assert.Equal("Version " & VerStr, about.LblVersion.Text)
         Assert.False(about.Visible)
     End Sub
 

@@ -201,6 +201,7 @@ Friend Class DevListClass
 				Dev_kind(i) = Dev_kind(i + 1)
 				Dev_Mark(i) = Dev_Mark(i + 1)
                 Dev_Name(i) = Dev_Name(i + 1)
+                Dev_Alias(i) = Dev_Alias(i + 1)
                 Dev_IF(i) = Dev_IF(i + 1)
                 Dev_No(i) = Dev_No(i + 1)
                 Dev_State(i) = Dev_State(i + 1)

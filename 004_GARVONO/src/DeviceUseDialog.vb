@@ -226,8 +226,8 @@ Friend Class DeviceUseDialog
     Private Sub ListViewDevice_ItemSelectionChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.ListViewItemSelectionChangedEventArgs) Handles ListViewDevice.ItemSelectionChanged
         SelDevItem = e.ItemIndex
         ' ItemSelectionChanged fires on deselection as well as selection, so SelDevNo follows
-        ' whichever item changed last. DevListD turns the row index back into the device index i
-        ' stored during Load.
-        SelDevNo = DevListD(SelDevItem)
+        ' whichever item changed last. DevListD, filled from slot 1 during Load, turns the 0-based
+        ' row back into its device, less one for the 0-based SelDevListNo.
+        SelDevNo = DevListD(SelDevItem + 1) - 1
     End Sub
 End Class

@@ -154,8 +154,7 @@ Partial Friend Class MainForm
 		Label25.Height = 25
 		Label26.Top = 36
 		Label26.Height = 25
-		' Unlike ComboFunc and ComboFuncMain, this list is not cleared first. Each call appends
-		' two more entries, so this method must run only once per form.
+		CmbMeasType.Items.Clear()
 		CmbMeasType.Items.Add(My.Resources.str512)
 		CmbMeasType.Items.Add(My.Resources.str513)
 		CmdExcelClear.Text = My.Resources.str112

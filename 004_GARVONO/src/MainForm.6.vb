@@ -365,6 +365,7 @@ Partial Friend Class MainForm
 			'UPGRADE_WARNING: オブジェクト Result の既定プロパティを解決できませんでした。
 			Set_MainStatus(Result)
 		Next Result
+		DspDevCnt()
 	End Sub
 	
 	Public Sub Mnu_DeviceFile_Save_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Mnu_DeviceFile_Save.Click

@@ -352,6 +352,17 @@ Partial Friend Class MainForm
 					ListU.SubItems.Insert(2, New System.Windows.Forms.ListViewItem.ListViewSubItem(Nothing, "ID" & d.Dev_No(SetNo)))
 				End If
 				
+			ElseIf d.Dev_IF(SetNo) = 4 Then 
+				If ListU.SubItems.Count > 1 Then
+					ListU.SubItems(1).Text = "LAN"
+				Else
+					ListU.SubItems.Insert(1, New System.Windows.Forms.ListViewItem.ListViewSubItem(Nothing, "LAN"))
+				End If
+				If ListU.SubItems.Count > 2 Then
+					ListU.SubItems(2).Text = "LAN1"
+				Else
+					ListU.SubItems.Insert(2, New System.Windows.Forms.ListViewItem.ListViewSubItem(Nothing, "LAN1"))
+				End If
 			Else
 				If ListU.SubItems.Count > 1 Then
 					ListU.SubItems(1).Text = "Unknown"

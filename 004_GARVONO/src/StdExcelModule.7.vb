@@ -352,7 +352,7 @@ WriteText_Error:
     Public Function WriteTextHeader(ByRef FileNo As Short) As Boolean
         On Error GoTo WriteText_Error
 
-        Dim i As Short
+        Dim i As Short, j As Short, k As Short
         Dim s As String, s1 As String
 
         WriteTextHeader = True
@@ -430,27 +430,32 @@ WriteText_Error:
         End If
 
         s1 = ""
+        j = 1
 
         For i = 0 To Plan.AxesCount - 1
+            ' One name per result column: KekkaColNumT(i) columns for axis i.
+            For k = 1 To KekkaColNumT(i)
 
             ' An AxisIx of -1 means the axis has no controller axis, so no unit is looked up for
             ' it.
             If Plan.Axis(i).AxisIx <> -1 Then
 
-                s1 = s1 & FixedColT(i + 1) & "(" & EnvController.unit(Plan.Axis(i).EnvIx, Plan.Axis(i).AxisIx) & ")" & Text_SEPARATOR
+                s1 = s1 & FixedColT(j) & "(" & EnvController.unit(Plan.Axis(i).EnvIx, Plan.Axis(i).AxisIx) & ")" & Text_SEPARATOR
 
             Else
                 If Language = True Then
 
-                    s1 = s1 & FixedColT(i + 1) & Text_SEPARATOR
+                    s1 = s1 & FixedColT(j) & Text_SEPARATOR
 
                 Else
 
-                    s1 = s1 & FixedColT(i + 1) & Text_SEPARATOR
+                    s1 = s1 & FixedColT(j) & Text_SEPARATOR
 
                 End If
 
             End If
+            j = j + 1
+            Next k
 
         Next i
 

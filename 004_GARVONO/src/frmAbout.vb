@@ -12,7 +12,7 @@ Friend Class frmAbout
             Me.Text = "About " & My.Application.Info.Title
         End If
         LblTitle.Text = My.Application.Info.Title
-        LblVersion.Text = If(Language, "バージョン ", "Version ") & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & "." & My.Application.Info.Version.Revision
+        LblVersion.Text = If(Language, "バージョン ", "Version ") & VerStr
     End Sub
 
     Private Sub CmdOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdOK.Click

@@ -10,7 +10,7 @@ Friend Class frmSplash
 
     Private Sub frmSplash_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         LblTitle.Text = My.Application.Info.Title
-        LblVersion.Text = If(Language, "バージョン ", "Version ") & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & "." & My.Application.Info.Version.Revision
+        LblVersion.Text = If(Language, "バージョン ", "Version ") & VerStr
         Timer1.Enabled = True
     End Sub
 
