@@ -72,6 +72,7 @@ Public Class ExcelMeasureTests
         Start()
         Assert.Empty(Ui.Messages)
         Dim lines = File.ReadAllLines(text)
+        Assert.Equal("[Version]," & GARVONO.My.MyProject.Application.Info.Title & " " & VerStr, lines(0))
         Dim head = Array.IndexOf(lines, "Stage_Axis1(Pulse),Stage_Axis2(Pulse),Meter_Data1,Meter_Data2,")
         Assert.True(head > 0, String.Join(vbLf, lines))
         Assert.Equal({"1000,2000,3,5", "1500,-500,4,5", "0,300,5,5", ""}, lines.Skip(head + 1).Take(4).ToArray())

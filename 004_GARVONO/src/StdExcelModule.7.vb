@@ -363,7 +363,7 @@ WriteText_Error:
 
         EmdFileOpenFlg = True
 
-        s1 = "[" & "Version" & "]" & Text_SEPARATOR & My.Application.Info.Title & Chr(32) & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & "." & My.Application.Info.Version.Revision
+        s1 = "[" & "Version" & "]" & Text_SEPARATOR & My.Application.Info.Title & Chr(32) & VerStr
 
         PrintLine(FileNo, s1)
 
