@@ -144,9 +144,9 @@ Partial Friend Class AxisCtlClass
                     cmd = cmdStop
                     Call DelDelimiter(cmd, cmdStop)
                     res = VB.UCase(SGobj(EnvNo).Get_Stage_Status(cmdStop, AxisNo))
-                    If res = "" Or VB.IsNumeric(res) = False Then
+                    If res = "" Or VB.IsNumeric("&H" & res) = False Then
                         flg = True
-                        Exit Do                               'Timeout 又はステージからのレスポンスエラー
+                        GoTo Waitstopno                       'Timeout 又はステージからのレスポンスエラー
                     End If
 
                     ' The status reply is read as hex, e.g. "60" gives 96, where bit 40 (running)
@@ -297,6 +297,7 @@ Waitstopno:
 
 ModeGNo:
 
+            Get_GIP101Mode = False
             Acc_Flg = False
             Exit Function
 
