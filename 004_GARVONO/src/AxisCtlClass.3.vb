@@ -169,7 +169,7 @@ GetPos_Err:
         Dim cmd As String
         Dim ans As String
 
-        ' Starts True, so a Check_2Acc or initial Wait_Ready failure exits reporting success
+        ' Starts True, so a Check_2Acc failure exits reporting success
         ' without sending a command.
         ReturnOrigin = True
         ans = ""
@@ -183,7 +183,7 @@ GetPos_Err:
         ' skipped.
         If HighSpeedFlg = False Then
             If Wait_Ready() = False Then
-                Exit Function
+                GoTo Err_ReturnOrigin
             End If
         End If
 
@@ -278,7 +278,7 @@ Err_ReturnOrigin:
         'Function   : 原点復帰
         Dim cmd As String
         Dim ans As String
-        ' Like ReturnOrigin, an early Check_2Acc or Wait_Ready failure returns True.
+        ' Like ReturnOrigin, an early Check_2Acc failure returns True.
         ReturnOriginAll = True
         ans = ""
 
@@ -288,7 +288,7 @@ Err_ReturnOrigin:
 
         If HighSpeedFlg = False Then
             If Wait_Ready() = False Then
-                Exit Function
+                GoTo Err_ReturnOrigin
             End If
         End If
 
@@ -374,7 +374,7 @@ Err_ReturnOrigin:
         Dim cmd As String
         Dim ans As String
 
-        ' An early Check_2Acc or Wait_Ready failure returns True without sending a command.
+        ' An early Check_2Acc failure returns True without sending a command.
         ResetPosition = True
         ans = ""
 
@@ -385,7 +385,7 @@ Err_ReturnOrigin:
 
         If HighSpeedFlg = False Then
             If Wait_Ready() = False Then
-                Exit Function
+                GoTo Err_ReturnOrigin
             End If
         End If
 
