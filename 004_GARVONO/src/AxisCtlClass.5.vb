@@ -29,7 +29,7 @@ Partial Friend Class AxisCtlClass
         Dim AxisNo2 As Short
         Dim Val_Renamed As Double
 
-        If Not Check_2Acc() Then Return ncall
+        If Not Check_2Acc() Then Return False
         ' A zero first distance on an axis other than 0 counts as success and sends nothing, even
         ' if Vdata2 to Vdata4 are nonzero.
         If AxisNo <> 0 And Vdata1 = 0 Then
