@@ -31,8 +31,9 @@ Partial Friend Class AxisCtlClass
 
         'ＸＹ動作中でないか
         If Check_2Acc() = False Then
-            ' When Check_2Acc fails, this skips the move and the waits and returns True with
+            ' When Check_2Acc fails, this skips the move and the waits and returns False with
             ' nothing sent; Acc_Flg is left unchanged.
+            ret = False
             GoTo con_end
         End If
 
