@@ -114,7 +114,7 @@ ErrorHandler:
         '軸が動作出来る状態をチェック
         If Check_2Acc() = False Then Exit Function
         '        'レディ状態になる迄待機する
-        If Wait_Ready() = False Then Exit Function
+        If Wait_Ready() = False Then GoTo ErrorHandler
         ' Readiness was awaited above, so the mode command goes only to an axis that is not busy.
         If MarkType = MARK_FC911 Then
             ' FC911 is called through its own type; other objects are called late bound, so a
@@ -186,7 +186,7 @@ ErrorHandler:
         End If
 
         'レディ状態になる迄待機する
-        If Wait_Ready() = False Then Exit Function
+        If Wait_Ready() = False Then GoTo ErrorHandler
 
         If MarkType = MARK_FC911 Then
             ' The FC911 jog takes a third argument, passed as True.
