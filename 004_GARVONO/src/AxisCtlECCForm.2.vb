@@ -274,17 +274,6 @@ Partial Public Class AxisCtlECCForm
 
 
         Dim i As Short
-        '---メニューの表記を呼び出し
-        For i = 0 To AxisCnt - 1
-            Select Case i
-                Case 0
-                    Mnu_Dsp_Ax1.Text = EnvController.AxisName(CtlNum, i + 1)
-                Case 1
-                    Mnu_Dsp_Ax2.Text = EnvController.AxisName(CtlNum, i + 1)
-                Case 2
-                    Mnu_Dsp_Ax3.Text = EnvController.AxisName(CtlNum, i + 1)
-            End Select
-        Next i
         Mnu_Dsp_Ax1.PerformClick()
 
         Dsp_Err = False
@@ -298,6 +287,18 @@ Partial Public Class AxisCtlECCForm
         CommNo = DeviceList.Dev_No(ListNum)
         ' AxisCnt must be set before the loops below, which all run from 0 to AxisCnt - 1.
         AxisCnt = EnvController.AxisNum(CtlNum)           'フォームの座標の割り当てために軸数を最初セットしておく
+
+        '---メニューの表記を呼び出し
+        For i = 0 To AxisCnt - 1
+            Select Case i
+                Case 0
+                    Mnu_Dsp_Ax1.Text = EnvController.AxisName(CtlNum, i + 1)
+                Case 1
+                    Mnu_Dsp_Ax2.Text = EnvController.AxisName(CtlNum, i + 1)
+                Case 2
+                    Mnu_Dsp_Ax3.Text = EnvController.AxisName(CtlNum, i + 1)
+            End Select
+        Next i
 
         CommObj = Get_IOobj(CommIF, CommNo)
         CommObj.IO_Read_Stop = False
@@ -340,6 +341,7 @@ Partial Public Class AxisCtlECCForm
                     FrameAxis(0).Enabled = False
                     FrameAxis(1).Enabled = False
                     FrameAxis(2).Enabled = False
+                    Dsp_Err = True
                     Exit Sub
                 End If
             Else
@@ -384,6 +386,7 @@ Partial Public Class AxisCtlECCForm
                 ' above. On failure all axis frames and the display menu are disabled and the
                 ' error label is shown.
                 If Set_Speed4(3, i) = False Then
+                    Dsp_Err = True
                     If Language Then
                         MsgBox("速度設定エラー", MsgBoxStyle.Critical, My.Application.Info.Title)
                     Else
@@ -412,6 +415,7 @@ Partial Public Class AxisCtlECCForm
                 ' The amplitude sent is the configured value already shown in TextVolt. A failure
                 ' disables every axis frame and the menu, as the speed failure does.
                 If AxisControll(i).SetAmplitude(AxisVolt(i)) = False Then
+                    Dsp_Err = True
                     If Language Then
                         MsgBox("電圧設定エラー", MsgBoxStyle.Critical, "エラー")
                     Else
