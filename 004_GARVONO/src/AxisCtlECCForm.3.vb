@@ -232,7 +232,9 @@ Partial Public Class AxisCtlECCForm
             Else
                 MsgBox("Step move error", MsgBoxStyle.Critical, "Error")
             End If
+            Call EnableControl(Me)
             Acc_Flg = False
+            Timer1.Enabled = True
             Exit Sub
         End If
 
@@ -347,6 +349,7 @@ Partial Public Class AxisCtlECCForm
             Else
                 MsgBox("Get speed error.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Error")
             End If
+            Call EnableControl(Me)
             Acc_Flg = False
             Timer1.Enabled = True
             Exit Sub
@@ -360,6 +363,7 @@ Partial Public Class AxisCtlECCForm
             Else
                 MsgBox(My.Resources.str1015, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, My.Application.Info.Title)
             End If
+            Call EnableControl(Me)
             Acc_Flg = False
             Timer1.Enabled = True
             Exit Sub
@@ -557,6 +561,7 @@ ErrExit:
         Dim Data As Integer
         If IsNumeric(TextStep(Idx).Text) = False Then GoTo ErrExit
         DataTemp = CDbl(TextStep(Idx).Text)
+        If DataTemp < Integer.MinValue Or DataTemp > Integer.MaxValue Then GoTo ErrExit
         Data = CInt(DataTemp)
         ' The range check uses the rounded value: "3000.5" rounds to 3000 and passes, while "0.4"
         ' rounds to 0 and fails.
@@ -587,6 +592,7 @@ ErrExit:
         Dim Data As Integer
         If IsNumeric(TextVolt(Idx).Text) = False Then GoTo ErrExit
         DataTemp = CDbl(TextVolt(Idx).Text)
+        If DataTemp < Integer.MinValue Or DataTemp > Integer.MaxValue Then GoTo ErrExit
         Data = CInt(DataTemp)
         ' Same rule for 0 to 45: "45.4" gives 45 and passes, "45.5" rounds to 46 and fails, and
         ' "-0.4" gives 0 and passes.
