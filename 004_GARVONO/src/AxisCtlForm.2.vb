@@ -94,7 +94,7 @@ Partial Friend Class AxisCtlForm
 		'ＣＭＤモード以外ではＪＯＧ中にも選択可能にする
 		If Mark_Type = 78 Then
 			' In this mode the position display is halted before the speed changes, and it is
-			' resumed only after a successful Set_Speed4 below. The 10 ms pause gives the display
+			' resumed before this handler returns. The 10 ms pause gives the display
 			' time to halt.
 			AxisControll(0).Dsp_Pos_FC_Stop = True
 			System.Threading.Thread.Sleep(10)
@@ -152,7 +152,13 @@ Partial Friend Class AxisCtlForm
 		End If
 
 		'速度変更可能かチェック
-		If Check_2Acc() = False Then Exit Sub
+		If Check_2Acc() = False Then
+			If Mark_Type = 78 Then
+				AxisControll(0).Dsp_Pos_FC_Stop = False
+				AxisControll(0).Dsp_Pos_FC(30)
+			End If
+			Exit Sub
+		End If
 
 		get_endflg = True
 
@@ -206,6 +212,10 @@ Partial Friend Class AxisCtlForm
 			End If
 			' Acc_Flg is cleared whether or not the speed was applied.
 			Acc_Flg = False
+			If Mark_Type = 78 Then
+				AxisControll(0).Dsp_Pos_FC_Stop = False
+				AxisControll(0).Dsp_Pos_FC(30)
+			End If
 		Else
 			Acc_Flg = False
 			If Mark_Type = 78 Then
