@@ -272,8 +272,8 @@ Partial Friend Class AxisCtlForm
             Else
                 MsgBox(My.Resources.str1017, MsgBoxStyle.Critical, My.Application.Info.Title)
             End If
-            ' Only this not-ready path sets Dsp_Err. The speed and step failures further down lock
-            ' the screen without setting it.
+            ' The speed and step failures further down set Dsp_Err too, so closing does not save
+            ' pulse boxes that were never filled.
             Dsp_Err = True
             'アクセラレーション設定.DIOの操作を抑止
             Acc_Flg = False
@@ -672,6 +672,7 @@ Partial Friend Class AxisCtlForm
                             ' The first axis to fail shows the error, locks the menu and stops the
                             ' loop, so later axes get no labels, speeds or MovePulse values.
                             If Set_Speed4(3, i) = False Then
+                                Dsp_Err = True
                                 If Language = True Then
                                     MsgBox("速度設定エラー", MsgBoxStyle.Critical, My.Application.Info.Title)
                                 Else
@@ -717,6 +718,7 @@ Partial Friend Class AxisCtlForm
                             If i = 0 Then                                    '0でTURBがあるSS/SS2だけに使われている。実質Sパラメータだけ呼ばれる
                                 If Check_2Acc() = False Then Exit Sub
                                 If Set_Speed4(3, i) = False Then
+                                    Dsp_Err = True
                                     If Language = True Then
                                         MsgBox("速度設定エラー", MsgBoxStyle.Critical, My.Application.Info.Title)
                                     Else
@@ -900,6 +902,7 @@ Partial Friend Class AxisCtlForm
                         ' The first failure shows the step error, locks the screen and ends the
                         ' load.
                         If AxisControll(i).SetSpeed(StepVal, 1, 1, 500, 5000, 200, 750, 7500, 200, 1000, 10000, 200, 2) = False Then
+                            Dsp_Err = True
                             If Language = True Then
                                 MsgBox("ステップ数設定エラー", MsgBoxStyle.Critical, My.Application.Info.Title)
                             Else
@@ -949,15 +952,15 @@ Partial Friend Class AxisCtlForm
                             ElseIf i = 1 Then
                                 _FrameOpenClose_1.Visible = False
                                 _OptionOpen_1.Enabled = False
-                                _FrameOpenClose_1.Visible = False
+                                _OptionClose_1.Enabled = False
                             ElseIf i = 2 Then
                                 _FrameOpenClose_2.Visible = False
                                 _OptionOpen_2.Enabled = False
-                                _FrameOpenClose_2.Visible = False
+                                _OptionClose_2.Enabled = False
                             ElseIf i = 3 Then
                                 _FrameOpenClose_3.Visible = False
                                 _OptionOpen_3.Enabled = False
-                                _FrameOpenClose_3.Visible = False
+                                _OptionClose_3.Enabled = False
                             End If
                         Else
                             If i = 0 Then
