@@ -182,7 +182,7 @@ Partial Class AxisCtlForm
     End Sub
 
 
-    Private Sub _TextStep_0_BackColorChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles _TextStep_0.BackColorChanged
+    Private Sub _TextStep_0_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles _TextStep_0.Validating
         _TextStep_Validating(0, e)
     End Sub
     Private Sub _TextStep_1_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles _TextStep_1.Validating
