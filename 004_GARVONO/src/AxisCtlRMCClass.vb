@@ -147,7 +147,7 @@ Public Class AxisCtlRMCClass
             TextCurrentPosIndex = m_TextCurrentPosIndex
         End Get
         Set(ByVal Value As Short)
-            If Value >= 0 And AxisNo <= 7 Then
+            If Value >= 0 And Value <= 7 Then
                 m_TextCurrentPosIndex = Value
             End If
         End Set
@@ -558,6 +558,9 @@ L1:     ReturnLogicalOrigin = retun
         Dim retun As Boolean
 
         retun = True
+        If Acc_Flg = True Then
+            GoTo L1
+        End If
         If MoveAllAxis(Vdata1 * -1, Vdata2 * -1) = False Then
             GoTo L0
         End If
