@@ -187,6 +187,7 @@ rd_ptr:
 Wr_Err:
 Wr_Err3:
 Wr_Err2:
+        Chk_Flg = False
         'CLOSEする
         If IOobj.IO_Open_State = True Then
             IOobj.SGIOClose() 'CLOSEする
@@ -201,6 +202,7 @@ Wr_Err2:
 Rd_Err2:
 ' Also reached before anything is written, when both IO_Open_State and SGIOOpen report False.
 rd_err:
+        Chk_Flg = False
         'CLOSEする
         If IOobj.IO_Open_State = True Then
             IOobj.SGIOClose() 'CLOSEする
