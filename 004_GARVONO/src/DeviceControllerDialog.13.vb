@@ -134,6 +134,7 @@ Partial Friend Class DeviceControllerDialog
 							If .Item(.CurrentCell.ColumnIndex, 3).Value = "Open" Then
 								CmbInputFC.Items.Add("nm")
 								CmbInputFC.Items.Add(str195)
+								CmbInputFC.Items.Add("mm")
 								CmbInputFC.Items.Add(str590)
 
 								If .CurrentCell.Value = "nm" Then
@@ -143,7 +144,7 @@ Partial Friend Class DeviceControllerDialog
 								ElseIf .CurrentCell.Value = "Miri" Then
 									CmbInputFC.SelectedIndex = 2
 								ElseIf .CurrentCell.Value = str590 Then
-									CmbInputFC.SelectedIndex = 2
+									CmbInputFC.SelectedIndex = 3
 								End If
 							Else
 								CmbInputFC.Items.Add("nm")
