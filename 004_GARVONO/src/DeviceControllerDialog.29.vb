@@ -637,8 +637,8 @@ Partial Friend Class DeviceControllerDialog
 
     End Sub
     Private Sub FGridFC_CellEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles FGridFC.CellEnter
-        CmbInputMS.Visible = False
-        TxtInputMS.Visible = False
+        CmbInputFC.Visible = False
+        TxtInputFC.Visible = False
     End Sub
     '------------------------------------------------------------------------------
     Private Sub FGridFC_CellValidated(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles FGridFC.CellValidated
@@ -701,7 +701,6 @@ Partial Friend Class DeviceControllerDialog
         Inherits System.Windows.Forms.DataGridViewTextBoxCell
 
         Protected Overrides Sub PaintBorder(ByVal graphics As System.Drawing.Graphics, ByVal clipBounds As System.Drawing.Rectangle, ByVal bounds As System.Drawing.Rectangle, ByVal cellStyle As System.Windows.Forms.DataGridViewCellStyle, ByVal advancedBorderStyle As System.Windows.Forms.DataGridViewAdvancedBorderStyle)
-            MyBase.PaintBorder(graphics, clipBounds, bounds, cellStyle, advancedBorderStyle)
             advancedBorderStyle.Bottom = System.Windows.Forms.DataGridViewAdvancedCellBorderStyle.None
             MyBase.PaintBorder(graphics, clipBounds, bounds, cellStyle, advancedBorderStyle)
         End Sub
