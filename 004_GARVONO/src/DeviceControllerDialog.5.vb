@@ -242,6 +242,7 @@ Partial Class DeviceControllerDialog
             GraphicAxisCtl.AreaBackColor(EnvNum) = Form1.AreaBackColor
 
         End If
+        Form1.Dispose()
         Form1 = Nothing
     End Sub
 #End Region
