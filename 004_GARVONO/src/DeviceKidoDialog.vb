@@ -447,9 +447,9 @@ Friend Class DeviceKidoDialog
         Dim Cancel As Boolean = eventArgs.Cancel
 
 
-        ' Or evaluates every operand, which is harmless here because Val returns 0 for text it
-        ' cannot read instead of throwing. IsNumeric also accepts decimals such as "2.5".
-        If IsNumeric(TextDiv.Text) = False Or Val(TextDiv.Text) < 0 Or Val(TextDiv.Text) > 200 Then
+        ' OrElse stops at the first True operand, so CDbl only sees text that IsNumeric accepts.
+        ' IsNumeric also accepts decimals such as "2.5".
+        If IsNumeric(TextDiv.Text) = False OrElse CDbl(TextDiv.Text) < 0 OrElse CDbl(TextDiv.Text) > 200 Then
 
             If Language Then
                 MsgBox("ﾃﾞｰﾀ分割数 = 0 - 200", MsgBoxStyle.Critical, My.Application.Info.Title)
@@ -462,7 +462,7 @@ Friend Class DeviceKidoDialog
 
             Cancel = False
             ' CShort rounds half to even, so "2.5" is stored as 2 and "3.5" as 4. The range check
-            ' on Val has already kept the value inside Short.
+            ' on CDbl has already kept the value inside Short.
             Data_Div = CShort((TextDiv.Text))
 
         End If
@@ -476,7 +476,7 @@ Friend Class DeviceKidoDialog
         Dim Cancel As Boolean = eventArgs.Cancel
 
 
-        If IsNumeric(TextDummy.Text) = False Or Val(TextDummy.Text) < 0 Or Val(TextDummy.Text) > 999 Then
+        If IsNumeric(TextDummy.Text) = False OrElse CDbl(TextDummy.Text) < 0 OrElse CDbl(TextDummy.Text) > 999 Then
 
             If Language Then
                 MsgBox("ﾀﾞﾐｰ回数 = 0 - 999", MsgBoxStyle.Critical, My.Application.Info.Title)
@@ -507,7 +507,7 @@ Friend Class DeviceKidoDialog
     Private Sub TextEndKaisu_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles TextEndKaisu.Validating
         Dim Cancel As Boolean = eventArgs.Cancel
 
-        If IsNumeric(TextEndKaisu.Text) = False Or Val(TextEndKaisu.Text) < 0 Or Val(TextEndKaisu.Text) > 9999 Then
+        If IsNumeric(TextEndKaisu.Text) = False OrElse CDbl(TextEndKaisu.Text) < 0 OrElse CDbl(TextEndKaisu.Text) > 9999 Then
 
             If Language Then
                 MsgBox("回数指定 = 0 - 9999", MsgBoxStyle.Critical, My.Application.Info.Title)
@@ -538,7 +538,7 @@ Friend Class DeviceKidoDialog
 
         ' The upper bound 32767 is Short.MaxValue, so CShort cannot overflow. MaxLength 3 limits
         ' typed input to 999 in any case.
-        If IsNumeric(TextLength.Text) = False Or Val(TextLength.Text) < 1 Or Val(TextLength.Text) > 32767 Then
+        If IsNumeric(TextLength.Text) = False OrElse CDbl(TextLength.Text) < 1 OrElse CDbl(TextLength.Text) > 32767 Then
 
 
             If Language Then
@@ -561,7 +561,7 @@ Friend Class DeviceKidoDialog
     Private Sub TextReTry_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles TextReTry.Validating
         Dim Cancel As Boolean = eventArgs.Cancel
 
-        If IsNumeric(TextReTry.Text) = False Or Val(TextReTry.Text) < 0 Or Val(TextReTry.Text) > 999 Then
+        If IsNumeric(TextReTry.Text) = False OrElse CDbl(TextReTry.Text) < 0 OrElse CDbl(TextReTry.Text) > 999 Then
 
             If Language Then
                 MsgBox("ﾘﾄﾗｲ回数 = 0 - 999", MsgBoxStyle.Critical, My.Application.Info.Title)
@@ -587,7 +587,7 @@ Friend Class DeviceKidoDialog
         Dim Cancel As Boolean = eventArgs.Cancel
 
 
-        If IsNumeric(TextReTryS.Text) = False Or Val(TextReTryS.Text) < 0 Or Val(TextReTryS.Text) > 999 Then
+        If IsNumeric(TextReTryS.Text) = False OrElse CDbl(TextReTryS.Text) < 0 OrElse CDbl(TextReTryS.Text) > 999 Then
 
             If Language Then
                 MsgBox("ﾘﾄﾗｲ間隔 = 0 - 999", MsgBoxStyle.Critical, My.Application.Info.Title)
@@ -632,7 +632,7 @@ Friend Class DeviceKidoDialog
     Private Sub TextStart_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles TextStart.Validating
         Dim Cancel As Boolean = eventArgs.Cancel
 
-        If IsNumeric(TextStart.Text) = False Or Val(TextStart.Text) < 1 Or Val(TextStart.Text) > 32767 Then
+        If IsNumeric(TextStart.Text) = False OrElse CDbl(TextStart.Text) < 1 OrElse CDbl(TextStart.Text) > 32767 Then
 
 
             If Language Then
@@ -658,7 +658,7 @@ Friend Class DeviceKidoDialog
 
 
         ' A valid entry is not stored here; OKButton_Click converts the text when OK is pressed.
-        If IsNumeric(TextInterval.Text) = False Or Val(TextInterval.Text) < 0 Or Val(TextInterval.Text) > 9999 Then
+        If IsNumeric(TextInterval.Text) = False OrElse CDbl(TextInterval.Text) < 0 OrElse CDbl(TextInterval.Text) > 9999 Then
 
             If Language Then
                 MsgBox("ｲﾝﾀｰﾊﾞﾙ = 0 - 9999", MsgBoxStyle.Critical, My.Application.Info.Title)
@@ -682,7 +682,7 @@ Friend Class DeviceKidoDialog
 
         ' ReadWait is counted in units of 100 ms, as the "*100ms" label shows, so the maximum of
         ' 9999 means 999.9 seconds.
-        If IsNumeric(TextWait.Text) = False Or Val(TextWait.Text) < 0 Or Val(TextWait.Text) > 9999 Then
+        If IsNumeric(TextWait.Text) = False OrElse CDbl(TextWait.Text) < 0 OrElse CDbl(TextWait.Text) > 9999 Then
 
 
             If Language Then
@@ -705,7 +705,7 @@ Friend Class DeviceKidoDialog
     Private Sub TextWriteWait_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles TextWriteWait.Validating
         Dim Cancel As Boolean = eventArgs.Cancel
 
-        If IsNumeric(TextWriteWait.Text) = False Or Val(TextWriteWait.Text) < 0 Or Val(TextWriteWait.Text) > 9999 Then
+        If IsNumeric(TextWriteWait.Text) = False OrElse CDbl(TextWriteWait.Text) < 0 OrElse CDbl(TextWriteWait.Text) > 9999 Then
 
 
             If Language Then
