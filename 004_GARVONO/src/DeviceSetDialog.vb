@@ -423,6 +423,7 @@ Friend Class DeviceSetDialog
                 End If
             End With
         End If
+        Rsdlg.Dispose() : Gpdlg.Dispose() : Usbdlg.Dispose() : Landlg.Dispose()
 
 
     End Sub
@@ -575,6 +576,7 @@ Cancel_Row:
                 PGCCom.Mode_PGCHIT = False
             End If
         End If
+        TestDlg.Dispose()
 
 
     End Sub
@@ -697,7 +699,7 @@ Cancel_Row:
             ' A negative Dev_No means no port was stored; the first entry is used.
             If DeviceList.Dev_No(Dev_Num) < 0 Then
                 Me.ComboComm.SelectedIndex = CShort(0)
-                Comm_Num_Flg = CShort(1)
+                If Comm_IF_Flg = 2 Then Comm_Num_Flg = CShort(0) Else Comm_Num_Flg = CShort(1)
             Else
                 If DeviceList.Dev_IF(Dev_Num) = 2 Then
                     ' GPIB stores the address itself, the others a one-based number, so Dev_No 3
