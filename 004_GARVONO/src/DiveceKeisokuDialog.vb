@@ -294,7 +294,7 @@ Friend Class DiveceKeisokuDialog
         Dim Cancel As Boolean = eventArgs.Cancel
 
         '値のチェック
-        If IsNumeric(TextDiv.Text) = False Or Val(TextDiv.Text) < 0 Or Val(TextDiv.Text) > 128 Then
+        If IsNumeric(TextDiv.Text) = False OrElse CDbl(TextDiv.Text) < 0 OrElse CDbl(TextDiv.Text) > 128 Then
             If Language = True Then
                 MsgBox("ﾃﾞｰﾀ分割数 = 0 - 128", MsgBoxStyle.Critical, My.Application.Info.Title)
             Else
@@ -311,7 +311,7 @@ Friend Class DiveceKeisokuDialog
         Dim Cancel As Boolean = eventArgs.Cancel
 
         '値のチェック
-        If IsNumeric(TextDummy.Text) = False Or Val(TextDummy.Text) < 0 Or Val(TextDummy.Text) > 999 Then
+        If IsNumeric(TextDummy.Text) = False OrElse CDbl(TextDummy.Text) < 0 OrElse CDbl(TextDummy.Text) > 999 Then
             If Language = True Then
                 MsgBox("ﾀﾞﾐｰ回数 = 0 - 999", MsgBoxStyle.Critical, My.Application.Info.Title)
             Else
@@ -336,7 +336,7 @@ Friend Class DiveceKeisokuDialog
         Dim Cancel As Boolean = eventArgs.Cancel
 
         '値のチェック
-        If IsNumeric(TextLength.Text) = False Or Val(TextLength.Text) < 1 Or Val(TextLength.Text) > 32767 Then
+        If IsNumeric(TextLength.Text) = False OrElse CDbl(TextLength.Text) < 1 OrElse CDbl(TextLength.Text) > 32767 Then
             If Language = True Then
                 MsgBox("長さ = 1 - 32767", MsgBoxStyle.Critical, My.Application.Info.Title)
             Else
@@ -353,7 +353,7 @@ Friend Class DiveceKeisokuDialog
         Dim Cancel As Boolean = eventArgs.Cancel
 
         '値のチェック
-        If IsNumeric(TextReTry.Text) = False Or Val(TextReTry.Text) < 0 Or Val(TextReTry.Text) > 999 Then
+        If IsNumeric(TextReTry.Text) = False OrElse CDbl(TextReTry.Text) < 0 OrElse CDbl(TextReTry.Text) > 999 Then
             If Language = True Then
                 MsgBox("ﾘﾄﾗｲ回数 = 0 - 999", MsgBoxStyle.Critical, My.Application.Info.Title)
             Else
@@ -370,7 +370,7 @@ Friend Class DiveceKeisokuDialog
         Dim Cancel As Boolean = eventArgs.Cancel
 
         '値のチェック
-        If IsNumeric(TextReTryS.Text) = False Or Val(TextReTryS.Text) < 0 Or Val(TextReTryS.Text) > 999 Then
+        If IsNumeric(TextReTryS.Text) = False OrElse CDbl(TextReTryS.Text) < 0 OrElse CDbl(TextReTryS.Text) > 999 Then
             If Language = True Then
                 MsgBox("ﾘﾄﾗｲ間隔 = 0 - 999", MsgBoxStyle.Critical, My.Application.Info.Title)
             Else
@@ -405,7 +405,7 @@ Friend Class DiveceKeisokuDialog
         Dim Cancel As Boolean = eventArgs.Cancel
 
         '値のチェック
-        If IsNumeric(TextStart.Text) = False Or Val(TextStart.Text) < 1 Or Val(TextStart.Text) > 32767 Then
+        If IsNumeric(TextStart.Text) = False OrElse CDbl(TextStart.Text) < 1 OrElse CDbl(TextStart.Text) > 32767 Then
             If Language = True Then
                 MsgBox("開始位置 = 1 - 32767", MsgBoxStyle.Critical, My.Application.Info.Title)
             Else
@@ -422,7 +422,7 @@ Friend Class DiveceKeisokuDialog
         Dim Cancel As Boolean = eventArgs.Cancel
 
         '値のチェック
-        If IsNumeric(TextInterval.Text) = False Or Val(TextInterval.Text) < 0 Or Val(TextInterval.Text) > 9999 Then
+        If IsNumeric(TextInterval.Text) = False OrElse CDbl(TextInterval.Text) < 0 OrElse CDbl(TextInterval.Text) > 9999 Then
             If Language = True Then
                 MsgBox("ｲﾝﾀｰﾊﾞﾙ = 0 - 9999", MsgBoxStyle.Critical, My.Application.Info.Title)
             Else
@@ -438,7 +438,7 @@ Friend Class DiveceKeisokuDialog
         Dim Cancel As Boolean = eventArgs.Cancel
 
         '値のチェック
-        If IsNumeric(TextWait.Text) = False Or Val(TextWait.Text) < 0 Or Val(TextWait.Text) > 9999 Then
+        If IsNumeric(TextWait.Text) = False OrElse CDbl(TextWait.Text) < 0 OrElse CDbl(TextWait.Text) > 9999 Then
             If Language = True Then
                 MsgBox("読込待ち時間 = 0 - 9999", MsgBoxStyle.Critical, My.Application.Info.Title)
             Else
@@ -465,7 +465,7 @@ Friend Class DiveceKeisokuDialog
     Private Sub TextWriteWait_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TextWriteWait.Validating
         Dim Cancel As Boolean = e.Cancel
         '値のチェック
-        If IsNumeric(TextWriteWait.Text) = False Or Val(TextWriteWait.Text) < 0 Or Val(TextWriteWait.Text) > 9999 Then
+        If IsNumeric(TextWriteWait.Text) = False OrElse CDbl(TextWriteWait.Text) < 0 OrElse CDbl(TextWriteWait.Text) > 9999 Then
             If Language = True Then
                 MsgBox("計測調整時間 = 0 - 9999", MsgBoxStyle.Critical, My.Application.Info.Title)
             Else
