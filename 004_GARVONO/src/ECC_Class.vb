@@ -184,6 +184,7 @@ Public Class ECC_Class
     ''' </summary>
     Public Sub New()
         MyBase.New()
+        Class_Initialize_Renamed()
         ECC_Axis = 0
         m_IOobj = Nothing
         m_FormObj = Nothing
@@ -598,9 +599,8 @@ ErrorHandler:
 
             ECCret = ECC_Function.ECC_getPosition(ECC_Handle, Axis, ECC_Position(CShort(Axis)))
             If ECCret Then GoTo ErrorHandler
-            ' A Nothing FormObj raises an error here, which goes to ErrorHandler with the forward
-            ' move still enabled.
-            FormObj.TextCurrentPos(Axis).Text = ECC_Position(CShort(Axis)) / 1000
+            ' A Nothing FormObj raises an error here, which goes to ErrorHandler.
+            FormObj.TextCurrentPos(TextCurrentPosIndex).Text = ECC_Position(CShort(Axis)) / 1000
 
             ECCret = ECC_Function.ECC_getStatusMoving(ECC_Handle, Axis, ECC_MoveStatus(Axis))
             If ECCret Then GoTo ErrorHandler
@@ -638,7 +638,7 @@ ErrorHandler:
 
                 ECCret = ECC_Function.ECC_getPosition(ECC_Handle, Axis, ECC_Position(CShort(Axis)))
                 If ECCret Then GoTo ErrorHandler
-                FormObj.TextCurrentPos(Axis).Text = ECC_Position(CShort(Axis)) / 1000
+                FormObj.TextCurrentPos(TextCurrentPosIndex).Text = ECC_Position(CShort(Axis)) / 1000
                 ECCret = ECC_Function.ECC_getStatusMoving(ECC_Handle, Axis, ECC_MoveStatus(Axis))
                 If ECCret Then GoTo ErrorHandler
                 'Return value: 0=No, 1=Moving, 2=EOT detected, 3=Detecting
@@ -686,21 +686,22 @@ ErrorHandler:
                 ECC_InposiMax = ECC_TargetPosition + ECC_Inposition
                 ECCret = ECC_Function.ECC_controlMove(ECC_Handle, Axis, 1, 1)
                 If ECCret Then GoTo ErrorHandler
+                ECC_MoveType = 1
                 Call System.Threading.Thread.Sleep(100)
-                ' ECC_MoveType is not updated in this function, so the stop calls inside
-                ' ECC_WaitStop act on the last recorded move kind. A failed wait only shows a
-                ' message; the function still returns True.
+                ' ECC_MoveType is set above, so the stop calls inside ECC_WaitStop disable the
+                ' target move. A failed wait shows a message and the function returns False.
                 If Not ECC_WaitStop(Axis, TextCurrentPosIndex) Then
                     If Dsp_Flg Then
                         MessageBox.Show("Error occured in ECC_ReturnOrigin (Move)", My.Application.Info.Title, MessageBoxButtons.OK, MessageBoxIcon.Error)
                     End If
+                    GoTo ErrorHandler
                 End If
             End If
         End If
 
 StopTarget:
 
-        ' Reached on every exit except errors, which leave auto reset enabled.
+        ' Reached on every exit except errors; ErrorHandler turns auto reset off itself.
         ECCret = ECC_Function.ECC_controlAutoReset(ECC_Handle, Axis, 0, 1)
         If ECCret Then GoTo ErrorHandler
 
@@ -708,5 +709,11 @@ StopTarget:
 
         Exit Function
 ErrorHandler:
+        On Error GoTo -1
+        On Error Resume Next
+        ECCret = ECC_Function.ECC_controlContinousFwd(ECC_Handle, Axis, 0, 1)
+        ECCret = ECC_Function.ECC_controlContinousBkwd(ECC_Handle, Axis, 0, 1)
+        ECCret = ECC_Function.ECC_controlAutoReset(ECC_Handle, Axis, 0, 1)
+        WR_Doing = False
     End Function
 End Class
