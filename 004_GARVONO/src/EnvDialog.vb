@@ -122,12 +122,12 @@ Friend Class EnvDialog
             Me.FrameMsg.Text = My.Resources.str230
             Me.CheckExcelMsg.Text = My.Resources.str231
             Me.Frame3.Text = My.Resources.str232
-            Me._OptionExcel_0.Text = My.Resources.str234
+            Me._OptionExcel_0.Text = "Do not close Excel when measurement ends."
             Me._OptionExcel_1.Text = My.Resources.str234
             Me.Frame6.Text = My.Resources.str235
             Me._OptionExcelSize_0.Text = My.Resources.str236
-            Me._OptionExcelSize_1.Text = My.Resources.str236
-            Me._OptionExcelSize_2.Text = My.Resources.str236
+            Me._OptionExcelSize_1.Text = "Run at normal size without scrolling."
+            Me._OptionExcelSize_2.Text = "Run minimized and restore the size after measurement."
 
             Me._OptionBeep_0.Text = "Not sound beep"
             Me._OptionBeep_1.Text = "Sound beep"
@@ -294,12 +294,12 @@ Friend Class EnvDialog
 	End Sub
 
 	''' <summary>
-	''' MaxLength 2 allows text like "99" or "1.". Val("1.") = 1 passes the 0..99 check, and CShort
+	''' MaxLength 2 allows text like "99" or "1.". CDbl("1.") = 1 passes the 0..99 check, and CShort
 	''' converts it to 1.
 	''' </summary>
 	Private Sub TextSpace_Validating(ByVal eventSender As Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles TextSpace.Validating
 		Dim Cancel As Boolean = eventArgs.Cancel
-		If IsNumeric(TextSpace.Text) = False Or Val(TextSpace.Text) < 0 Or Val(TextSpace.Text) > 99 Then
+		If IsNumeric(TextSpace.Text) = False OrElse CDbl(TextSpace.Text) < 0 OrElse CDbl(TextSpace.Text) > 99 Then
 			If Language = True Then
                 MsgBox("ｽﾍﾟｰｽ = 0 - 99", MsgBoxStyle.Critical + MsgBoxStyle.OKOnly, My.Application.Info.Title)
 			Else
