@@ -216,7 +216,7 @@ Class FIN502
         Dim Vmem(4) As Short
 
         Get_Volt_Value = CStr(0) '抓取電流
-        If Axis < 1 And Axis > MaxAxis Then Exit Function
+        If Axis < 1 Or Axis > MaxAxis Then Exit Function
         ' The U reply is returned whole; no per-axis value is cut out of it.
         Get_Volt_Value = Ustatus
 
