@@ -170,7 +170,7 @@ Friend Class FINE502
 	Public Function Get_Volt_Value(ByVal Ustatus As String, ByVal Axis As Short) As String
 		Dim Buf(4) As Short
 		Get_Volt_Value = CStr(0)
-		If Axis < 1 And Axis > MaxAxis Then
+		If Axis < 1 Or Axis > MaxAxis Then
 		Else
 			Get_Volt_Value = Ustatus
 		End If
