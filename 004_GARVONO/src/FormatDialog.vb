@@ -296,8 +296,8 @@ ReadyDGVWaitUntil_Err:
                 e.Cancel = True
                 Exit Sub
             End If
-            ' Values from 0 to 100 inclusive pass this check.
-            If (Val(FormattedValue) < 0) Or (Val(FormattedValue) > 100) Then
+            ' Values from 1 to 100 inclusive pass this check.
+            If (Val(FormattedValue) < 1) Or (Val(FormattedValue) > 100) Then
                 If Language = True Then
                     MsgBox("文字開始位置エラー(1～100)", MsgBoxStyle.Critical Or MsgBoxStyle.OKOnly, My.Application.Info.Title)
                 Else
@@ -318,7 +318,7 @@ ReadyDGVWaitUntil_Err:
                 e.Cancel = True
                 Exit Sub
             End If
-            If (Val(FormattedValue) < 0) Or (Val(FormattedValue) > 100) Then
+            If (Val(FormattedValue) < 1) Or (Val(FormattedValue) > 100) Then
                 If Language = True Then
                     MsgBox("文字数エラー(1～100)", MsgBoxStyle.Critical Or MsgBoxStyle.OKOnly, My.Application.Info.Title)
                 Else
@@ -341,7 +341,7 @@ ReadyDGVWaitUntil_Err:
             End If
             ' The upper limit is the largest Short, so CShort below cannot overflow for a value
             ' that passes.
-            If (Val(FormattedValue) < 0) Or (Val(FormattedValue) > 32767) Then
+            If (Val(FormattedValue) < 1) Or (Val(FormattedValue) > 32767) Then
                 If Language = True Then
                     MsgBox("タイムアウトエラー(1～32767)", MsgBoxStyle.Critical Or MsgBoxStyle.OKOnly, My.Application.Info.Title)
                 Else
