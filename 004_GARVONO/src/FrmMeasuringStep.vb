@@ -94,6 +94,7 @@ Friend Class FrmMeasuringStep
         Exit Sub
 ErrorHandler: 
         Exl_Error(StrTemp & vbCrLf & vbCrLf & "(CmdMark_Click " & CStr(Err.Number) & " " & Err.Description & ")")
+        SetButton()
     End Sub
 	
     Private Sub CmdNext_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdNext.Click
