@@ -226,7 +226,7 @@ Public Class GPIB_Settings
     Private Sub EOSText_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles EOSText.Validating
         '   機能　：　EOS
         '   備考　：　
-        If Not IsNumeric(EOSText.Text) Or Val(EOSText.Text) < 0 Or Val(EOSText.Text) > 32767 Then
+        If Not IsNumeric(EOSText.Text) OrElse CDbl(EOSText.Text) < 0 OrElse CDbl(EOSText.Text) > 32767 Then
             MsgBox("Invalid value!", MsgBoxStyle.Critical, System.Reflection.Assembly.GetExecutingAssembly.GetName.Name)
             e.Cancel = True
         Else
