@@ -14,6 +14,10 @@ Public Class GPIB_TerminalForm
     ''' Set by Exit and Closing so that a read loop still waiting stops on its next pass.
     ''' </summary>
     Dim Read_End As Boolean
+    ''' <summary>
+    ''' True while a command is being sent and its reply awaited.
+    ''' </summary>
+    Dim Sending As Boolean
 
     Public Property Term_IOobj() As Object
         Get
@@ -86,8 +90,11 @@ Public Class GPIB_TerminalForm
 
         ' &HD is the Enter key code. Other keys only edit the text.
         If KeyCode = &HD Then
+            If Sending Then Exit Sub
             If Term_IOobj.IO_Open_State = True Then
+                Sending = True
                 Call MultiSend((SendText.Text))
+                Sending = False
             Else
                 MsgBox("Communication is not connected." + vbCrLf, 48 + 0, Reflection.Assembly.GetExecutingAssembly().GetName().Name)
                 SendText.Text = ""
@@ -109,7 +116,7 @@ Public Class GPIB_TerminalForm
         'Visa Send
         Call Term_IOobj.SGIOWrite(SendStr)
 
-        Call MultiRecive()
+        If MultiRecive() = False Then GoTo Err_
 
         Return True
 
