@@ -184,7 +184,7 @@ Public Class LAN_Settings
     Private Sub TimOutText_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TimOutText.Validating
 
         'タイムアウト
-        If Not IsNumeric(TimOutText.Text) Or Val(TimOutText.Text) < 0 Or Val(TimOutText.Text) > 600 Then
+        If Not IsNumeric(TimOutText.Text) OrElse CDbl(TimOutText.Text) < 0 OrElse CDbl(TimOutText.Text) > 600 Then
             'タイムアウトは0以上600以下で入力してください。
             MsgBox("Invalid value! TimeOut = 0 <- -> 600", _
                     MsgBoxStyle.Critical, System.Reflection.Assembly.GetExecutingAssembly.GetName.Name)
@@ -209,7 +209,7 @@ Public Class LAN_Settings
     '------------------------------------------------------
     Private Sub PortNumText_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles PortNumText.Validating
         'ポート番号
-        If Not IsNumeric(PortNumText.Text) Or Val(PortNumText.Text) < 0 Or Val(PortNumText.Text) > 99999 Then
+        If Not IsNumeric(PortNumText.Text) OrElse CDbl(PortNumText.Text) < 0 OrElse CDbl(PortNumText.Text) > 99999 Then
             'ポート番号は0以上99999以下で入力してください。
             MsgBox("Invalid value! PortNumber = 0 <- -> 99999", _
                     MsgBoxStyle.Critical, System.Reflection.Assembly.GetExecutingAssembly.GetName.Name)
