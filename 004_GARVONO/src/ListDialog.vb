@@ -101,7 +101,7 @@ Friend Class ListDialog
            Next
            Call DispDGVSettingTbl()
            ' Column 1 is selected at start so Clear works on row 1 without a click first.
-           Me.DGVSetTbl.Item(1, 0).Selected = True
+           Me.DGVSetTbl.CurrentCell = Me.DGVSetTbl.Item(1, 0)
            Me.DGVSetTbl.FirstDisplayedScrollingRowIndex = 0
            Exit Sub
 errHandle:
