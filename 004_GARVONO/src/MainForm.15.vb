@@ -290,8 +290,10 @@ Partial Friend Class MainForm
                     SGobj(.Dev_Env(SetNo)) = New SHOT304GS
                 End If
 
-                ' Every driver gets its MarkType from Dev_Mark at this point.
-                SGobj(.Dev_Env(SetNo)).MarkType = .Dev_Mark(SetNo)
+                ' Every driver except MARK102 gets its MarkType from Dev_Mark at this point.
+                If .Dev_Mark(SetNo) <> MARK102 Then
+                    SGobj(.Dev_Env(SetNo)).MarkType = .Dev_Mark(SetNo)
+                End If
                 '2000/03/31
 
                 If .Dev_Mark(SetNo) = ECC Then
