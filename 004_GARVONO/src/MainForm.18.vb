@@ -542,7 +542,7 @@ ErrCheck_Protect_LCES:
 		ToVar.StopTimeOut(ToNo) = FromVar.StopTimeOut(FromNo)
 		ToVar.Test_Str(ToNo) = FromVar.Test_Str(FromNo)
 		ToVar.Trigger(ToNo) = FromVar.Trigger(FromNo)
-		For axisno = ToNo To 8
+		For axisno = 1 To 8
 			ToVar.AxisName(ToNo, axisno) = FromVar.AxisName(FromNo, axisno)
 			ToVar.Connect(ToNo, axisno) = FromVar.Connect(FromNo, axisno)
 			ToVar.DefaultPulse(ToNo, axisno) = FromVar.DefaultPulse(FromNo, axisno)
