@@ -102,7 +102,6 @@ Partial Friend Class MainForm
         'StopBitの書込み
         StrBuf = Header & "StopBit]" & CStr(temp.StopBit)
         PrintLine(FileNumber, StrBuf)
-        PrintLine(FileNumber, StrBuf)
 
         '区切り文字
         Select Case temp.Delimiter
