@@ -131,6 +131,7 @@ Partial Friend Class MainForm
                 .Filter = "Text(*.txt) | *.txt" 'Japanese     03/11/20 DEBUG
                 .FileName = strf
                 .InitialDirectory = strt
+                .CheckFileExists = False
                 ' On cancel Plan.CsvFileName and the text box keep their previous values.
                 If .ShowDialog() <> System.Windows.Forms.DialogResult.OK Then 'キャンセルされ、エラーメッセージを表示
                     Exit Sub
