@@ -528,6 +528,7 @@ Partial Friend Class MainForm
                             ' When Dev_Mark is 76, the slot gets a new SGUSBECC whose device
                             ' number is Dev_No. The ID and TimeOut read from the file are not
                             ' applied in this branch.
+                            If StdCommModule.USBobj(.Dev_No(DevNo)) IsNot Nothing Then StdCommModule.USBobj(.Dev_No(DevNo)).SGIOClose()
                             StdCommModule.USBobj(.Dev_No(DevNo)) = New SGUSBECC
                             StdCommModule.USBobj(.Dev_No(DevNo)).ECC_DeviceNo = .Dev_No(DevNo)
                         Else
