@@ -404,6 +404,8 @@ ErrorHandler:
         MsgBox("[DispAllSheetName]" & vbCrLf & Err.Number & " " & Err.Description, MsgBoxStyle.Critical, My.Application.Info.Title)
         Exit Sub
 Err_DispAllSheetName:
+        'エラー番号表示
+        MsgBox("[DispAllSheetName]" & vbCrLf & Err.Number & " " & Err.Description, MsgBoxStyle.Critical, My.Application.Info.Title)
 
 
     End Sub
