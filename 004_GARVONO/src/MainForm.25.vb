@@ -229,6 +229,7 @@ Partial Friend Class MainForm
 		Select Case KeyCode
 			Case Keys.Delete, Keys.Back, Keys.Insert
 				KeyCode = 0
+				eventArgs.SuppressKeyPress = True
 		End Select
 		
 	End Sub
@@ -329,6 +330,7 @@ Partial Friend Class MainForm
 		' The dialog values are copied back whichever way the dialog is closed.
 		InstSheet(CurInstSheetNo).SelectTbl(SelNo).ResultBook = myForm.ResultBook
 		InstSheet(CurInstSheetNo).SelectTbl(SelNo).ResultSheet = myForm.ResultSheet
+		myForm.Dispose()
 	End Sub
 	
 	Private Sub DGVGrid_CellEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGVGrid.CellEnter
