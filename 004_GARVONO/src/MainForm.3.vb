@@ -27,12 +27,8 @@ Partial Friend Class MainForm
                 Else
                     MsgBox(My.Resources.str1036, MsgBoxStyle.Critical, My.Application.Info.Title)
                 End If
-                ' Entries after the removed one move down a position, and the branches above test
-                ' positions, not entry text.
-                ComboFuncMain.Items.RemoveAt(1)
-                ' When this differs from the current index it raises SelectedIndexChanged again,
-                ' which runs the index-0 branch and ExcelCheck once more.
-                ComboFuncMain.SelectedIndex = 0
+                ' The plain measurement entry is always the last one.
+                ComboFuncMain.SelectedIndex = ComboFuncMain.Items.Count - 1
             Else
                 Call _tabPageManager.ChangeTabPageVisible(1, False)
                 Call _tabPageManager.ChangeTabPageVisible(2, True)
@@ -47,8 +43,8 @@ Partial Friend Class MainForm
                 Else
                     MsgBox("Since Excel is not installed, Terminal instruction cannot be performed.", MsgBoxStyle.Critical, My.Application.Info.Title)
                 End If
-                ComboFuncMain.Items.RemoveAt(2)
-                ComboFuncMain.SelectedIndex = 0
+                ' The plain measurement entry is always the last one.
+                ComboFuncMain.SelectedIndex = ComboFuncMain.Items.Count - 1
             Else
                 Call _tabPageManager.ChangeTabPageVisible(1, False)
                 Call _tabPageManager.ChangeTabPageVisible(2, False)
@@ -122,10 +118,12 @@ Partial Friend Class MainForm
         Else
             com = com - 1
             ' Starts one character before the last colon so the drive letter is kept, and runs to
-            ' the end of the line. Example: "/JP C:\a\b.sga" has its colon at 6, so Mid(PGLine, 5,
+            ' the end of the line, stopping at a closing quote or a following switch. Example: "/JP C:\a\b.sga" has its colon at 6, so Mid(PGLine, 5,
             ' 10) gives "C:\a\b.sga". A colon in the first position makes the start 0, which Mid
             ' rejects, and the error goes to ErrVal.
             Confname = Mid(PGLine, com, Len(PGLine) - (com - 1))
+            If InStr(Confname, """") <> 0 Then Confname = VB.Left(Confname, InStr(Confname, """") - 1)
+            If InStr(Confname, " /") <> 0 Then Confname = VB.Left(Confname, InStr(Confname, " /") - 1)
         End If
 
         ' Always True here, so a licence check always runs.
@@ -354,6 +352,8 @@ Partial Friend Class MainForm
                 InitAllData()
                 If Language = True Then
                     MsgBox("使用できない機器があるため読み込めません。", MsgBoxStyle.Exclamation, My.Application.Info.Title)
+                Else
+                    MsgBox(My.Resources.str1112, MsgBoxStyle.Exclamation, My.Application.Info.Title)
                 End If
                 Exit Sub
             End If
@@ -493,6 +493,7 @@ ErrVal:
             Else
                 MsgBox(My.Resources.str1038, MsgBoxStyle.Critical, My.Application.Info.Title)
             End If
+            DevSel.Dispose()
             Exit Sub
         End If
 
@@ -630,6 +631,7 @@ ErrVal:
             End If
         End If
 
+        DevSel.Dispose()
         DevSel = Nothing
         DspDevCnt()
 
