@@ -46,6 +46,7 @@ Partial Friend Class MainForm
                 Else
                     CtlGForm.ListNum = SelItem
                     CtlGForm.ShowDialog()
+                    CtlGForm.Dispose()
                 End If
             End If
         End If
@@ -238,6 +239,7 @@ Partial Friend Class MainForm
 
             If (DeviceList.Dev_kind(SelItem) = 4) Then DeviceList.Dev_Mark(SelItem) = OrgMark
         End If
+        SetForm.Dispose()
 
         'マークセンサ情報クリア
         If (DeviceList.Dev_kind(SelItem) = 4) AndAlso (DeviceList.Dev_Mark(SelItem) = 1) Then
@@ -425,7 +427,11 @@ ErrorHandler:
         eventArgs.CancelEdit = Cancel
     End Sub
     Private Sub ListView1_ItemSelectionChanged(sender As Object, e As ListViewItemSelectionChangedEventArgs) Handles ListView1.ItemSelectionChanged
-        SelItem = e.ItemIndex + 1
+        If e.IsSelected Then
+            SelItem = e.ItemIndex + 1
+        ElseIf SelItem = e.ItemIndex + 1 Then
+            SelItem = 0
+        End If
     End Sub
     Private Sub ListView1_DoubleClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ListView1.DoubleClick
         Call CommandSet_Click(CommandSet, New System.EventArgs())
