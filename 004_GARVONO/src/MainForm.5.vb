@@ -102,7 +102,8 @@ Partial Friend Class MainForm
                 SSTab1.Cursor = Cursors.Default
                 Exit Sub
         End Select
-        If CheckControllerUsable() Then
+        Dim Usable As Boolean = CheckControllerUsable()
+        If Usable Then
             AutoTest()
             DispAllData()
         Else
@@ -133,7 +134,11 @@ Partial Friend Class MainForm
 
         End If
 
-        EMSFile = CDlOpen.FileName
+        If Usable Then
+            EMSFile = CDlOpen.FileName
+        Else
+            EMSFile = ""
+        End If
         EMSCurPath = CDlOpen.FileName
 
         Cursor = Cursors.Default
