@@ -130,8 +130,12 @@ Partial Friend Class MainForm
 
     Private Sub ListViewUse_ItemSelectionChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.ListViewItemSelectionChangedEventArgs) Handles ListViewUse.ItemSelectionChanged
         ' SelItem2 is 1-based so that 0 can stand for no selection; the handlers below exit on 0.
-        SelItem2 = e.ItemIndex + 1
-        Call Chg_ListViewUse()
+        If e.IsSelected Then
+            SelItem2 = e.ItemIndex + 1
+            Call Chg_ListViewUse()
+        Else
+            SelItem2 = 0
+        End If
     End Sub
 
     Private Sub _OptionForm_0_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles _OptionForm_0.CheckedChanged
