@@ -396,6 +396,7 @@ Partial Friend Class MainForm
         Select Case KeyCode
             Case System.Windows.Forms.Keys.Delete, System.Windows.Forms.Keys.Back, System.Windows.Forms.Keys.Insert
                 KeyCode = 0
+                eventArgs.SuppressKeyPress = True
         End Select
     End Sub
 
