@@ -195,19 +195,19 @@ Partial Friend Class MainForm
 		Else
 			TextKakunin.Visible = True
 			Label9.Visible = True
-			' Only device numbers 1 to 4 have a frame. For any other number, all frames stay
+			' Only device kinds 1 to 4 have a frame. For any other kind, all frames stay
 			' hidden.
 			If DevNum >= 1 Then
-				If DevNum = 1 Then
+				If DeviceList.Dev_kind(DevNum) = 1 Then
 					_FrameInfo_0.Text = DeviceList.Dev_Name(DevNum)
 					_FrameInfo_0.Visible = True
-				ElseIf DevNum = 2 Then 
+				ElseIf DeviceList.Dev_kind(DevNum) = 2 Then 
 					_FrameInfo_1.Text = DeviceList.Dev_Name(DevNum)
 					_FrameInfo_1.Visible = True
-				ElseIf DevNum = 3 Then 
+				ElseIf DeviceList.Dev_kind(DevNum) = 3 Then 
 					_FrameInfo_2.Text = DeviceList.Dev_Name(DevNum)
 					_FrameInfo_2.Visible = True
-				ElseIf DevNum = 4 Then 
+				ElseIf DeviceList.Dev_kind(DevNum) = 4 Then 
 					_FrameInfo_3.Text = DeviceList.Dev_Name(DevNum)
 					_FrameInfo_3.Visible = True
 				End If
