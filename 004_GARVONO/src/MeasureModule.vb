@@ -356,9 +356,9 @@ Module MeasureModule
     Public Function StartEnd_Controller_AllAxis(ByRef DvNum As Short, ByRef EnvNum As Short) As Short
         Dim AxisNum As Short
         Dim Pitch As Double
-        ' Slots 1 to 4 are filled, so this path expects at most four axes. Axes that are not
+        ' Slots 1 to 8 cover every axis. Axes that are not
         ' connected keep a pitch of 0.
-        Dim cPoint(4) As Double
+        Dim cPoint(8) As Double
         With EnvController
             '速度変更
             If Not Exe_Speed(DvNum, EnvNum) Then
@@ -450,6 +450,10 @@ Module MeasureModule
                     Next
                 End If
 
+            ElseIf .ControllerType(EnvNum) = 73 And Mode_PGCHIT = False Then
+                If MarkCtl(EnvNum, 8).MoveAllAxis(cPoint(1), cPoint(2), cPoint(3), cPoint(4), cPoint(5), cPoint(6), cPoint(7), cPoint(8)) = False Then
+                    StartEnd_Controller_AllAxis = -2 : Exit Function
+                End If
             Else
                 If MarkCtl(EnvNum, 4).MoveAllAxis(cPoint(1), cPoint(2), cPoint(3), cPoint(4)) = False Then
                     StartEnd_Controller_AllAxis = -2 : Exit Function
@@ -536,7 +540,7 @@ Module MeasureModule
                         IF_IO = LANobj(DeviceList.Dev_No(Dev_Num))   'LAN()
                         If Set_IO_Ini(IF_IO) = False Then cRtn = False : GoTo Exe_Mesure_Exit
                     Else
-                        cRtn = False : Exit For
+                        cRtn = False : GoTo Exe_Mesure_Exit
                     End If
                     '本体の実行
                     If DeviceList.Dev_kind(Dev_Num) = 1 Then  '制御器
@@ -842,10 +846,10 @@ Exe_Mesure_Exit:
         Dim cRtn As Integer  '戻り値
 
         With EnvController
-            min_ExePoint = 0
+            min_ExePoint = -1
             For Piv = 1 To .AxisNum(EnvNum)
                 If .Connect(EnvNum, Piv) Then
-                    If min_ExePoint = 0 Then
+                    If min_ExePoint = -1 Then
                         min_ExePoint = .ExePoint(EnvNum, Piv)
                     Else
                         If min_ExePoint > .ExePoint(EnvNum, Piv) Then
@@ -1079,6 +1083,8 @@ Continue_WriteEnd:
                 ' line is read.
                 If ChkReAD = True Then
                     If BodyFlg = True Then
+                        Application.DoEvents()
+                        If Exe_Stop = True Then cRtn = True : GoTo Exe_Keisoku_Exit
                         GoTo Retry_ReadCmd
                     Else
                         Exit For
@@ -1127,6 +1133,7 @@ Exe_Keisoku_Exit:
 
 ' Any runtime error in the three routines lands here, and the call returns False.
 Exe_Kido_Err:
+        If EnvKeisoku.Repeat_Type(EnvNum) = 2 Then IF_IO.Msg_Show = True
         Exe_Kido = False
     End Function
     ''' <summary>
@@ -1231,6 +1238,8 @@ Continue_WriteEnd:
                 End If
                 If ChkReAD = True Then
                     If BodyFlg = True Then
+                        Application.DoEvents()
+                        If Exe_Stop = True Then cRtn = True : GoTo KKeisoku_Exit
                         GoTo Retry_ReadCmd
                     Else
                         Exit For
