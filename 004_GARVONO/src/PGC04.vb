@@ -162,7 +162,7 @@ Friend Class PGC04
     End Function
     
     ''' <summary>
-    ''' Only one axis is marked per call, so Axis 3 gives "L:,,1,". Axis must lie in 0..MaxAxis or
+    ''' Axis 0 marks all four fields; otherwise one axis is marked, so Axis 3 gives "L:,,1,". Axis must lie in 0..MaxAxis or
     ''' the array index throws.
     ''' </summary>
     Public Function StopStage(ByRef Axis As Short) As String
@@ -172,7 +172,13 @@ Friend Class PGC04
         Dim str As String
         
         str = ""
-        String1(Axis) = "1"
+        If Axis = 0 Then
+            For i = 1 To MaxAxis
+                String1(i) = "1"
+            Next i
+        Else
+            String1(Axis) = "1"
+        End If
         
         For i = 1 To MaxAxis
             str = str & String1(i)
