@@ -172,6 +172,10 @@ Friend Class ResultSetDialog
 				KeyCode = 0
 
 		End Select
+
+		If KeyCode = 0 Then
+			eventArgs.SuppressKeyPress = True
+		End If
 	End Sub
 
 	''' <summary>
