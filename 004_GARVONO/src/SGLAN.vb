@@ -314,7 +314,10 @@ L1:
         ReDim Buf(1024)
         ' Leftover data is parsed first without touching the socket, so one packet holding two
         ' replies yields them on two calls.
-        If Len(RecvBuffer) <> 0 Then GoTo L1
+        If Len(RecvBuffer) <> 0 Then
+            Start_Timer(TimeOut * 10)
+            GoTo L1
+        End If
         ' With nothing buffered and nothing waiting, the call returns True with an empty Rcmd at
         ' once. It does not wait for a reply, so callers must poll.
         If NetworkStream1.DataAvailable = False Then
@@ -347,17 +350,20 @@ L1:
             ' A Windows Forms timer raises Tick through the message loop. Without DoEvents the
             ' timeout flag changes only when the UI thread gets to run.
             If IO_Read_DoEvents Then Application.DoEvents()
-            ' Read blocks until at least one byte arrives, so the timeout is checked only between
-            ' reads.
-            DlyRcvData = NetworkStream1.Read(Buf, 0, Buf.Length)
-            RecvBuffer = RecvBuffer + System.Text.Encoding.ASCII.GetString(Buf, 0, DlyRcvData)
-            ' This class never clears IO_Read_Stop. While it stays True, every read returns False
-            ' after its first chunk.
-            If IO_Read_Stop Then
-                IO_Busy = False
-                Stop_Timer()
-                BeforeReadExit()
-                Return False
+            ' Read is called only when Poll reports data or a closed connection, so it does not
+            ' block and the timeout is checked on every pass.
+            If TcpLan.Client.Poll(0, SelectMode.SelectRead) Then
+                DlyRcvData = NetworkStream1.Read(Buf, 0, Buf.Length)
+                If DlyRcvData = 0 Then GoTo L3
+                RecvBuffer = RecvBuffer + System.Text.Encoding.ASCII.GetString(Buf, 0, DlyRcvData)
+                ' This class never clears IO_Read_Stop. While it stays True, every read returns False
+                ' after its first chunk.
+                If IO_Read_Stop Then
+                    IO_Busy = False
+                    Stop_Timer()
+                    BeforeReadExit()
+                    Return False
+                End If
             End If
 L1:
             If strDelimiter <> "" Then      'デリミタ文字指定のとき
@@ -464,7 +470,8 @@ L3:
 #Region "Internal Methods"
     Private Sub Start_Timer(ByVal Interval As Double)
         Timer_Flag = False
-        ' Interval arrives in tenths of a second: 100 becomes 10000 ms.
+        ' Interval arrives in tenths of a second: 100 becomes 10000 ms. 0 leaves the timer off.
+        If Interval <= 0 Then Return
         TimerTrack.Interval = CInt(Interval * 100)
         TimerTrack.Enabled = True
     End Sub
