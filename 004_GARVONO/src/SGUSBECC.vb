@@ -118,7 +118,10 @@ Public Class SGUSBECC
         ' Runs for Count 0, 1 and 2. The first nonzero result stops the open.
         For Count = 0 To 2
             ErrCode = ECC_Function.ECC_controlEotOutputDeactive(ECC_Handle, Count, 1, 1)
-            If ErrCode <> 0 Then GoTo IO_ER
+            If ErrCode <> 0 Then
+                ECC_Function.ECC_Close(ECC_Handle)
+                GoTo IO_ER
+            End If
         Next
 
         IO_Open_State = True
