@@ -204,7 +204,7 @@ Public Sub ReadyFGridT()
         ' first empty one or at 256 (xlMaxCol). Example: A1:C1 filled and D1 empty gives i = 4, so
         ' LstColumn = 3.
         i = 1
-        Do While (xlApp.worksheets(FlgMaxNum).Cells(1, i).value <> "")
+        Do While (CStr(xlApp.worksheets(FlgMaxNum).Cells(1, i).value) <> "")
             i = i + 1
             If i > 256 Then
                 Exit Do
