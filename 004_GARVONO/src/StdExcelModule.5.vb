@@ -222,6 +222,9 @@ Partial Module StdExcelModule
 
                 Row = Row + 1
             Loop
+            If StopMeasFlg = True Then
+                Exit For
+            End If
         Next k
 
         If AfterMeasMain() = False Then
