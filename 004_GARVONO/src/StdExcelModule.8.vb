@@ -211,9 +211,12 @@ SKIP_Y:
 				End If
 				If retc = True Then
 					' Jumps back to read the next reply without writing or waiting again. This
-					' repeats until a reply equals ReadEndStr or a read fails, and StopMeasFlg is
-					' not checked on this path.
-					If endjudg = True Then GoTo SKIP_TIMEOUT
+					' repeats until a reply equals ReadEndStr, a read fails or StopMeasFlg is set.
+					If endjudg = True Then
+						System.Windows.Forms.Application.DoEvents()
+						If StopMeasFlg = False Then GoTo SKIP_TIMEOUT
+						retc = False
+					End If
 					Exit For
 				End If
 			Next i 'リトライ回数ループの終わり
@@ -308,6 +311,7 @@ str001:
 
 ErrDoKido: 
 		'測定は失敗したとする
+		If EnvKeisoku.Repeat_Type(EnvNum) = 2 Then IF_IO.Msg_Show = True
 		DoKido = False
 
 	End Function
@@ -434,7 +438,11 @@ SKIP_Y:
 					Loop Until retc_timer = True
 				End If
 				If retc = True Then
-					If endjudg = True Then GoTo SKIP_TIMEOUT
+					If endjudg = True Then
+						System.Windows.Forms.Application.DoEvents()
+						If StopMeasFlg = False Then GoTo SKIP_TIMEOUT
+						retc = False
+					End If
 					Exit For
 				End If
 			Next i 'リトライ回数ループの終わり
