@@ -1115,6 +1115,8 @@ Div_Speed_Exit:
             End If
         End If
 
+        If MyDev IsNot Nothing Then MyDev.Dispose()
+
     End Sub
 
     '#############################################################################
