@@ -107,7 +107,7 @@ Public Class USB_Settings
     Private Sub TimOutText_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TimOutText.Validating
         ' Validate latest change
         '
-        If Not IsNumeric(TimOutText.Text) Or Val(TimOutText.Text) < 0 Or 600 < Val(TimOutText.Text) Then
+        If Not IsNumeric(TimOutText.Text) OrElse CDbl(TimOutText.Text) < 0 OrElse 600 < CDbl(TimOutText.Text) Then
             ' Cancel the event and select the text to be corrected by the user.
             MsgBox("Invalid value! TimeOut = 0 <- -> 600", vbCritical, System.Reflection.Assembly.GetExecutingAssembly().GetName().Name)
             ' This keeps focus in the box, and the OK click does not run until the text is valid.
