@@ -239,17 +239,17 @@ ErrEnd2:
                 If NowLoopLevel > -1 Then
 
                     ' After the If, the position may have moved, so the active loop is recomputed.
-                    ' It is the lowest LoopTbl index whose StartCell..EndCell range holds the
-                    ' cell.
+                    ' It is the highest active LoopTbl index whose StartCell..EndCell range holds
+                    ' the cell.
                     Cell_No = Exl_CalcCellNo(Rw, Cl)
-                    For i = 0 To 127
+                    For i = NowLoopLevel To 0 Step -1
                         If LoopTbl(i).StartCell <= Cell_No And Cell_No <= LoopTbl(i).EndCell Then
                             Exit For
                         End If
                     Next i
-                    ' i reaches 128 only when no entry matched, which means the position is
+                    ' i reaches -1 only when no entry matched, which means the position is
                     ' outside every loop.
-                    If i = 128 Then
+                    If i = -1 Then
                         NowLoopLevel = -1
                     Else
                         NowLoopLevel = i
@@ -265,12 +265,12 @@ ErrEnd2:
                 '   [v    ?
                 If NowLoopLevel > -1 Then
                     Cell_No = Exl_CalcCellNo(Rw, Cl)
-                    For i = 0 To 127
+                    For i = NowLoopLevel To 0 Step -1
                         If LoopTbl(i).StartCell <= Cell_No And Cell_No <= LoopTbl(i).EndCell Then
                             Exit For
                         End If
                     Next i
-                    If i = 128 Then
+                    If i = -1 Then
                         NowLoopLevel = -1
                     Else
                         NowLoopLevel = i
