@@ -192,8 +192,8 @@ Module stdSetting
         Dim turn        As Short
         Dim i           As Short
 
-        ' Any error jumps straight to closing the file, with no message.
-        On Error GoTo Write_Exit
+        ' Any error shows a message and then closes the file.
+        On Error GoTo Write_Err
         turn = FreeFile()
         ' Output mode replaces the whole file.
         FileOpen(turn, SettingTblFile, OpenMode.Output)
@@ -204,6 +204,11 @@ Module stdSetting
         Next i
 Write_Exit:
         FileClose(turn)
+        Exit Sub
+
+Write_Err:
+        MsgBox("[WriteSettingTbl]" & vbCrLf & Err.Number & " " & Err.Description, MsgBoxStyle.Critical, My.Application.Info.Title)
+        GoTo Write_Exit
     End Sub
     
     Public Sub ReadSettingTbl()
