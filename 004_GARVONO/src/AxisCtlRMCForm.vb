@@ -946,10 +946,10 @@ LoadEnd:
 		Dim msg As String
 		Dim UmMax As Double
 		UmMax = UM_MAX_RMC
-		' Val reads a numeric prefix without throwing, and Or evaluates both sides, so non-numeric
-		' text is still caught by IsNumeric. The range is inclusive: 999999 and -999999 pass,
+		' OrElse stops at the first True side, so CDbl only sees text that IsNumeric accepts.
+		' The range is inclusive: 999999 and -999999 pass,
 		' 1000000 fails.
-		If IsNumeric(TextPulse(index).Text) = False Or System.Math.Abs(VB.Val(TextPulse(index).Text)) > UmMax Then
+		If IsNumeric(TextPulse(index).Text) = False OrElse System.Math.Abs(CDbl(TextPulse(index).Text)) > UmMax Then
 			If Language Then
 				msg = "入力エラー。" & (-1 * UmMax) & "～" & UmMax
 			Else

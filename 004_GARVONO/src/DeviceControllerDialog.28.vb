@@ -246,9 +246,9 @@ L100:
     Private Sub TextInterval_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs)
         Dim Cancel As Boolean = eventArgs.Cancel
 
-        ' Accepts 0 to 9999 inclusive. Val does not raise on non-numeric text, so evaluating every
-        ' term is harmless.
-        If Not IsNumeric(TextInterval.Text) Or Val(TextInterval.Text) < 0 Or Val(TextInterval.Text) > 9999 Then
+        ' Accepts 0 to 9999 inclusive. OrElse stops at the first True term, so CDbl only sees text
+        ' that IsNumeric accepts.
+        If Not IsNumeric(TextInterval.Text) OrElse CDbl(TextInterval.Text) < 0 OrElse CDbl(TextInterval.Text) > 9999 Then
             If Language = True Then
                 MsgBox("ｲﾝﾀｰﾊﾞﾙ = 0 - 9999", MsgBoxStyle.Critical, My.Application.Info.Title)
             Else

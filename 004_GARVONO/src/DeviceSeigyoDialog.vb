@@ -170,7 +170,7 @@ Friend Class DeviceSeigyoDialog
         Dim Cancel As Boolean = eventArgs.Cancel
         ' The range 0 - 9999 matches MaxLength 4 and fits a Short, so CShort cannot overflow once
         ' this check passes.
-        If Not IsNumeric(TextWaitTime.Text) Or Val(TextWaitTime.Text) < 0 Or Val(TextWaitTime.Text) > 9999 Then
+        If Not IsNumeric(TextWaitTime.Text) OrElse CDbl(TextWaitTime.Text) < 0 OrElse CDbl(TextWaitTime.Text) > 9999 Then
             If Language = True Then
                 MsgBox("待機時間 = 0 - 9999", MsgBoxStyle.Critical, My.Application.Info.Title)
             Else
@@ -189,7 +189,7 @@ Friend Class DeviceSeigyoDialog
     Private Sub TextInterval_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles TextInterval.Validating
         Dim Cancel As Boolean = eventArgs.Cancel
         ' The value is only checked here; OKButton_Click converts it into Interval.
-        If Not IsNumeric(TextInterval.Text) Or Val(TextInterval.Text) < 0 Or Val(TextInterval.Text) > 9999 Then
+        If Not IsNumeric(TextInterval.Text) OrElse CDbl(TextInterval.Text) < 0 OrElse CDbl(TextInterval.Text) > 9999 Then
             If Language = True Then
                 MsgBox("ｲﾝﾀｰﾊﾞﾙ = 0 - 9999", MsgBoxStyle.Critical, My.Application.Info.Title)
             Else

@@ -56,7 +56,7 @@ Friend Class DeviceUseDialog
         ' Setting Cancel keeps focus in the box until the text is a number from 0 to 9999.
         Dim Cancel As Boolean = eventArgs.Cancel
         '0～9999
-        If (Not IsNumeric(TextInterval.Text)) Or Val(TextInterval.Text) < 0 Or Val(TextInterval.Text) > 9999 Then
+        If (Not IsNumeric(TextInterval.Text)) OrElse CDbl(TextInterval.Text) < 0 OrElse CDbl(TextInterval.Text) > 9999 Then
             If Language Then
                 MsgBox("ｲﾝﾀｰﾊﾞﾙ = 0 - 9999", MsgBoxStyle.Critical, My.Application.Info.Title)
             Else

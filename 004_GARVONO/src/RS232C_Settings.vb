@@ -227,7 +227,7 @@ Public Class RS232C_Settings
     End Sub
 
     Private Sub PortText_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles PortText.Validating
-        If Not IsNumeric(PortText.Text) Or Val(PortText.Text) < 1 Or 255 < Val(PortText.Text) Then
+        If Not IsNumeric(PortText.Text) OrElse CDbl(PortText.Text) < 1 OrElse 255 < CDbl(PortText.Text) Then
             MsgBox("Invalid value! Port = 1 <- -> 255", vbCritical, System.Reflection.Assembly.GetExecutingAssembly().GetName().Name)
             e.Cancel = True
         Else
@@ -237,7 +237,7 @@ Public Class RS232C_Settings
 
     Private Sub TimOutText_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TimOutText.Validating
         ' SGRS232C keeps TimeOut within 0 to 600 seconds.
-        If Not IsNumeric(TimOutText.Text) Or Val(TimOutText.Text) < 0 Or 600 < Val(TimOutText.Text) Then
+        If Not IsNumeric(TimOutText.Text) OrElse CDbl(TimOutText.Text) < 0 OrElse 600 < CDbl(TimOutText.Text) Then
             MsgBox("Invalid value! TimeOut = 0 <- -> 600", vbCritical, System.Reflection.Assembly.GetExecutingAssembly().GetName().Name)
             e.Cancel = True
         Else
