@@ -105,8 +105,8 @@ Public Class AxisCtlRMCForm
 	'返り：なし
 	'---------------------------------------------------------------------
 	Private Sub AxisCtlRMCForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
-		' With Dsp_Err set, load stopped before the boxes were filled from DefaultPulse. They
-		' still hold the designer text, so they are not written back.
+		' With Dsp_Err set, load stopped before all the boxes were filled from DefaultPulse. The
+		' rest still hold the designer text, so none are written back.
 		If Dsp_Err Then GoTo Check_Exit
 		Dim i As Short
 		For i = 0 To AxisCnt - 1
@@ -396,9 +396,10 @@ Check_Exit:
 			'2002.09.09 同時 Action 対策
 			If Check_2Acc() = False Then GoTo LoadEnd
 			' Leaving through LoadEnd skips clearing Load_Flg and the Show call, so combo changes
-			' are ignored for the life of the form. Dsp_Err stays False on this path, so closing
-			' still saves the pulse boxes.
+			' are ignored for the life of the form. A speed failure sets Dsp_Err, so closing does
+			' not save pulse boxes that were never filled.
 			If Set_Speed4(3, i) = False Then
+				Dsp_Err = True
 				If Language Then
 					MsgBox("速度設定エラー", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, My.Application.Info.Title)
 				Else
