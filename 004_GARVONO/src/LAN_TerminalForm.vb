@@ -13,6 +13,7 @@ Partial Public Class LAN_TerminalForm
 
     Dim d_Term_IOobj As Object
     Dim Read_End As Boolean
+    Dim Sending As Boolean
 
 #Region "Property"
     ''' <summary>
@@ -80,9 +81,12 @@ Partial Public Class LAN_TerminalForm
         If Term_IOobj Is Nothing Then Exit Sub
 
         If KeyAscii = 13 Then
+            If Sending Then Exit Sub
             If Term_IOobj.IO_Open_State = True Then
                 Send_data = SendText.Text
+                Sending = True
                 Call MultiSend(Send_data)
+                Sending = False
 
             Else
                 MsgBox("Communication is not connected." & vbCr & vbLf, MsgBoxStyle.Exclamation, System.Reflection.Assembly.GetExecutingAssembly().GetName().Name)

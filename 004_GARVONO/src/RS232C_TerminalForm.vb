@@ -16,6 +16,7 @@ Public Class RS232C_TerminalForm
 	''' </summary>
 	Private d_Term_IOobj As Object
 	Private Read_End As Boolean
+	Private Sending As Boolean
 	
 #Region "プロパティ"
 	
@@ -120,8 +121,11 @@ Public Class RS232C_TerminalForm
 		Dim shift As Short = eventArgs.KeyData \ &H10000
 		If Term_IOobj Is Nothing Then Exit Sub
 		If KeyCode = System.Windows.Forms.Keys.Enter Then
+			If Sending Then Exit Sub
 			If Term_IOobj.IO_Open_State = True Then
+				Sending = True
 				Call MultiSend((SendText.Text))
+				Sending = False
 			Else
                 MsgBox("Communication is not connected." & Chr(13) & Chr(10), MsgBoxStyle.Exclamation, System.Reflection.Assembly.GetExecutingAssembly().GetName().Name)
 				SendText.Text = ""

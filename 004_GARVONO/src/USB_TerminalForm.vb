@@ -8,6 +8,7 @@ Public Class USB_TerminalForm
     Private d_Term_IOobj As Object = Nothing
 
     Private Read_End As Boolean
+    Private Sending As Boolean
 
     ''' <summary>
     ''' Late-bound, and must be set before the form loads, because Load dereferences it without a
@@ -71,13 +72,16 @@ Public Class USB_TerminalForm
         If Term_IOobj Is Nothing Then Exit Sub
 
         If KeyCode = System.Windows.Forms.Keys.Enter Then
+            If Sending Then Exit Sub
 
             '通信オープン状態のチェック
             If Term_IOobj.IO_Open_State = True Then
 
                 ' The doubled parentheses pass a copy of the text, so the ByRef parameter cannot
                 ' write back into SendText.
+                Sending = True
                 MultiSend((SendText.Text))
+                Sending = False
 
             Else
 
