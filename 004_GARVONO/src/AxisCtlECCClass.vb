@@ -139,7 +139,7 @@ Public Class AxisCtlECCClass
             TextCurrentPosIndex = m_TextCurrentPosIndex
         End Get
         Set(ByVal Value As Short)
-            If Value >= 0 And AxisNo <= 7 Then
+            If Value >= 0 And Value <= 7 Then
                 m_TextCurrentPosIndex = Value
             End If
         End Set
