@@ -781,7 +781,8 @@ IO_ER:
     ''' </summary>
     Private Sub Start_Timer(ByVal Interval As Double)
         Timer_Flag = False
-        ' The largest TimeOut, 600, gives 600 * 10 * 100 = 600000 ms.
+        ' The largest TimeOut, 600, gives 600 * 10 * 100 = 600000 ms. 0 leaves the timer off.
+        If Interval <= 0 Then Return
         TimerTrack.Interval = CInt(Interval * 100)
         TimerTrack.Enabled = True
     End Sub
