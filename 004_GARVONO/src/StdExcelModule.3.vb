@@ -178,7 +178,7 @@ Partial Module StdExcelModule
                 ' ends one past the last header, so headers in A to C leave jCol = 4, which means
                 ' 3 columns.
                 Do
-                    If .worksheets(InstSheetNoT(n_sheet)).Cells(1, jCol).Value = "" Then Exit Do
+                    If CStr(.worksheets(InstSheetNoT(n_sheet)).Cells(1, jCol).Value) = "" Then Exit Do
                     jCol += 1
                     If jCol > 256 Then Exit Do
                 Loop
