@@ -183,7 +183,7 @@ End Property
 		Dim DrVoltD(4) As Short
 
 		Get_Volt_Value = CStr(0)
-		If (Axis < 1) And (Axis > 1) Then Exit Function
+		If (Axis < 1) Or (Axis > 1) Then Exit Function
 		Get_Volt_Value = Ustatus
 	End Function
 
