@@ -93,6 +93,33 @@ Public Class SettingsFileTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' A MARK-102 whose answer mode is off is driven in the MARK-100 (MINI5P) dialect when the set
+    ''' is loaded: "G" starts a move, not the MARK-102's "G:".
+    ''' </summary>
+    <Fact>
+    Public Sub Mark102WithAnswersOffLoadsWithTheMark100Commands()
+        Dim dir = TempDir()
+        Dim sga = WriteOld(dir, "mark102.sga", $"[Program]{GARVONO.My.MyProject.Application.Info.Title}(Ver.2.1.3)
+[Device]1
+--[Dev_kind]1
+--[Dev_Mark]5
+--[Dev_Name]Stage
+--[Dev_IF]1
+--[Dev_No]1
+--[Dev_State]0
+--[Dev_Env]1
+--[Dev_Alias]S
+--[Dev_USBType]0
+[Controller]1
+--[ControllerType]5
+--[AnsMode]False")
+        Dim f = Start(dir)
+        LoadFile(f, sga)
+        Assert.True(Ui.Messages.Count = 0, String.Join(" // ", Ui.Messages))
+        Assert.Equal("G", SGobj(1).Go())
+    End Sub
+
     ''' <summary>.sgs (SGEMCS, layout 6 and later): an instrument on GPIB, its commands and the procedure.</summary>
     <Fact>
     Public Sub OldSgemcsFileLoadsItsInstrumentAndProcedure()
@@ -290,6 +317,8 @@ Public Class SettingsFileTests
         Assert.Equal(0, f.ListView1.Items.Count)
         Assert.False(DeviceList(1))
         Assert.Equal(0, OutputFormat)
+        ' Nor is it the current file, which a later save would offer and overwrite.
+        Assert.NotEqual(custom, EMSFile)
     End Sub
 
     ' ---- helpers ----

@@ -60,6 +60,19 @@ Public Class SheetRunTests
         Assert.Equal({Ready, "", Ready, ""}, Cells(book, "Result", 4))
     End Sub
 
+    ''' <summary>Loop A2 A5 2 at A1 holds Loop A3 A4 2 at A2, whose range starts with Jump A4: the
+    ''' Jump keeps the inner loop going, so both passes of the outer loop ask Q: in both inner passes
+    ''' and once more before M:.</summary>
+    <Fact>
+    Public Sub JumpInsideAnInnerLoopRunsEveryPassOfThatLoop()
+        Prepare("Loop A2 A5 2", "Loop A3 A4 2", "Jump A4", "FXA1:Q:", "FXA1:M:1+P100", "END")
+        Dim runFrom = heard.Count
+        Click("CmdProgramRun")
+        Assert.Empty(Ui.Messages)
+        Dim pass = {"Q:", "Q:", "Q:", "M:1+P100"}
+        Assert.Equal(pass.Concat(pass).ToArray(), heard.Skip(runFrom).Take(8).Select(Function(h) h.Line).ToArray())
+    End Sub
+
     ''' <summary>A cell naming an alias no device has: the run test and the run stop at it with the
     ''' interpreter's error, and nothing after it is sent.</summary>
     <Fact>
@@ -295,6 +308,7 @@ Public Class SheetRunTests
                                 e.CmdListSet.PerformClick()
                                 e.OKButton.PerformClick()
                             End Sub, listed)
+            Assert.Equal({"Character start position = 1 - 100"}, Ui.Messages)
             Dim terminal = TerminalEnv()
             Assert.Equal("False,1,True,FIN,True,True,False,1,False,True,A1:C10,T:,Q:/R/27/1/10,SGTERM.xls/Out", terminal)
             Assert.Equal(listed, SettingTbl(1))
@@ -347,7 +361,8 @@ Public Class SheetRunTests
     End Sub
 
     ''' <summary>EnvSGTERM answered by answer; its FormatDialog sets the wait symbol T and
-    ''' wait-until row 1, its ResultDialog names sheet "Out" for table 2, and its ListDialog takes
+    ''' wait-until row 1, where a start position 0 typed over the 27 is refused with a message and
+    ''' dropped (Esc), its ResultDialog names sheet "Out" for table 2, and its ListDialog takes
     ''' listed as entry 1 through its file dialog.</summary>
     Private Sub EnvSgtermAnswer(ByVal answer As Action(Of EnvSGTERM), ByVal listed As String)
         Dim failures As New List(Of Exception)
@@ -361,6 +376,11 @@ Public Class SheetRunTests
                                             fd.TxtWait.Text = "T"
                                             fd.ValidateChildren()
                                             Type(fd.DGVWaitUntil, 0, "Q:", "R", "27", "1", "10")
+                                            fd.DGVWaitUntil.CurrentCell = fd.DGVWaitUntil(3, 0)
+                                            fd.DGVWaitUntil.BeginEdit(True)
+                                            fd.DGVWaitUntil.EditingControl.Text = "0"
+                                            fd.DGVWaitUntil.EndEdit()
+                                            fd.DGVWaitUntil.CancelEdit()
                                             fd.CmdOK.PerformClick()
                                         End Sub, failures)
                    End If

@@ -332,6 +332,34 @@ Public Class StageWindowTests
     End Sub
 
     <Fact>
+    Public Sub AxisWindowHomeOrJogWhileTheStageStaysBusyGivesAMessageAndLaterStepsAreStillSent()
+        Dim stage As New StageResponder
+        Dim busy As Boolean
+        Using peer As New Responder(Function(line) If(busy AndAlso line = "Q:", "+000000000,+000000000,K,K,B", stage.Answer(line)))
+            Dim f = Behind.Start()
+            Ui.Run(Sub()
+                       Dim n = AddController(f, 60, peer.Port)
+                       Try
+                           EnvController.CmdTimeOut(DeviceList.Dev_Env(n)) = 1
+                           EnvController.StopTimeOut(DeviceList.Dev_Env(n)) = 1
+                           Ui.CallPrivate(f, "CommandCtl_Click", f.CommandCtl, EventArgs.Empty)
+                           Dim w = Window(Of AxisCtlForm)()
+                           ' the stage never reports ready before the command timeout
+                           busy = True
+                           w._ReturnOriginButton_0.PerformClick()
+                           w._JOGButton_0.PerformClick()
+                           busy = False
+                           w._pFFButton_0.PerformClick()
+                           Assert.True(Sent(peer.Lines(), "M:1") >= 0, String.Join(" ", peer.Lines()))
+                       Finally
+                           RemoveController(n)
+                       End Try
+                   End Sub)
+            Assert.Equal({GARVONO.My.Resources.Resources.str1022, GARVONO.My.Resources.Resources.str1018}, Ui.Messages.ToArray())
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub OneAxisWindowPerDeviceFromEitherButtonAndClosingFreesIt()
         Using peer As New Responder(AddressOf New StageResponder().Answer)
             Dim f = Behind.Start()
@@ -401,6 +429,7 @@ Public Class StageWindowTests
         Ui.Run(Sub()
                    Dim n = AddEcc(f)
                    Try
+                       EnvController.AxisName(DeviceList.Dev_Env(n), 1) = "Piezo X"
                        Ui.CallPrivate(f, "CommandCtl_Click", f.CommandCtl, EventArgs.Empty)
                        Dim w = Window(Of AxisCtlECCForm)()
                        Dim before = CDbl(w._TextCurrentPos_0.Text)
@@ -411,11 +440,17 @@ Public Class StageWindowTests
                        ECC_Function.ECC_getPosition(USBobj(1).ECC_Handle, 0, nm)
                        Assert.Equal(before + 25, nm / 1000.0)
                        Assert.Equal(before + 25, CDbl(w._TextCurrentPos_0.Text))
+                       Assert.Equal("Piezo X", w.Mnu_Dsp_Ax1.Text)
+                       ' a step count past the integer range is refused like any other out of 1 to 3000
+                       w._TextStep_0.Text = "1e10"
+                       Dim e As New CancelEventArgs
+                       Ui.CallPrivate(w, "TextStep_Validating", w._TextStep_0, e)
+                       Assert.True(e.Cancel)
                    Finally
                        RemoveController(n)
                    End Try
                End Sub)
-        Assert.Empty(Ui.Messages)
+        Assert.Equal({"Step error (1->3000)"}, Ui.Messages.ToArray())
     End Sub
 
     '--- AxisCtlRMCForm -----------------------------------------------------

@@ -183,6 +183,62 @@ Public Class TerminalTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub LanTerminalWithTimeoutZeroStillShowsTheAnswer()
+        Using peer = Stage()
+            Dim f = Behind.Start()
+            LANobj(1).PortNum = peer.Port
+            ' 0 is "no timeout", within LAN_Settings' 0 to 600.
+            LANobj(1).TimeOut = 0
+            Try
+                AddController(f, IF_LAN, 1, True)
+                WithTerminal(f, Sub(term) QueryAndMove(term))
+            Finally
+                LANobj(1).SGIOClose()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LanTerminalGivesUpAfterTheTimeoutOnAReplyWithoutItsDelimiter()
+        ' A device that answers Q: with part of its status and then stays silent. Should the
+        ' terminal still be waiting long after its 1 s timeout, the device hangs up, so that a
+        ' hanging read ends and shows as a failure.
+        Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        listener.Start()
+        Dim finished As New Threading.ManualResetEvent(False)
+        Dim hungUp = False
+        Dim device As New Threading.Thread(
+            Sub()
+                Using client = listener.AcceptTcpClient()
+                    Dim s = client.GetStream()
+                    Dim buf(63) As Byte
+                    s.Read(buf, 0, buf.Length)
+                    Dim part = System.Text.Encoding.ASCII.GetBytes("+000000000,+0000")
+                    s.Write(part, 0, part.Length)
+                    hungUp = Not finished.WaitOne(10000)
+                End Using
+            End Sub) With {.IsBackground = True}
+        device.Start()
+        Dim f = Behind.Start()
+        LANobj(1).PortNum = CType(listener.LocalEndpoint, Net.IPEndPoint).Port
+        LANobj(1).TimeOut = 1
+        Try
+            AddController(f, IF_LAN, 1, True)
+            WithTerminal(f, Sub(term)
+                                Type(term, "Q:")
+                                Assert.False(hungUp, "the terminal waited until the device hung up")
+                                Assert.Equal(-4, LANobj(1).IO_Error)
+                                Assert.Equal("Q:" & vbCrLf & "+000000000,+0000" & vbCrLf, term.ReceiveText.Text)
+                            End Sub)
+        Finally
+            finished.Set()
+            device.Join()
+            listener.Stop()
+            LANobj(1).SGIOClose()
+        End Try
+    End Sub
+
     '--- one terminal per port; refusals ---------------------------------------
 
     <Fact>
