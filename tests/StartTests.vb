@@ -1,6 +1,6 @@
 Imports System.IO
 
-''' <summary>Start, licence refusal and what runs behind it (MainForm_Load, MainForm.18.vb).</summary>
+''' <summary>Start, licence refusal and what runs behind it (MainForm_Load, MainForm.LanguageAndProtect.vb).</summary>
 Public Class StartTests
 
     Private Const KeyPath As String = "Software\VB and VBA Program Settings\GARVONO\LCES"

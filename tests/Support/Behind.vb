@@ -3,7 +3,7 @@ Imports GARVONO
 ''' <summary>
 ''' Where the jobs' tests begin: behind the licence check. The stand-ins refuse, so the program
 ''' itself never gets past MainForm_Load's check here; this does what MainForm_Load does after
-''' it (MainForm.3.vb, from the title on), on the program's default MainForm, without showing it.
+''' it (MainForm.Load.vb, from the title on), on the program's default MainForm, without showing it.
 ''' </summary>
 Friend Module Behind
 
