@@ -1,9 +1,9 @@
 Imports System.IO
 
 ''' <summary>
-''' Device list jobs of the main window's first tab (issue 11: add, configure, communication test,
-''' parameters, delete, clear, device file), with Set_SGObj and Dev_Exist (issue 7) and
-''' RS232C_Settings (issue 5) on the same paths.
+''' Device list jobs of the main window's first tab (add, configure, communication test,
+''' parameters, delete, clear, device file), with Set_SGObj and Dev_Exist and
+''' RS232C_Settings on the same paths.
 ''' </summary>
 Public Class DeviceListTests
 
@@ -397,7 +397,7 @@ Public Class DeviceListTests
         End Try
     End Sub
 
-    '--- issue 7: Set_SGObj --------------------------------------------------
+    '--- Set_SGObj ---------------------------------------------------------------
 
     <Fact>
     Public Sub SetSGObjMakesTheDriverThatTheModelChoiceNames()

@@ -3,7 +3,7 @@ Imports System.IO
 Imports System.Reflection
 
 ''' <summary>
-''' Settings files (File menu, issue 12): save a .sga (Mnu_File_Save_Click, WriteSetFile) and load it
+''' Settings files (File menu): save a .sga (Mnu_File_Save_Click, WriteSetFile) and load it
 ''' back (Mnu_File_Load_Click, ReadSetFile), load the older .sgs/.sge/.sgl, and refuse a text file
 ''' that is not a settings file. The file dialogs are the program's own CDlSave/CDlOpen, answered
 ''' by typing the path into them and pressing their Open/Save button.

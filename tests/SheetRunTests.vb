@@ -2,9 +2,9 @@ Imports System.IO
 Imports System.Reflection
 
 ''' <summary>
-''' Terminal-instruction sheet runs (issue 17): MainForm page "ターミナル指示計測" (CmdRefInstBook,
+''' Terminal-instruction sheet runs: MainForm page "ターミナル指示計測" (CmdRefInstBook,
 ''' CmdGetSheet, the sheet mode, CmdRunTest, CmdProgramRun, CmdStepRun, CmdListRun, CmdSpeedUp),
-''' stdExcel's cell interpreter, the environment dialogs, and CmdWaitClass (issue 5). The device is
+''' stdExcel's cell interpreter, the environment dialogs, and CmdWaitClass. The device is
 ''' a SHOT-302GS on LAN (a StageResponder) added with the program's own dialogs under alias X, so
 ''' that a cell "FXA1:Q:" (F, alias X, A = send and receive, result table 1) asks it Q:. Excel is
 ''' the stand-in of stubs/; the instruction workbooks are written here.

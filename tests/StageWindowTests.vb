@@ -2,8 +2,8 @@ Imports System.ComponentModel
 Imports System.IO
 
 ''' <summary>
-''' The stage control windows (issue 13): AxisCtlForm, GraphicAxisCtlForm with its .sgp points,
-''' the ECC100 and RMC-102 windows; and the graphic window's helpers (issue 6).
+''' The stage control windows: AxisCtlForm, GraphicAxisCtlForm with its .sgp points,
+''' the ECC100 and RMC-102 windows; and the graphic window's helpers.
 ''' </summary>
 Public Class StageWindowTests
 

@@ -219,7 +219,7 @@ Public Class StartTests
         Assert.False(about.Visible)
     End Sub
 
-    ' ---- issue 4: every form of 004 can be created (its .resx loads under Mono) ----
+    ' ---- every form of 004 can be created (its .resx loads under Mono) ----
 
     <Fact>
     Public Sub EveryFormCanBeCreated()

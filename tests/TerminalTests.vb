@@ -1,5 +1,5 @@
 ''' <summary>
-''' Device terminals (issue 14): MainForm's Terminal button (CommandTerm_Click, MainForm.DeviceTab.vb) opens
+''' Device terminals: MainForm's Terminal button (CommandTerm_Click, MainForm.DeviceTab.vb) opens
 ''' the RS-232C, GPIB, USB or LAN terminal on the selected device's port; Enter sends the typed
 ''' command and shows the answer.
 ''' </summary>
