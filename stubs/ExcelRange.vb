@@ -148,7 +148,7 @@ Namespace ExcelAutomation
         ''' <summary>A thin line around the range, in Color if given, else ColorIndex, else
         ''' automatic.</summary>
         Public Sub BorderAround(Optional ByVal LineStyle As Object = Nothing, Optional ByVal Weight As Object = Nothing, Optional ByVal ColorIndex As Object = Nothing, Optional ByVal Color As Object = Nothing)
-            Dim index As Short = If(Color IsNot Nothing, Interior.NearestIndex(CInt(Color)), If(ColorIndex IsNot Nothing, CShort(CInt(ColorIndex) + 7), 64S))
+            Dim index As Short = If(Color IsNot Nothing, Interior.NearestIndex(CInt(Color)), If(ColorIndex IsNot Nothing, CShort(CInt(ColorIndex) + 7), IndexedColors.Automatic.Index))
             For Each c In AllCells()
                 Dim r = c.RowIndex + 1, col = c.ColumnIndex + 1
                 Parent.Parent.Restyle(c, "border " & (r = Row) & (r = LastRow) & (col = Column) & (col = LastColumn) & index,

@@ -16,7 +16,7 @@ Friend Class LoopbackLine
     Public Shared Function Open(ByVal variable As String) As LoopbackLine
         Dim port As Integer
         If Not Integer.TryParse(Environment.GetEnvironmentVariable(variable), port) Then Return Nothing
-        If port <= 0 Or port > 65535 Then Return Nothing
+        If port <= 0 Or port > IPEndPoint.MaxPort Then Return Nothing
         Dim line As New LoopbackLine
         Try
             line.Client = New TcpClient

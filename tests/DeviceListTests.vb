@@ -107,7 +107,7 @@ Public Class DeviceListTests
 
     ''' <summary>Adds a controller and configures it as SHOT-302GS on LAN at the port, testing the link with "Q:".</summary>
     Private Shared Function AddShot302GSOnLan(ByVal f As MainForm, ByVal port As Integer) As List(Of String)
-        AddDevice(f, 1)
+        AddDevice(f, DEV_Controller)
         Pick(f, f.ListView1.Items.Count)
         Dim shown As New List(Of String)
         Configure(f, Sub(d)
@@ -126,8 +126,8 @@ Public Class DeviceListTests
     <Fact>
     Public Sub AddFillsRowAndSlotsAndRefusesThe33rd()
         Dim f = Behind.Start()
-        AddDevice(f, 1)
-        AddDevice(f, 2)
+        AddDevice(f, DEV_Controller)
+        AddDevice(f, DEV_Keisoku)
         Assert.Equal({GARVONO.My.Resources.Resources.str123, "?", "Unknown", "Unknown", "Disable"},
                      f.ListView1.Items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text).ToArray())
         Assert.Equal(GARVONO.My.Resources.Resources.str124, f.ListView1.Items(1).Text)
@@ -143,7 +143,7 @@ Public Class DeviceListTests
                 For i = 3 To 33
                     Ui.CallPrivate(f, "CommandAdd_Click", f.CommandAdd, EventArgs.Empty)
                 Next
-            End Sub, Function(m) AnswerAdd(m, 3))
+            End Sub, Function(m) AnswerAdd(m, DEV_Seigyo))
         Assert.Equal(32, f.ListView1.Items.Count)
         Assert.Equal({GARVONO.My.Resources.Resources.str1038}, Ui.Messages.ToArray())
         Assert.True(DeviceList.Dev_Exist(32))
@@ -179,7 +179,7 @@ Public Class DeviceListTests
             Dim stage As New StageResponder
             Using peer As New Responder("COM1", AddressOf stage.Answer)
                 Dim f = Behind.Start()
-                AddDevice(f, 1)
+                AddDevice(f, DEV_Controller)
                 Pick(f, 1)
                 Dim shown As New List(Of String)
                 Configure(f, Sub(d)
@@ -214,7 +214,7 @@ Public Class DeviceListTests
     Public Sub TestStringWithoutReplyGivesNG()
         Using peer As New Responder(Function(l) If(l = "Q:", "+000000000,+000000000,K,K,R", Nothing))
             Dim f = Behind.Start()
-            AddDevice(f, 1)
+            AddDevice(f, DEV_Controller)
             Pick(f, 1)
             Dim shown As New List(Of String)
             Configure(f, Sub(d)
@@ -236,7 +236,7 @@ Public Class DeviceListTests
     <Fact>
     Public Sub Rs232cSettingsHandsBackBaudAndPortToRSobj()
         Dim f = Behind.Start()
-        AddDevice(f, 1)
+        AddDevice(f, DEV_Controller)
         Pick(f, 1)
         Dim given As String = Nothing
         Dim ok As Boolean
@@ -283,7 +283,7 @@ Public Class DeviceListTests
     <Fact>
     Public Sub ControllerParametersAreKeptOnOkAndDroppedOnCancel()
         Dim f = Behind.Start()
-        AddDevice(f, 1)
+        AddDevice(f, DEV_Controller)
         Pick(f, 1)
         Configure(f, Sub(d)
                          d.ComboDev.SelectedIndex = 4
@@ -320,8 +320,8 @@ Public Class DeviceListTests
     <Fact>
     Public Sub DeleteRemovesTheDeviceAndRefusesOneInUse()
         Dim f = Behind.Start()
-        AddDevice(f, 1)
-        AddDevice(f, 2)
+        AddDevice(f, DEV_Controller)
+        AddDevice(f, DEV_Keisoku)
         DeviceList.Dev_Alias(1) = "ST1"
         DeviceList.Dev_Alias(2) = "DM1"
         Pick(f, 1)
@@ -351,7 +351,7 @@ Public Class DeviceListTests
         Using peer As New Responder(AddressOf stage.Answer)
             Dim f = Behind.Start()
             AddShot302GSOnLan(f, peer.Port)
-            AddDevice(f, 2)
+            AddDevice(f, DEV_Keisoku)
             Run(Sub() Ui.CallPrivate(f, "CommandClear_Click", f.CommandClear, EventArgs.Empty))
             Assert.Equal(0, f.ListView1.Items.Count)
             Assert.False(DeviceList.Dev_Exist(1))
@@ -402,7 +402,7 @@ Public Class DeviceListTests
     <Fact>
     Public Sub SetSGObjMakesTheDriverThatTheModelChoiceNames()
         Dim f = Behind.Start()
-        AddDevice(f, 1)
+        AddDevice(f, DEV_Controller)
         Pick(f, 1)
         Dim made As New List(Of String), rebuilt As New List(Of String)
         Run(Sub()

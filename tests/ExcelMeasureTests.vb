@@ -170,25 +170,25 @@ Public Class ExcelMeasureTests
         Dim s = AddDevice(0)
         Dim env = DeviceList.Dev_Env(s)
         DeviceList.Dev_Name(s) = "Stage"
-        DeviceList.Dev_IF(s) = 4
+        DeviceList.Dev_IF(s) = IF_LAN
         DeviceList.Dev_No(s) = 1
-        DeviceList.Dev_Mark(s) = 60
-        EnvController.Set_Data(env, 60)
+        DeviceList.Dev_Mark(s) = DEV_SHOT302GS
+        EnvController.Set_Data(env, DEV_SHOT302GS)
         EnvController(env) = True
         Ui.CallPrivate(f, "Set_SGObj", s)
         LANobj(1).Host = "127.0.0.1"
         LANobj(1).PortNum = stageLine.Port
         Assert.True(LANobj(1).SGIOOpen())
-        DeviceList.Dev_State(s) = 1
+        DeviceList.Dev_State(s) = DEV_Comm_OK
 
         Dim m = AddDevice(1)
         DeviceList.Dev_Name(m) = "Meter"
-        DeviceList.Dev_IF(m) = 1
+        DeviceList.Dev_IF(m) = IF_RS232C
         DeviceList.Dev_No(m) = 3
         EnvKeisoku.Wrt_Str(DeviceList.Dev_Env(m)) = SerialMeter.Query
         RSobj(3).CommPort = 3
         Assert.True(RSobj(3).SGIOOpen())
-        DeviceList.Dev_State(m) = 1
+        DeviceList.Dev_State(m) = DEV_Comm_OK
     End Sub
 
     ''' <summary>The Excel mode, its page, and the instruction workbook chosen with CmdInstFileRef.</summary>

@@ -114,7 +114,7 @@ Public Class ProgramMeasureTests
         WithStageAndMeter(
             Sub(f, meter)
                 LANobj(1).SGIOClose()
-                DeviceList.Dev_State(DeviceNumber("Stage")) = 0
+                DeviceList.Dev_State(DeviceNumber("Stage")) = DEV_Comm_NO
                 UseDevice(f, "Meter", 3)
                 Assert.Equal({DeviceNumber("Meter")}, ExeProc(3).Exe_Tbl.Skip(1).Take(ExeProc(3).Exe_Cnt))
                 f._OptionForm_1.Checked = True
@@ -187,17 +187,17 @@ Public Class ProgramMeasureTests
     ''' connection test, which finds the SHOT-compatible mode, OK) leave it, with axis 1 set in
     ''' DeviceControllerDialog to step 100 pulses over 100 (one step) and axes 2-4 unused.</summary>
     Private Sub AddLanStage(ByVal f As MainForm, ByVal port As Integer)
-        Dim dev = NewDevice(f, 1, "Stage")
+        Dim dev = NewDevice(f, DEV_Controller, "Stage")
         Dim env = DeviceList.Dev_Env(dev)
-        EnvController.Set_Data(env, 74)
+        EnvController.Set_Data(env, DEV_PGC04)
         EnvController(env) = True
-        DeviceList.Dev_Mark(dev) = 74
-        DeviceList.Dev_IF(dev) = 4
+        DeviceList.Dev_Mark(dev) = DEV_PGC04
+        DeviceList.Dev_IF(dev) = IF_LAN
         DeviceList.Dev_No(dev) = 1
         LANobj(1).Host = "127.0.0.1"
         LANobj(1).PortNum = port
         Assert.True(LANobj(1).SGIOOpen())
-        Assert.True(PGCCom.GetModePGCHIT(4, 1))
+        Assert.True(PGCCom.GetModePGCHIT(IF_LAN, 1))
         EnvController.unit(env, 1) = R.str194
         EnvController.Pitch(env, 1) = 100
         EnvController.Dist(env, 1) = 100
@@ -206,7 +206,7 @@ Public Class ProgramMeasureTests
             EnvController.Connect(env, axis) = False
         Next
         Ui.CallPrivate(f, "Set_SGObj", dev)
-        DeviceList.Dev_State(dev) = 1
+        DeviceList.Dev_State(dev) = DEV_Comm_OK
     End Sub
 
     ''' <summary>StageResponder's stage as a PGC-04 in SHOT-compatible mode: the mode query "?:Z"
@@ -222,11 +222,11 @@ Public Class ProgramMeasureTests
     ''' <summary>An instrument on COMn as CommandAdd (instrument) and DeviceSetDialog (RS-232C, COMn,
     ''' connection test, OK) leave it, with the query set in DiveceKeisokuDialog.</summary>
     Private Sub AddSerialMeter(ByVal f As MainForm, ByVal com As Short)
-        Dim dev = NewDevice(f, 2, "Meter")
-        DeviceList.Dev_IF(dev) = 1
+        Dim dev = NewDevice(f, DEV_Keisoku, "Meter")
+        DeviceList.Dev_IF(dev) = IF_RS232C
         DeviceList.Dev_No(dev) = com
         Assert.True(RSobj(com).SGIOOpen())
-        DeviceList.Dev_State(dev) = 1
+        DeviceList.Dev_State(dev) = DEV_Comm_OK
         EnvKeisoku.Wrt_Str(DeviceList.Dev_Env(dev)) = Query
     End Sub
 
@@ -236,13 +236,13 @@ Public Class ProgramMeasureTests
         DeviceList.Dev_Name(dev) = name
         DeviceList.Dev_Alias(dev) = name
         DeviceList.Dev_kind(dev) = kind
-        DeviceList.Dev_Env(dev) = If(kind = 1, EnvController.Get_Num(), EnvKeisoku.Get_Num())
+        DeviceList.Dev_Env(dev) = If(kind = DEV_Controller, EnvController.Get_Num(), EnvKeisoku.Get_Num())
         f.ListView1.Items.Add(name)
         Return dev
     End Function
 
     Private Function DeviceNumber(ByVal name As String) As Short
-        For dev As Short = 1 To 32
+        For dev As Short = 1 To DEV_MAX
             If DeviceList.Dev_Name(dev) = name Then Return dev
         Next
         Throw New ArgumentException(name)

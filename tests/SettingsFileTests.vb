@@ -26,16 +26,16 @@ Public Class SettingsFileTests
                            f.ComboFuncMain.SelectedIndex = 2
                            ' A SHOT-302GS on LAN and an instrument on COM3, as the add and configure
                            ' dialogs leave them after a passed connection test.
-                           Dim ctl = AddDevice(1, "SHOT-302GS", 4, 1)
-                           DeviceList.Dev_Mark(ctl) = 60
-                           EnvController.Set_Data(DeviceList.Dev_Env(ctl), 60)
+                           Dim ctl = AddDevice(DEV_Controller, "SHOT-302GS", IF_LAN, 1)
+                           DeviceList.Dev_Mark(ctl) = DEV_SHOT302GS
+                           EnvController.Set_Data(DeviceList.Dev_Env(ctl), DEV_SHOT302GS)
                            EnvController(DeviceList.Dev_Env(ctl)) = True
                            EnvController.Test_Str(DeviceList.Dev_Env(ctl)) = "Q:"
                            EnvController.Check_Mode(DeviceList.Dev_Env(ctl)) = 2
                            SGobj(DeviceList.Dev_Env(ctl)) = New SHOT302GS
                            LANobj(1).Host = "127.0.0.1"
                            LANobj(1).PortNum = lan.Port
-                           Dim ins = AddDevice(2, "DMM", 1, 3)
+                           Dim ins = AddDevice(DEV_Keisoku, "DMM", IF_RS232C, 3)
                            EnvKeisoku.Wrt_Str(DeviceList.Dev_Env(ins)) = "READ?"
                            EnvKeisoku.Test_Str(DeviceList.Dev_Env(ins)) = "*IDN?"
                            EnvKeisoku.Check_Mode(DeviceList.Dev_Env(ins)) = 2
@@ -164,7 +164,7 @@ Public Class SettingsFileTests
 [Mes_Cnt]3")
         Dim f = Start(dir)
         ' A set in use when the old file is loaded: the load starts from a cleared set.
-        Ui.Run(Sub() AddDevice(1, "Current", 4, 1))
+        Ui.Run(Sub() AddDevice(DEV_Controller, "Current", IF_LAN, 1))
         LoadFile(f, sgs)
         Assert.True(Ui.Messages.Count = 0, String.Join(" // ", Ui.Messages))
         Assert.Equal({"Old DMM||GPIB|Address5|Disable"}, RowTexts(f.ListView1))
@@ -345,12 +345,12 @@ Public Class SettingsFileTests
         Dim n = DeviceList.Get_DevList()
         DeviceList(n) = True
         DeviceList.Dev_kind(n) = kind
-        DeviceList.Dev_Env(n) = If(kind = 1, EnvController.Get_Num(), EnvKeisoku.Get_Num())
+        DeviceList.Dev_Env(n) = If(kind = DEV_Controller, EnvController.Get_Num(), EnvKeisoku.Get_Num())
         DeviceList.Dev_Name(n) = name
         DeviceList.Dev_Alias(n) = name
         DeviceList.Dev_IF(n) = ifc
         DeviceList.Dev_No(n) = no
-        DeviceList.Dev_State(n) = 1
+        DeviceList.Dev_State(n) = DEV_Comm_OK
         Return n
     End Function
 

@@ -33,7 +33,7 @@ Public Class SheetRunTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         If LANobj(1).IO_Open_State Then LANobj(1).SGIOClose()
-        For i = 1 To 128
+        For i = 1 To MAX_SETTING_TBL
             SettingTbl(i) = ""
         Next
         stdExcel.RunCellTblFlg = False
@@ -238,7 +238,7 @@ Public Class SheetRunTests
         Dim oldStart = StartFlg
         LANobj(1) = New SGLAN With {.Host = "127.0.0.1", .PortNum = peer.Port}
         Assert.True(LANobj(1).SGIOOpen())
-        Dim w As New CmdWaitClass With {.Interface_Renamed = 4}
+        Dim w As New CmdWaitClass With {.Interface_Renamed = IF_LAN}
         Try
             StartFlg = True
             Dim t0 = DateTime.Now

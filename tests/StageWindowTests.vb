@@ -17,17 +17,17 @@ Public Class StageWindowTests
         Dim n As Short = DeviceList.Get_DevList()
         Dim env As Short = EnvController.Get_Num()
         DeviceList(n) = True
-        DeviceList.Dev_kind(n) = 1
+        DeviceList.Dev_kind(n) = DEV_Controller
         DeviceList.Dev_Env(n) = env
         DeviceList.Dev_Mark(n) = mark
-        DeviceList.Dev_IF(n) = 4
+        DeviceList.Dev_IF(n) = IF_LAN
         DeviceList.Dev_No(n) = 1
         EnvController.Set_Data(env, mark)
         EnvController(env) = True
         GraphicAxisCtl.Set_Data(env)
         LANobj(1) = New SGLAN With {.Host = "localhost", .PortNum = port}
         LANobj(1).SGIOOpen()
-        DeviceList.Dev_State(n) = 1
+        DeviceList.Dev_State(n) = DEV_Comm_OK
         Ui.CallPrivate(f, "Set_SGObj", n)
         f.ListView1.Items.Add("stage")
         Ui.SetPrivate(f, "SelItem", n)
@@ -39,8 +39,8 @@ Public Class StageWindowTests
         For Each w In Application.OpenForms.Cast(Of Form).Where(Function(x) TypeOf x Is AxisCtlForm OrElse TypeOf x Is GraphicAxisCtlForm OrElse TypeOf x Is AxisCtlECCForm OrElse TypeOf x Is AxisCtlRMCForm).ToList()
             w.Close()
         Next
-        If DeviceList.Dev_IF(n) = 4 Then LANobj(DeviceList.Dev_No(n)).SGIOClose()
-        If DeviceList.Dev_IF(n) = 3 Then USBobj(DeviceList.Dev_No(n)).SGIOClose()
+        If DeviceList.Dev_IF(n) = IF_LAN Then LANobj(DeviceList.Dev_No(n)).SGIOClose()
+        If DeviceList.Dev_IF(n) = IF_USB Then USBobj(DeviceList.Dev_No(n)).SGIOClose()
         SGForm(n) = False
         GraphicAxisCtl.Set_Data(DeviceList.Dev_Env(n))
         DeviceList.Del_DevList(n, n)
@@ -100,7 +100,7 @@ Public Class StageWindowTests
     ''' </summary>
     Private Shared Function AddGraphicController(ByVal f As MainForm, ByVal port As Integer, ByVal x As Short, ByVal y As Short, ByVal z As Short) As Short
         Dim n As Short
-        Ui.Run(Sub() n = AddController(f, 60, port))
+        Ui.Run(Sub() n = AddController(f, DEV_SHOT302GS, port))
         Dim env = DeviceList.Dev_Env(n)
         GraphicAxisCtl.AxisCtlType(env) = True
         GraphicAxisCtl.Axis(env, 0) = x
@@ -237,7 +237,7 @@ Public Class StageWindowTests
         Using peer As New Responder(AddressOf stage.Answer)
             Dim f = Behind.Start()
             Ui.Run(Sub()
-                       Dim n = AddController(f, 60, peer.Port)
+                       Dim n = AddController(f, DEV_SHOT302GS, peer.Port)
                        Try
                            Ui.CallPrivate(f, "CommandCtl_Click", f.CommandCtl, EventArgs.Empty)
                            Dim w = Window(Of AxisCtlForm)()
@@ -270,7 +270,7 @@ Public Class StageWindowTests
                                     End Function)
             Dim f = Behind.Start()
             Ui.Run(Sub()
-                       Dim n = AddController(f, 60, peer.Port)
+                       Dim n = AddController(f, DEV_SHOT302GS, peer.Port)
                        Try
                            Ui.CallPrivate(f, "CommandCtl_Click", f.CommandCtl, EventArgs.Empty)
                            Dim w = Window(Of AxisCtlForm)()
@@ -312,7 +312,7 @@ Public Class StageWindowTests
             Dim f = Behind.Start()
             Dim took As TimeSpan
             Ui.Run(Sub()
-                       Dim n = AddController(f, 60, peer.Port)
+                       Dim n = AddController(f, DEV_SHOT302GS, peer.Port)
                        Try
                            EnvController.CmdTimeOut(DeviceList.Dev_Env(n)) = 1
                            EnvController.StopTimeOut(DeviceList.Dev_Env(n)) = 1
@@ -338,7 +338,7 @@ Public Class StageWindowTests
         Using peer As New Responder(Function(line) If(busy AndAlso line = "Q:", "+000000000,+000000000,K,K,B", stage.Answer(line)))
             Dim f = Behind.Start()
             Ui.Run(Sub()
-                       Dim n = AddController(f, 60, peer.Port)
+                       Dim n = AddController(f, DEV_SHOT302GS, peer.Port)
                        Try
                            EnvController.CmdTimeOut(DeviceList.Dev_Env(n)) = 1
                            EnvController.StopTimeOut(DeviceList.Dev_Env(n)) = 1
@@ -364,7 +364,7 @@ Public Class StageWindowTests
         Using peer As New Responder(AddressOf New StageResponder().Answer)
             Dim f = Behind.Start()
             Ui.Run(Sub()
-                       Dim n = AddController(f, 60, peer.Port)
+                       Dim n = AddController(f, DEV_SHOT302GS, peer.Port)
                        Try
                            ' the controller as the measurement's step 2 device, selected in the lower list
                            ExeProc(2).Exe_Cnt = 1
@@ -400,18 +400,18 @@ Public Class StageWindowTests
         Dim n As Short = DeviceList.Get_DevList()
         Dim env As Short = EnvController.Get_Num()
         DeviceList(n) = True
-        DeviceList.Dev_kind(n) = 1
+        DeviceList.Dev_kind(n) = DEV_Controller
         DeviceList.Dev_Env(n) = env
-        DeviceList.Dev_Mark(n) = 76
-        DeviceList.Dev_IF(n) = 3
+        DeviceList.Dev_Mark(n) = DEV_ECC100
+        DeviceList.Dev_IF(n) = IF_USB
         DeviceList.Dev_No(n) = 1
-        DeviceList.Dev_USBType(n) = 2
-        EnvController.Set_Data(env, 76S)
+        DeviceList.Dev_USBType(n) = USB_TYPE_ECC
+        EnvController.Set_Data(env, DEV_ECC100)
         EnvController(env) = True
         GraphicAxisCtl.Set_Data(env)
         USBobj(1) = New SGUSBECC With {.ECC_DeviceNo = 1}
         Assert.True(USBobj(1).SGIOOpen())
-        DeviceList.Dev_State(n) = 1
+        DeviceList.Dev_State(n) = DEV_Comm_OK
         Ui.CallPrivate(f, "Set_SGObj", n)
         SGobj(env).EnvNo = env
         SGobj(env).ECC_Inposition = EnvController.ECC_InPosition(env)
@@ -498,7 +498,7 @@ Public Class StageWindowTests
         Using peer As New Responder(AddressOf rmc.Answer)
             Dim f = Behind.Start()
             Ui.Run(Sub()
-                       Dim n = AddController(f, 77, peer.Port)
+                       Dim n = AddController(f, DEV_RMC102, peer.Port)
                        Try
                            Ui.CallPrivate(f, "CommandCtl_Click", f.CommandCtl, EventArgs.Empty)
                            Dim w = Window(Of AxisCtlRMCForm)()

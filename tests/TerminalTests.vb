@@ -27,14 +27,14 @@ Public Class TerminalTests
                    Return True
                End Function)
         Dim n As Short = CShort(f.ListView1.Items.Count)
-        DeviceList.Dev_Mark(n) = 60
+        DeviceList.Dev_Mark(n) = DEV_SHOT302GS
         DeviceList.Dev_IF(n) = devIF
         DeviceList.Dev_No(n) = devNo
         If connect Then
             Ui.Run(Sub()
                        Dim io = Get_IOobj(devIF, devNo)
                        Assert.True(New ConnectTestClass().Connect_Test(CInt(devIF), io, "", ""))
-                       If io.IO_Open_State Then DeviceList.Dev_State(n) = 1
+                       If io.IO_Open_State Then DeviceList.Dev_State(n) = DEV_Comm_OK
                    End Sub)
         End If
         Pick(f, n)
@@ -271,8 +271,8 @@ Public Class TerminalTests
         Ui.Run(Sub() Click(f))
         Assert.Equal({GARVONO.My.Resources.Resources.str1039}, Ui.Messages)
 
-        DeviceList.Dev_State(n) = 1
-        DeviceList.Dev_Mark(n) = 76
+        DeviceList.Dev_State(n) = DEV_Comm_OK
+        DeviceList.Dev_Mark(n) = DEV_ECC100
         Ui.Run(Sub() Click(f))
         Assert.Equal({"This controller cannot use Terminal."}, Ui.Messages)
 

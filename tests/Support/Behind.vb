@@ -80,8 +80,8 @@ Friend Module Behind
         InitPlan()
         Excel_Close = False
         Excel_CloseMsg = True
-        Text_SEPARATOR = ","
-        Text_SpaceNum = 15
+        Text_SEPARATOR = TX_SEPARATOR
+        Text_SpaceNum = TX_SpaceNum
         ExcelDisplayMode = 0
         Time_Write = False
         Return_Org = True
