@@ -68,7 +68,7 @@ Friend Module Behind
         f.ComboFuncMain.SelectedIndex = 0
         Ui.CallPrivate(f, "Init_Info")
         f.TextFile.Text = OutputFile
-        Ui.SetPrivate(f, "Sv_ExePosition", CShort(2))
+        Ui.SetPrivate(f, "Sv_ExePosition", 2S)
         Ui.CallPrivate(f, "Load_ProcData")
         Mes_MarkLink = False
         If Mes_Mode <> 1 And Mes_Mode <> 2 Then Mes_Mode = 1
