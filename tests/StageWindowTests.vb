@@ -83,7 +83,7 @@ Public Class StageWindowTests
         If failure IsNot Nothing Then Throw New Exception("graphic window: " & failure.Message, failure)
     End Sub
 
-    Private Shared Function Click(ByVal x As Integer, ByVal y As Integer) As MouseEventArgs
+    Private Shared Function LeftButtonAt(ByVal x As Integer, ByVal y As Integer) As MouseEventArgs
         Return New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)
     End Function
 
@@ -121,7 +121,7 @@ Public Class StageWindowTests
                                          Dim w = g.PctArea.Width, h = g.PctArea.Height
                                          Dim x = w * 4 \ 5, y = h \ 5
                                          Dim ex = CLng(Math.Round(-5000 + x * 10000.0 / w)), ey = CLng(Math.Round(5000 - y * 10000.0 / h))
-                                         Ui.CallPrivate(g, "PctArea_MouseUp", g.PctArea, Click(x, y))
+                                         Ui.CallPrivate(g, "PctArea_MouseUp", g.PctArea, LeftButtonAt(x, y))
                                          Dim lines = peer.Lines()
                                          Dim m = Array.IndexOf(lines, "M:W+P" & ex & "+P" & ey)
                                          Assert.True(m >= 0, String.Join(" ", lines))
@@ -149,7 +149,7 @@ Public Class StageWindowTests
                 WithGraphicWindow(f, Sub(g)
                                          Dim h = g.PctAreaZ.Height, y = h * 3 \ 10
                                          Dim ez = CLng(Math.Round(5000 - y * 10000.0 / h))
-                                         Ui.CallPrivate(g, "PctAreaZ_MouseUp", g.PctAreaZ, Click(g.PctAreaZ.Width \ 2, y))
+                                         Ui.CallPrivate(g, "PctAreaZ_MouseUp", g.PctAreaZ, LeftButtonAt(g.PctAreaZ.Width \ 2, y))
                                          Dim lines = peer.Lines()
                                          Dim m = Array.IndexOf(lines, "M:2+P" & ez)
                                          Assert.True(m >= 0, String.Join(" ", lines))
@@ -180,13 +180,13 @@ Public Class StageWindowTests
                                              For ax As Short = 0 To 2
                                                  GraphicAxisCtl.AxisDir(env, ax) = up
                                                  Dim size = If(ax = 0, g.PctArea.Width, If(ax = 1, g.PctArea.Height, g.PctAreaZ.Height))
-                                                 For z = -5000 To 5000 Step 125
-                                                     Dim args As Object() = {ax, CDbl(z), 0!}
+                                                 For coord = -5000 To 5000 Step 125
+                                                     Dim args As Object() = {ax, CDbl(coord), 0!}
                                                      Ui.CallPrivate(g, "ConvZahyoToPctZahyo", args)
                                                      Dim pct = CSng(args(2))
                                                      Assert.InRange(pct, 0!, 10000.0!)
                                                      Dim pixel = pct * size / 10000.0!
-                                                     Assert.Equal(CDbl(z), CDbl(Ui.CallPrivate(g, "ConvCursorToZahyo", ax, pixel)))
+                                                     Assert.Equal(CDbl(coord), CDbl(Ui.CallPrivate(g, "ConvCursorToZahyo", ax, pixel)))
                                                      Assert.Equal(pct, CSng(Ui.CallPrivate(g, "ConvCursorToPctZahyo", ax, pixel)), 1)
                                                  Next
                                              Next

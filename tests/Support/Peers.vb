@@ -15,7 +15,7 @@ Public Class Responder
     Private ReadOnly listener As TcpListener
     Private ReadOnly socat As Process
     Private ReadOnly worker As Thread
-    Private stream As Stream
+    Private input As Stream
     Private output As Stream
     Private stopping As Boolean
 
@@ -39,7 +39,7 @@ Public Class Responder
             Thread.Sleep(50)
         Next
         ' Separate streams for each way: one FileStream would share its buffer between them.
-        stream = New FileStream(portPath & ".peer", FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
+        input = New FileStream(portPath & ".peer", FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
         output = New FileStream(portPath & ".peer", FileMode.Open, FileAccess.Write, FileShare.ReadWrite)
         worker = New Thread(AddressOf Serve) With {.IsBackground = True}
         worker.Start()
@@ -61,8 +61,8 @@ Public Class Responder
         Try
             Do Until stopping
                 Using client = listener.AcceptTcpClient()
-                    stream = client.GetStream()
-                    output = stream
+                    input = client.GetStream()
+                    output = input
                     Serve()
                 End Using
             Loop
@@ -74,7 +74,7 @@ Public Class Responder
         Dim line As New System.Text.StringBuilder
         Dim one(0) As Byte
         Try
-            Do While Not stopping AndAlso stream.Read(one, 0, 1) = 1
+            Do While Not stopping AndAlso input.Read(one, 0, 1) = 1
                 Dim c = ChrW(one(0))
                 If c = vbLf Or c = vbCr Then
                     If line.Length = 0 Then Continue Do
@@ -100,7 +100,7 @@ Public Class Responder
     Public Sub Dispose() Implements IDisposable.Dispose
         stopping = True
         If listener IsNot Nothing Then listener.Stop()
-        If stream IsNot Nothing Then stream.Dispose()
+        If input IsNot Nothing Then input.Dispose()
         If output IsNot Nothing Then output.Dispose()
         If socat IsNot Nothing AndAlso Not socat.HasExited Then socat.Kill()
     End Sub
