@@ -271,9 +271,8 @@ Public Class ExcelMeasureTests
 
     ''' <summary>
     ''' The instrument on the peer end of a serial pty pair (socat): it answers each MEAS? with
-    ''' the next reading. (Support's Responder(portPath) sends back what it has read before each
-    ''' answer under Mono, whose FileStream shares one buffer for reading and writing, so this
-    ''' peer reads and writes through two streams.)
+    ''' the next reading. It reads and writes through two streams, as Mono's FileStream shares
+    ''' one buffer for reading and writing.
     ''' </summary>
     Private NotInheritable Class SerialMeter
         Implements IDisposable
