@@ -323,7 +323,7 @@ Public Class SettingsFileTests
 
     ' ---- helpers ----
 
-    ''' <summary>Behind.Start, plus the procedure list's sorter that MainForm_Load makes (MainForm.Load.vb:245-249).</summary>
+    ''' <summary>Behind.Start, plus the procedure list's sorter that MainForm_Load makes (MainForm.Load.vb).</summary>
     Private Shared Function Start(dir As String) As MainForm
         Dim f = Behind.Start()
         ' The current settings file, in the test's folder: the program's file dialogs open where it
