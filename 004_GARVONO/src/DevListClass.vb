@@ -226,9 +226,9 @@ Friend Class DevListClass
             Dev_Alias(Num) = ""
             Dev_IF(Num) = 0
             ' -1 marks an entry with no port number and no environment position.
-            Dev_No(Num) = CShort("-1")
+            Dev_No(Num) = -1
             Dev_State(Num) = 0
-            Dev_Env(Num) = CShort("-1")
+            Dev_Env(Num) = -1
             Dev_USBType(Num) = 0
         End If
 

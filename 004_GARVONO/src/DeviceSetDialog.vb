@@ -699,7 +699,7 @@ Cancel_Row:
             ' A negative Dev_No means no port was stored; the first entry is used.
             If DeviceList.Dev_No(Dev_Num) < 0 Then
                 Me.ComboComm.SelectedIndex = CShort(0)
-                If Comm_IF_Flg = 2 Then Comm_Num_Flg = CShort(0) Else Comm_Num_Flg = CShort(1)
+                If Comm_IF_Flg = 2 Then Comm_Num_Flg = 0 Else Comm_Num_Flg = 1
             Else
                 If DeviceList.Dev_IF(Dev_Num) = 2 Then
                     ' GPIB stores the address itself, the others a one-based number, so Dev_No 3

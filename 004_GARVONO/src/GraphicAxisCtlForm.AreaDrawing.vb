@@ -235,8 +235,8 @@ errHandle:
         If AxisControll(2).AxisNo = 0 Then
             Call ConvZahyoToPctZahyo(2, CurZ, PctZ)
         Else
-            PntZ = ConvCursorToZahyo(2, CInt(eventArgs.Y))
-            PctZ = ConvCursorToPctZahyo(2, CInt(eventArgs.Y))
+            PntZ = ConvCursorToZahyo(2, eventArgs.Y)
+            PctZ = ConvCursorToPctZahyo(2, eventArgs.Y)
             If GraphicAxisCtl.Snap(CtlNum) = True Then
                 res = GetNearVal(PntZ, GraphicAxisCtl.GridInterval(CtlNum))
                 PntZ = res
