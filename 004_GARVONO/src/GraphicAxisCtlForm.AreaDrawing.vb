@@ -227,7 +227,6 @@ errHandle:
     Private Sub PctAreaZ_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles PctAreaZ.MouseUp
         Dim PctZ As Single
         Dim PntZ As Double
-        Dim res As Double
         Dim tmpAxisNum As Short
 
         If Check_2Acc() = False Then Exit Sub
@@ -238,9 +237,8 @@ errHandle:
             PntZ = ConvCursorToZahyo(2, eventArgs.Y)
             PctZ = ConvCursorToPctZahyo(2, eventArgs.Y)
             If GraphicAxisCtl.Snap(CtlNum) = True Then
-                res = GetNearVal(PntZ, GraphicAxisCtl.GridInterval(CtlNum))
-                PntZ = res
-                Call ConvZahyoToPctZahyo(2, res, PctZ)
+                PntZ = GetNearVal(PntZ, GraphicAxisCtl.GridInterval(CtlNum))
+                Call ConvZahyoToPctZahyo(2, PntZ, PctZ)
             End If
         End If
 

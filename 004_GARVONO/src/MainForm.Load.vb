@@ -61,11 +61,8 @@ Partial Friend Class MainForm
         Dim sParam As String '2012/01/25
         Dim hWnd As IntPtr '2012/02/09
         Dim PGLine As String
-        Dim tmpPrgFile As String
 
         On Error GoTo ErrVal
-
-        tmpPrgFile = Command()
 
         sParam = VB.Command
         ' PGLine keeps the original case because the settings-file path is cut from it; sParam is
