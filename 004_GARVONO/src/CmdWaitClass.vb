@@ -41,14 +41,14 @@ Friend Class CmdWaitClass
             '送信
             If IOobj.SGIOWrite(SendStr) = True Then
                 'USB-GPIB-Vの場合は受信待機モードを停止する
-                If Interface_Renamed = 3 Then
+                If Interface_Renamed = IF_USB Then
                     System.Threading.Thread.Sleep(WAIT_USB_STOPLISTEN)
                 End If
                 '受信
                 tmp = ""
                 IOobj.IO_Read_Stop = False
                 RdFlg = IOobj.SGIORead(tmp)
-                If Interface_Renamed = 3 Then
+                If Interface_Renamed = IF_USB Then
                     System.Threading.Thread.Sleep(WAIT_USB_STOPLISTEN)
                     RdFlg = IOobj.SG_USBStopListen(IOobj.ID - 1)
                     System.Threading.Thread.Sleep(WAIT_USB_STOPLISTEN)

@@ -51,8 +51,8 @@ Friend Class HIT_SHOT
     End Enum
 
     ''' <summary>
-    ''' These values are out of order and leave gaps. 12 ("?:-") and 15 ("?:L") are the raw values
-    ''' InsideInformation here accepts; HIT8 names them iSubVersion and iLogicalPosition.
+    ''' These values are out of order and leave gaps. iSubVersion (12, "?:-") and iLogicalPosition
+    ''' (15, "?:L") carry the names HIT8 uses for them.
     ''' </summary>
     Enum xInsideInformation As Integer
         iVersion = 1
@@ -308,7 +308,7 @@ Friend Class HIT_SHOT
         Select Case Func
             Case xInsideInformation.iVersion
                 Return "?:V"
-            Case 12
+            Case xInsideInformation.iSubVersion
                 Return "?:-"
             Case xInsideInformation.iPulse
                 If Axis = AxisNumber4W.AxisCW Then
@@ -332,7 +332,7 @@ Friend Class HIT_SHOT
                 Return "?:N"
             Case xInsideInformation.iMode
                 Return "?:Z"
-            Case 15
+            Case xInsideInformation.iLogicalPosition
                 Return "?:L"
             ' Unmatched values return an empty string, which callers must check before sending.
             Case Else : Return ""

@@ -172,7 +172,7 @@ Partial Friend Class MainForm
 						If Language = False Then
 							DGVSheet.Item(2, ix).Value = FORMAT_US_ALL
 						End If
-					Case 4
+					Case FORMAT_CELL
 						DGVSheet.Item(2, ix).Value = FORMAT_FORM
 						If Language = False Then
 							DGVSheet.Item(2, ix).Value = FORMAT_US_FORM
