@@ -316,7 +316,7 @@ Partial Friend Class MainForm
         Dim i As Short
         Dim stBook As String
 
-        On Error GoTo Err_DispAllSheetName
+        On Error GoTo ErrorHandler
 
         '指示ブック名が設定されていない場合、処理を終了
         If InstBook = "" Then
@@ -403,9 +403,6 @@ ErrorHandler:
         'エラー番号表示
         MsgBox("[DispAllSheetName]" & vbCrLf & Err.Number & " " & Err.Description, MsgBoxStyle.Critical, My.Application.Info.Title)
         Exit Sub
-Err_DispAllSheetName:
-        'エラー番号表示
-        MsgBox("[DispAllSheetName]" & vbCrLf & Err.Number & " " & Err.Description, MsgBoxStyle.Critical, My.Application.Info.Title)
 
 
     End Sub
