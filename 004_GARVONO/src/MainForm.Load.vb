@@ -115,9 +115,10 @@ Partial Friend Class MainForm
         Else
             com = com - 1
             ' Starts one character before the last colon so the drive letter is kept, and runs to
-            ' the end of the line, stopping at a closing quote or a following switch. Example: "/JP C:\a\b.sga" has its colon at 6, so Mid(PGLine, 5,
-            ' 10) gives "C:\a\b.sga". A colon in the first position makes the start 0, which Mid
-            ' rejects, and the error goes to ErrVal.
+            ' the end of the line, stopping at a closing quote or a following switch. Example:
+            ' "/JP C:\a\b.sga" has its colon at 6, so Mid(PGLine, 5, 10) gives "C:\a\b.sga". A
+            ' colon in the first position makes the start 0, which Mid rejects, and the error goes
+            ' to ErrVal.
             Confname = Mid(PGLine, com, Len(PGLine) - (com - 1))
             If InStr(Confname, """") <> 0 Then Confname = VB.Left(Confname, InStr(Confname, """") - 1)
             If InStr(Confname, " /") <> 0 Then Confname = VB.Left(Confname, InStr(Confname, " /") - 1)

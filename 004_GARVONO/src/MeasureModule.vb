@@ -356,8 +356,7 @@ Module MeasureModule
     Public Function StartEnd_Controller_AllAxis(ByRef DvNum As Short, ByRef EnvNum As Short) As Short
         Dim AxisNum As Short
         Dim Pitch As Double
-        ' Slots 1 to 8 cover every axis. Axes that are not
-        ' connected keep a pitch of 0.
+        ' Slots 1 to 8 cover every axis. Axes that are not connected keep a pitch of 0.
         Dim cPoint(8) As Double
         With EnvController
             '速度変更

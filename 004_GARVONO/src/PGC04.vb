@@ -162,8 +162,8 @@ Friend Class PGC04
     End Function
     
     ''' <summary>
-    ''' Axis 0 marks all four fields; otherwise one axis is marked, so Axis 3 gives "L:,,1,". Axis must lie in 0..MaxAxis or
-    ''' the array index throws.
+    ''' Axis 0 marks all four fields; otherwise one axis is marked, so Axis 3 gives "L:,,1,".
+    ''' Axis must lie in 0..MaxAxis or the array index throws.
     ''' </summary>
     Public Function StopStage(ByRef Axis As Short) As String
         Dim i As Short
