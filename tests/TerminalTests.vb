@@ -239,6 +239,56 @@ Public Class TerminalTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' A GPIB port used before any device is open fails with its error code; a read from an
+    ''' instrument that keeps sending without the delimiter ends once the stop flag is set.
+    ''' </summary>
+    <Fact>
+    Public Sub GpibPortWithoutADeviceFailsAndAReadStopsWhenAsked()
+        Behind.Start()
+        Dim gp = GPobj(7)
+        gp.Msg_Show = False
+        Assert.False(gp.SGIOClose())
+        Assert.Equal(-2, gp.IO_Error)
+        Assert.False(gp.SGIOWrite("Q:"))
+        Assert.Equal(-3, gp.IO_Error)
+
+        Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        listener.Start()
+        Dim instrument As New Threading.Thread(Sub()
+                                                   Using client = listener.AcceptTcpClient()
+                                                       For i = 1 To 150
+                                                           client.GetStream().Write({CByte(AscW("1"))}, 0, 1)
+                                                           Threading.Thread.Sleep(20)
+                                                       Next
+                                                   End Using
+                                               End Sub) With {.IsBackground = True}
+        instrument.Start()
+        Environment.SetEnvironmentVariable("GARVONO_GPIB_7", CStr(CType(listener.LocalEndpoint, Net.IPEndPoint).Port))
+        Dim took As TimeSpan
+        Try
+            Ui.Run(Sub()
+                       Assert.True(gp.SGIOOpen())
+                       Dim t As New Timer With {.Interval = 300}
+                       AddHandler t.Tick, Sub()
+                                              t.Stop()
+                                              gp.IO_Read_Stop = True
+                                          End Sub
+                       t.Start()
+                       Dim reply As Object = ""
+                       Dim watch = Stopwatch.StartNew()
+                       Assert.False(gp.SGIORead(reply))
+                       took = watch.Elapsed
+                   End Sub)
+            Assert.True(took < TimeSpan.FromSeconds(2), "the read ran " & took.ToString())
+        Finally
+            gp.IO_Read_Stop = False
+            gp.SGIOClose()
+            Environment.SetEnvironmentVariable("GARVONO_GPIB_7", Nothing)
+            listener.Stop()
+        End Try
+    End Sub
+
     '--- one terminal per port; refusals ---------------------------------------
 
     <Fact>

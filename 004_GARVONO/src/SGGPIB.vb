@@ -235,7 +235,7 @@ L0:
         End If
         ' Both exits dispose the Device and set NIGPIB to Nothing, so the next SGIOOpen builds a
         ' new one.
-        NIGPIB.Dispose()
+        If Not NIGPIB Is Nothing Then NIGPIB.Dispose()
         IO_Open_State = False
         NIGPIB = Nothing
         Return False
@@ -297,12 +297,13 @@ L0:
 
             LenComp = NIGPIB.ReadString()
 
-            ' Only a reply equal to the marker counts as empty, and only then is IO_Read_Stop
-            ' checked. That path returns True and leaves Rcmd unchanged.
-            If LenComp = InxINITIAL_VALUE Then
+            ' A reply equal to the marker counts as empty. IO_Read_Stop is checked on every pass,
+            ' so a read that keeps receiving without the delimiter can still be stopped; a
+            ' stopped read returns False, as at the end, and leaves Rcmd unchanged.
+            If LenComp = InxINITIAL_VALUE Or IO_Read_Stop Then
                 If IO_Read_Stop Then
                     IO_Busy = False
-                    Return True
+                    Return False
                 End If
             Else
 
@@ -442,8 +443,8 @@ L0:
                     MsgBoxStyle.Critical, "Error")
         End If
 
-        ' The device is reset whether or not the message was shown.
-        NIGPIB.Reset()
+        ' The device, when one was created, is reset whether or not the message was shown.
+        If Not NIGPIB Is Nothing Then NIGPIB.Reset()
     End Sub
 
 #End Region
