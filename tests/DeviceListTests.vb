@@ -313,6 +313,19 @@ Public Class DeviceListTests
                          End Sub)
         Assert.Contains(GARVONO.My.Resources.Resources.str554 & " : 1 -> 500000", Ui.Messages)
         Assert.Equal(20000, CInt(EnvController.MaxSpeed(1, 1)))
+
+        ' Axis 1 is the graphic window's X axis: switching it off is refused, and a graphic
+        ' control type chosen with it is not kept once the dialog is cancelled.
+        GraphicAxisCtl.Axis(1, 0) = 1
+        SetParameters(f, Sub(c)
+                             c.FGridMS(2, 1).Value = GARVONO.My.Resources.Resources.str565
+                             c._OptAxisCtlType_1.Checked = True
+                             c.OKButton.PerformClick()
+                             Ui.Pump(300)
+                             c.CancelButton_Renamed.PerformClick()
+                         End Sub)
+        Assert.Contains("The axis specified 'not use' is specified as the operation axis by graphic axis control settings. Please check.", Ui.Messages)
+        Assert.False(GraphicAxisCtl.AxisCtlType(1))
     End Sub
 
     '--- delete and clear ----------------------------------------------------

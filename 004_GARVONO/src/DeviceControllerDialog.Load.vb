@@ -180,15 +180,6 @@ Partial Friend Class DeviceControllerDialog
         'Interval
         Interval = CShort(TextInterval.Text)
 
-        'グラフィック軸制御タイプ
-        If _OptAxisCtlType_0.Checked Then
-            GraphicAxisCtl.AxisCtlType(EnvNum) = False
-            GraphicAxisCtl(EnvNum) = False
-        Else
-            GraphicAxisCtl.AxisCtlType(EnvNum) = True
-            GraphicAxisCtl(EnvNum) = True
-        End If
-
         ' Item 0 is the enable entry, matching ReadyCmbHokan, which selects 0 when Hokan is True.
         ' If the combo was disabled and left with no selection, SelectedIndex is -1 and Hokan
         ' becomes False.
@@ -198,9 +189,9 @@ Partial Friend Class DeviceControllerDialog
             Hokan = False
         End If
 
-        ' This check runs after every value above has already been written. On failure the message
-        ' is shown, d_Answer stays False and the dialog stays open, but the new settings are
-        ' already stored.
+        ' This check runs after the values above have been written to the dialog. On failure the
+        ' message is shown, d_Answer stays False and the dialog stays open; the caller copies the
+        ' values out only on OK, and the graphic control type below is stored only once it passes.
         If CheckGraphicAxis() = False Then
             If Language = True Then
                 MsgBox("「使用しない」と指定した軸が、グラフィック設定で操作軸に指定されています。確認してください。", MsgBoxStyle.Critical, My.Application.Info.Title)
@@ -208,6 +199,14 @@ Partial Friend Class DeviceControllerDialog
                 MsgBox("The axis specified 'not use' is specified as the operation axis by graphic axis control settings. Please check.", MsgBoxStyle.Critical, My.Application.Info.Title)
             End If
         Else
+            'グラフィック軸制御タイプ
+            If _OptAxisCtlType_0.Checked Then
+                GraphicAxisCtl.AxisCtlType(EnvNum) = False
+                GraphicAxisCtl(EnvNum) = False
+            Else
+                GraphicAxisCtl.AxisCtlType(EnvNum) = True
+                GraphicAxisCtl(EnvNum) = True
+            End If
             d_Answer = True
             ' d_Answer is set before the form is closed.
             Me.DialogResult = System.Windows.Forms.DialogResult.OK
