@@ -33,6 +33,7 @@ Partial Module StdExcelModule
         ' An empty string skips this check and yields only the default "#" items added below.
         If KeisokuStr <> "" Then
             If Not (VB.Left(KeisokuStr, 1) = "W") And Not (VB.Left(KeisokuStr, 1) = "#") Then
+                SetKeisokuT = False
                 Exit Function
             End If
         End If
