@@ -256,11 +256,15 @@ Public Class TerminalTests
         Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
         listener.Start()
         Dim instrument As New Threading.Thread(Sub()
+                                                   ' It quits at once when the port closes the line.
                                                    Using client = listener.AcceptTcpClient()
-                                                       For i = 1 To 150
-                                                           client.GetStream().Write({CByte(AscW("1"))}, 0, 1)
-                                                           Threading.Thread.Sleep(20)
-                                                       Next
+                                                       Try
+                                                           For i = 1 To 150
+                                                               client.GetStream().Write({CByte(AscW("1"))}, 0, 1)
+                                                               Threading.Thread.Sleep(20)
+                                                           Next
+                                                       Catch ex As IO.IOException
+                                                       End Try
                                                    End Using
                                                End Sub) With {.IsBackground = True}
         instrument.Start()
